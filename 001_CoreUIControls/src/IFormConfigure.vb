@@ -1,0 +1,3 @@
+Public Class IFormConfigure
+
+End Class

@@ -1,0 +1,2 @@
+Public Class TerminalClient
+End Class
