@@ -67,16 +67,16 @@ Namespace FastColoredTextBoxNS
             Dim depth As Integer = 0
             For i As Integer = 0 To src.Length - 1
                 Dim line As String = src(i).Trim()
-                Dim delta As Integer = 0, lowest As Integer = 0
+                Dim delta As Integer = 0, leading As Integer = 0, pos As Integer = 0
                 For Each m As Match In TagPattern.Matches(line)
                     If m.Groups(1).Value = "/" Then
                         delta -= 1
+                        If m.Index = pos Then leading += 1 : pos += m.Length
                     ElseIf m.Groups(3).Value = "" AndAlso Array.IndexOf(VoidTags, m.Groups(2).Value.ToLower()) < 0 Then
                         delta += 1
                     End If
-                    lowest = Math.Min(lowest, delta)
                 Next
-                src(i) = New String(" "c, 4 * Math.Max(0, depth + lowest)) & line
+                src(i) = New String(" "c, 4 * Math.Max(0, depth - leading)) & line
                 depth = Math.Max(0, depth + delta)
             Next
             Text = String.Join(vbCrLf, src)
