@@ -119,7 +119,7 @@ Public Class IMDITabsControlerItem
 		PGClosing.Height = 3
 		PGClosing.BorderStyle = UIElementBorderStyle.None
 		PGClosing.TextVisible = False
-		PGClosing.Style = ProgressBarStyle.Default
+		PGClosing.Style = UltraWinProgressBar.ProgressBarStyle.Default
 		PGClosing.Appearance.BackColor = Color.WhiteSmoke
 		PGClosing.FillAppearance.BackColor = Color.Crimson
 		Me.Controls.Add(PGClosing)
