@@ -56,10 +56,19 @@ Namespace Infragistics.Win.Misc
             Dim r As New Rectangle(p.Left, p.Top, Width - p.Horizontal, Height - p.Vertical)
             Dim img = TryCast(Appearance.Image, Image)
             If img IsNot Nothing Then
+                ' The image sits at its alignment (left and middle by default); text keeps clear
+                ' of an image at the left or right.
                 Dim s = If(ImageSize.IsEmpty, img.Size, ImageSize)
-                e.Graphics.DrawImage(img, r.X, r.Y + (r.Height - s.Height) \ 2, s.Width, s.Height)
-                r.X += s.Width + 2
-                r.Width -= s.Width + 2
+                Dim h = Appearance.ImageHAlign, v = Appearance.ImageVAlign
+                Dim x = If(h = HAlign.Center, r.X + (r.Width - s.Width) \ 2, If(h = HAlign.Right, r.Right - s.Width, r.X))
+                Dim y = If(v = VAlign.Top, r.Y, If(v = VAlign.Bottom, r.Bottom - s.Height, r.Y + (r.Height - s.Height) \ 2))
+                e.Graphics.DrawImage(img, x, y, s.Width, s.Height)
+                If h = HAlign.Right Then
+                    r.Width -= s.Width + 2
+                ElseIf h <> HAlign.Center Then
+                    r.X += s.Width + 2
+                    r.Width -= s.Width + 2
+                End If
             End If
             Dim fore = If(Not Enabled, SystemColors.GrayText, If(Appearance.ForeColor.IsEmpty, ForeColor, Appearance.ForeColor))
             Using f = Appearance.FontData.ToFont(Font)
