@@ -24,7 +24,7 @@ Namespace Infragistics.Win.Misc
         End Function
     End Module
 
-    ''' <summary>A label that draws its Text (and the appearance image before it).</summary>
+    ''' <summary>A label that draws its Text and its appearance image.</summary>
     Public Class UltraLabel
         Inherits Label
 
