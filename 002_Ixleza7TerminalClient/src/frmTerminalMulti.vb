@@ -7,6 +7,12 @@ Public Class frmTerminalMulti
     End Enum
     Dim iVzhled As Vzhled
     Dim frmHome As frmHome
+
+    Public Sub New(v As Vzhled)
+        InitializeComponent()
+        iVzhled = v
+    End Sub
+
     Private Sub frmTerminalMulti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Select Case iVzhled
             Case Vzhled.Vzhled1
