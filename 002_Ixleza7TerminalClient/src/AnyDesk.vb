@@ -2,13 +2,13 @@ Imports System.Net
 Imports System.IO
 
 Public Class AnyDesk
+    Private Shared ReadOnly Url_Server As String = If(System.Configuration.ConfigurationManager.AppSettings("AnyDeskUrl"), "https://www.vendor.example/Upload/Files/1/VzdalenaPomoc.exe")
 
     Public Shared Sub Run()
 
 
         Dim FileName = Path.Combine(My.Application.Info.DirectoryPath, "VzdalenaPomoc.exe")
 
-        Dim Url_Server As String = "https://www.vendor.example/Upload/Files/1/VzdalenaPomoc.exe"
 
 
 
@@ -65,7 +65,7 @@ myroutine:
             Try
 
                 Using client = New WebClient()
-                    client.OpenRead("https://www.vendor.example/Upload/Files/1/VzdalenaPomoc.exe")
+                    client.OpenRead(Url_Server)
                     Return CInt(If(client.ResponseHeaders("Content-Length"), ""))
                 End Using
             Catch
