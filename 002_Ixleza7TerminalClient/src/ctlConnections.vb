@@ -142,7 +142,7 @@ Public Class ctlConnections
     Next
 
     ' A VB Collection is 1-based. The collection is cleared only after all its forms are closed.
-    For Cnt As Integer = 1 To FullScreenFormsCollection.Count
+    For Cnt As Integer = FullScreenFormsCollection.Count To 1 Step -1
       DirectCast(FullScreenFormsCollection(Cnt), frmSubterminal).Close()
     Next
 
@@ -330,9 +330,9 @@ Public Class ctlConnections
           ' A missing Group attribute throws here and is retried with an empty group. A missing
           ' ID, Name, Server, User or Pwd, or a DeCrypt failure, throws again in the retry. The
           ' whole load then stops, keeping only the entries added so far.
-          s = New TerminalConnectionSetting(x.Attributes("ID").Value, x.Attributes("Group").Value, x.Attributes("Name").Value, x.Attributes("Server").Value, x.Attributes("User").Value, Utils.DeCrypt("ENCRYPTION_KEY_PLACEHOLDER", x.Attributes("Pwd").Value))
+          s = New TerminalConnectionSetting(x.Attributes("ID").Value, x.Attributes("Group").Value, x.Attributes("Name").Value, x.Attributes("Server").Value, x.Attributes("User").Value, Utils.DeCrypt("NTC", x.Attributes("Pwd").Value))
         Catch
-          s = New TerminalConnectionSetting(x.Attributes("ID").Value, "", x.Attributes("Name").Value, x.Attributes("Server").Value, x.Attributes("User").Value, Utils.DeCrypt("ENCRYPTION_KEY_PLACEHOLDER", x.Attributes("Pwd").Value))
+          s = New TerminalConnectionSetting(x.Attributes("ID").Value, "", x.Attributes("Name").Value, x.Attributes("Server").Value, x.Attributes("User").Value, Utils.DeCrypt("NTC", x.Attributes("Pwd").Value))
         End Try
         Try
                     ' Each optional attribute falls back to its default when it is absent or
@@ -482,7 +482,7 @@ Public Class ctlConnections
               at = xmlDoc.CreateAttribute("User") : at.Value = .User : xa.Attributes.Append(at)
               ' Use the same key as Utils.DeCrypt in LoadConnectionList. Changing one without the
               ' other makes stored passwords unreadable.
-              at = xmlDoc.CreateAttribute("Pwd") : at.Value = Utils.EnCrypt("ENCRYPTION_KEY_PLACEHOLDER", .Pwd) : xa.Attributes.Append(at)
+              at = xmlDoc.CreateAttribute("Pwd") : at.Value = Utils.EnCrypt("NTC", .Pwd) : xa.Attributes.Append(at)
               ' Numbers and Booleans are written as their string form, such as "True", and
               ' converted back the same way on load.
               at = xmlDoc.CreateAttribute("Port") : at.Value = .Port : xa.Attributes.Append(at)

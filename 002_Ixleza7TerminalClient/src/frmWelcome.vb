@@ -227,10 +227,10 @@ Public Class frmWelcome
                 ' Any other missing required attribute, or a failed DeCrypt, throws again in the
                 ' retry and ends the whole load.
                 Try
-                    setting = New TerminalConnectionSetting(node.Attributes("ID").Value, node.Attributes("Group").Value, node.Attributes("Name").Value, node.Attributes("Server").Value, node.Attributes("User").Value, Utils.DeCrypt("<encryption-key>", node.Attributes("Pwd").Value))
+                    setting = New TerminalConnectionSetting(node.Attributes("ID").Value, node.Attributes("Group").Value, node.Attributes("Name").Value, node.Attributes("Server").Value, node.Attributes("User").Value, Utils.DeCrypt("NTC", node.Attributes("Pwd").Value))
                 Catch
 
-                    setting = New TerminalConnectionSetting(node.Attributes("ID").Value, "", node.Attributes("Name").Value, node.Attributes("Server").Value, node.Attributes("User").Value, Utils.DeCrypt("<encryption-key>", node.Attributes("Pwd").Value))
+                    setting = New TerminalConnectionSetting(node.Attributes("ID").Value, "", node.Attributes("Name").Value, node.Attributes("Server").Value, node.Attributes("User").Value, Utils.DeCrypt("NTC", node.Attributes("Pwd").Value))
                 End Try
                 ' Each optional attribute falls back to a default when absent or unparsable.
                 ' Examples are port 3389, drives and printers on, and ColorPallete 24.
@@ -378,7 +378,7 @@ Public Class frmWelcome
                         xmlNewAttr = xmlDocument.CreateAttribute("Pwd")
                         ' The same key and routine pair must be used here and in
                         ' LoadConnectionList's DeCrypt, or saved passwords cannot be read back.
-                        xmlNewAttr.Value = Utils.EnCrypt("<encryption-key>", .Pwd)
+                        xmlNewAttr.Value = Utils.EnCrypt("NTC", .Pwd)
                         xmlNewNode.Attributes.Append(xmlNewAttr)
 
                         xmlNewAttr = xmlDocument.CreateAttribute("Port")
