@@ -142,12 +142,15 @@ Namespace Infragistics.Win.UltraWinEditors
         Implements ISupportInitialize
 
         Private ReadOnly _buttonsRight As EditorButtonsCollection
-        Private ReadOnly _nullLabel As New Label With {.Dock = DockStyle.Fill, .ForeColor = SystemColors.GrayText, .Visible = False, .AutoSize = False, .TextAlign = ContentAlignment.MiddleLeft, .Cursor = Cursors.IBeam}
+        Private ReadOnly _nullLabel As New Label With {.Dock = DockStyle.Fill, .ForeColor = SystemColors.GrayText, .Visible = False, .AutoSize = False, .Cursor = Cursors.IBeam}
         Private _nullText As String = ""
 
         Public Sub New()
             _buttonsRight = New EditorButtonsCollection(Me)
-            AddHandler _nullLabel.MouseDown, Sub() Focus()
+            AddHandler _nullLabel.MouseDown, Sub(s, e)
+                                                 Focus()
+                                                 OnMouseDown(e)
+                                             End Sub
             Controls.Add(_nullLabel)
         End Sub
 
@@ -206,6 +209,7 @@ Namespace Infragistics.Win.UltraWinEditors
 
         Private Sub ShowNullText()
             _nullLabel.BackColor = BackColor
+            _nullLabel.TextAlign = If(Multiline, ContentAlignment.TopLeft, ContentAlignment.MiddleLeft)
             _nullLabel.Visible = _nullText.Length > 0 AndAlso TextLength = 0 AndAlso Not Focused
         End Sub
 

@@ -40,9 +40,11 @@ Namespace Infragistics.Win.UltraWinMaskedEdit
 
     Public Class LiteralSection
         Inherits SectionBase
-        Friend Sub New(start As Integer)
+        Friend Sub New(start As Integer, character As Char)
             MyBase.New(start, 1)
+            Me.Character = character
         End Sub
+        Friend ReadOnly Character As Char
     End Class
 
     ''' <summary>A run of digit places ("n" in the mask); its number is held to MaxValue.</summary>
@@ -80,21 +82,24 @@ Namespace Infragistics.Win.UltraWinMaskedEdit
                 _inputMask = If(value, "")
                 Sections.Clear()
                 Dim m As New System.Text.StringBuilder
+                Dim pos = 0
                 Dim i = 0
                 While i < _inputMask.Length
                     Dim c = _inputMask(i)
                     If c = "n"c Then
-                        Dim start = m.Length
+                        Dim start = pos
                         While i < _inputMask.Length AndAlso _inputMask(i) = "n"c
                             m.Append("9"c)
+                            pos += 1
                             i += 1
                         End While
-                        Sections.Add(New NumberSection(start, m.Length - start))
+                        Sections.Add(New NumberSection(start, pos - start))
                         Continue While
                     End If
                     If c = "\"c AndAlso i + 1 < _inputMask.Length Then i += 1 : c = _inputMask(i)
-                    Sections.Add(New LiteralSection(m.Length))
+                    Sections.Add(New LiteralSection(pos, c))
                     m.Append("\"c).Append(c)
+                    pos += 1
                     i += 1
                 End While
                 Mask = m.ToString()
@@ -112,14 +117,38 @@ Namespace Infragistics.Win.UltraWinMaskedEdit
             End Set
         End Property
 
+        ''' <summary>The text; a value holding the mask's literals (e.g. "10.0.0.1") fills each number section with its part.</summary>
         Public Property Value As Object
             Get
                 Return Text
             End Get
             Set(value As Object)
-                Text = If(value Is Nothing OrElse TypeOf value Is DBNull, "", value.ToString())
+                Dim s = If(value Is Nothing OrElse TypeOf value Is DBNull, "", value.ToString())
+                If Not Sections.OfType(Of LiteralSection)().Any(Function(l) s.Contains(l.Character)) Then Text = s : Return
+                Dim chars = New String(PromptChar, MaskedTextProvider.Length).ToCharArray()
+                Dim k = 0
+                For Each sec In Sections
+                    Dim lit = TryCast(sec, LiteralSection)
+                    If lit IsNot Nothing Then
+                        chars(lit.Start) = lit.Character
+                        If k < s.Length AndAlso s(k) = lit.Character Then k += 1
+                    Else
+                        Dim part As New String(s.Skip(k).TakeWhile(AddressOf Char.IsDigit).Take(sec.Length).ToArray())
+                        part.CopyTo(0, chars, sec.Start, part.Length)
+                        k += part.Length
+                    End If
+                Next
+                SetShown(New String(chars))
             End Set
         End Property
+
+        ''' <summary>Sets the text from all its places, prompt characters and literals included.</summary>
+        Private Sub SetShown(shown As String)
+            Dim keep = TextMaskFormat
+            TextMaskFormat = MaskFormat.IncludePromptAndLiterals
+            Text = shown
+            TextMaskFormat = keep
+        End Sub
 
         Public Property ClipMode As MaskMode
         Public Property EditAs As EditAsType
@@ -131,22 +160,16 @@ Namespace Infragistics.Win.UltraWinMaskedEdit
 
         ''' <summary>On leaving, a number section above its MaxValue is set to it.</summary>
         Protected Overrides Sub OnValidating(e As CancelEventArgs)
-            Dim p = MaskedTextProvider
-            Dim chars = p.ToString(True, True).ToCharArray()
+            Dim chars = MaskedTextProvider.ToString(True, True).ToCharArray()
             Dim changed = False
             For Each n In Sections.OfType(Of NumberSection)()
                 Dim digits As New String(chars.Skip(n.Start).Take(n.Length).Where(AddressOf Char.IsDigit).ToArray())
                 If digits.Length > 0 AndAlso CInt(digits) > n.MaxValue Then
-                    n.MaxValue.ToString().PadRight(n.Length, p.PromptChar).CopyTo(0, chars, n.Start, n.Length)
+                    n.MaxValue.ToString().PadRight(n.Length, PromptChar).CopyTo(0, chars, n.Start, n.Length)
                     changed = True
                 End If
             Next
-            If changed Then
-                Dim keep = TextMaskFormat
-                TextMaskFormat = MaskFormat.IncludePromptAndLiterals
-                Text = New String(chars)
-                TextMaskFormat = keep
-            End If
+            If changed Then SetShown(New String(chars))
             MyBase.OnValidating(e)
         End Sub
 
