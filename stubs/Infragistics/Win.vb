@@ -385,6 +385,7 @@ Namespace Infragistics.Win
         Public Property BackGradientStyle As GradientStyle
         Public Property ForeColor As Color
         Public Property BorderColor As Color
+        Public Property BorderColor2 As Color
         Public Property BorderColor3DBase As Color
         Public Property Image As Object
         Public Property ImageBackground As Image
@@ -699,8 +700,7 @@ Namespace Infragistics.Win
         Public Sub DrawImageBackground()
         End Sub
 
-        Public Class Office2013RadioButtonGlyphInfo
-        End Class
+        Public Shared ReadOnly Property Office2013RadioButtonGlyphInfo As Object = "Office2013RadioButtonGlyphInfo"
     End Structure
 
     Public Interface IUIElementDrawFilter
