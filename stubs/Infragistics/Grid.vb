@@ -353,7 +353,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 c.GridColumn = dc
             Next
             For Each c In DisplayLayout.Bands(0).Columns
-                SyncColumn(c)
+                SyncColumn(c, True)
             Next
         End Sub
 
@@ -412,17 +412,20 @@ Namespace Infragistics.Win.UltraWinGrid
             AllowUserToOrderColumns = o.AllowColMoving <> AllowColMoving.NotAllowed
             Dim mode = If(o.CellClickAction = CellClickAction.CellSelect, DataGridViewSelectionMode.RowHeaderSelect, DataGridViewSelectionMode.FullRowSelect)
             If SelectionMode <> mode Then SelectionMode = mode
-            AutoSizeColumnsMode = If(DisplayLayout.AutoFitStyle = AutoFitStyle.ResizeAllColumns, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
+            Dim fitMode = If(DisplayLayout.AutoFitStyle = AutoFitStyle.ResizeAllColumns, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
+            Dim refit = AutoSizeColumnsMode <> fitMode
+            AutoSizeColumnsMode = fitMode
             If DisplayLayout.Bands.Count > 0 Then
                 For Each c In DisplayLayout.Bands(0).Columns
-                    SyncColumn(c)
+                    SyncColumn(c, refit)
                 Next
             End If
             RefreshFooter()
         End Sub
 
-        ''' <summary>Puts a column's caption, visibility, widths, format and edit state on its grid column.</summary>
-        Friend Sub SyncColumn(c As UltraGridColumn)
+        ''' <summary>Puts a column's caption, visibility, format and edit state on its grid column,
+        ''' and with geometry its widths and position (which the user may have changed since).</summary>
+        Friend Sub SyncColumn(c As UltraGridColumn, geometry As Boolean)
             Dim dc = c.GridColumn
             If dc Is Nothing OrElse dc.DataGridView IsNot Me Then Return
             dc.HeaderText = c.Header.Caption
@@ -430,11 +433,12 @@ Namespace Infragistics.Win.UltraWinGrid
             dc.ReadOnly = c.IsReadOnly
             dc.DefaultCellStyle.Format = c.Format
             If c.NullText IsNot Nothing Then dc.DefaultCellStyle.NullValue = c.NullText
+            If Not geometry Then Return
             If c.MinWidth > 0 Then dc.MinimumWidth = Math.Max(2, c.MinWidth)
             ' Fitted columns share the width by their set widths; a column whose widths are
             ' pinned (MaxWidth not above MinWidth) keeps its own.
             Dim fixedWidth = c.MaxWidth > 0 AndAlso c.MaxWidth <= c.MinWidth
-            Dim fill = AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+            Dim fill = DisplayLayout.AutoFitStyle = AutoFitStyle.ResizeAllColumns
             dc.AutoSizeMode = If(fill AndAlso fixedWidth, DataGridViewAutoSizeColumnMode.None, DataGridViewAutoSizeColumnMode.NotSet)
             If fixedWidth Then
                 dc.Width = c.MaxWidth
@@ -459,7 +463,7 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Friend Sub OnHeaderCaptionChanged(header As ColumnHeader)
-            SyncColumn(header.Column)
+            SyncColumn(header.Column, False)
             If EventManager.AllEventsEnabled Then
                 RaiseEvent PropertyChanged(Me, New Infragistics.Win.PropertyChangedEventArgs(New GridPropChangeInfo(header, PropertyIds.Caption)))
             End If
@@ -765,7 +769,6 @@ Namespace Infragistics.Win.UltraWinGrid
 
     Public Class GroupByBox
         Public Property Prompt As String = ""
-        Public Property Hidden As Boolean = True
     End Class
 
     ''' <summary>Settings for the whole grid or one band; Default values defer to the grid's.</summary>
@@ -997,7 +1000,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Set(value As Integer)
                 _width = value
                 WidthSet = True
-                Changed()
+                Changed(True)
             End Set
         End Property
         Friend ReadOnly Property WidthValue As Integer
@@ -1011,7 +1014,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(value As Integer)
                 _minWidth = value
-                Changed()
+                Changed(True)
             End Set
         End Property
         Public Property MaxWidth As Integer
@@ -1020,7 +1023,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(value As Integer)
                 _maxWidth = value
-                Changed()
+                Changed(True)
             End Set
         End Property
 
@@ -1037,8 +1040,8 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        Friend Sub Changed()
-            If _band IsNot Nothing AndAlso _band.Grid IsNot Nothing Then _band.Grid.SyncColumn(Me)
+        Friend Sub Changed(Optional geometry As Boolean = False)
+            If _band IsNot Nothing AndAlso _band.Grid IsNot Nothing Then _band.Grid.SyncColumn(Me, geometry)
         End Sub
     End Class
 
@@ -1077,7 +1080,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(value As Integer)
                 _visiblePosition = value
-                Column.Changed()
+                Column.Changed(True)
             End Set
         End Property
     End Class
