@@ -19,7 +19,7 @@ Namespace Infragistics.Win.SupportDialogs.FilterUIProvider
     End Class
 
     Public Class BeforeMenuPopulateEventArgs
-        Inherits System.ComponentModel.CancelEventArgs
+        Inherits EventArgs
     End Class
 
     Public Class UltraGridFilterUIProvider

@@ -235,6 +235,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _mouse As Point?
         Private _editor As Control
         Private _editRequested As Boolean
+        Private _inInitializeRow As Boolean
         Friend ReadOnly GridRows As New List(Of UltraGridRow)
         Private ReadOnly _footer As SummaryFooter
 
@@ -395,8 +396,15 @@ Namespace Infragistics.Win.UltraWinGrid
             Return MyBase.Rows(index)
         End Function
 
+        ''' <summary>Raises InitializeRow; values a handler writes raise no nested one.</summary>
         Private Sub OnInitializeRow(row As UltraGridRow, reInitialize As Boolean)
-            If EventManager.AllEventsEnabled Then RaiseEvent InitializeRow(Me, New InitializeRowEventArgs(row, reInitialize))
+            If _inInitializeRow OrElse Not EventManager.AllEventsEnabled Then Return
+            _inInitializeRow = True
+            Try
+                RaiseEvent InitializeRow(Me, New InitializeRowEventArgs(row, reInitialize))
+            Finally
+                _inInitializeRow = False
+            End Try
         End Sub
 
         '--- layout values applied to the DataGridView ---
