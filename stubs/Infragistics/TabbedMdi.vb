@@ -1,6 +1,7 @@
 ' Stand-in for the Infragistics WinForms suite (Infragistics.Win.UltraWinTabbedMdi): tabbed MDI
 ' on WinForms MDI, written from the project's callers. The MDI children of MdiParent fill the
-' MDI area without frames, with a strip of tab buttons over it to switch between them.
+' MDI area without frames, with a strip of tab buttons over it to switch between them (and a
+' button that closes the selected one).
 ' Appearances and tab styles are kept as values only.
 Imports System.ComponentModel
 
@@ -181,6 +182,10 @@ Namespace Infragistics.Win.UltraWinTabbedMdi
             Get
                 If _strip Is Nothing Then
                     _strip = New ToolStrip With {.GripStyle = ToolStripGripStyle.Hidden, .Dock = DockStyle.Top}
+                    ' The forms have no frame here, so the strip closes the selected one.
+                    Dim close As New ToolStripButton("×") With {.Alignment = ToolStripItemAlignment.Right}
+                    AddHandler close.Click, Sub() If _selected IsNot Nothing Then _selected.Form.Close()
+                    _strip.Items.Add(close)
                     _mdiParent.Controls.Add(_strip)
                     _strip.BringToFront()
                 End If
