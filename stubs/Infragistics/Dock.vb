@@ -39,10 +39,7 @@ Namespace Infragistics.Win.UltraWinDock
 
     Public Enum Location
         [Default] = 0
-        Top = 1
-        Bottom = 2
-        Left = 3
-        Right = 4
+        Bottom = 1
     End Enum
 
     Public Class NavigatorSettings

@@ -9,7 +9,6 @@ Namespace Infragistics.Win.UltraWinTabbedMdi
 
     Public Enum MdiClientBorderStyle
         [Default] = 0
-        None = 2
     End Enum
 
     Public Class MdiTabGroupSettings

@@ -602,9 +602,6 @@ Namespace Infragistics.Win.UltraWinToolbars
 
 #Region "Popups"
         ''' <summary>Opens the popup menu tool with this key at the mouse position.</summary>
-        Public Sub ShowPopup(key As String)
-            ShowPopup(key, Cursor.Position)
-        End Sub
         Public Sub ShowPopup(key As String, owner As Control)
             ShowPopup(key, Cursor.Position)
         End Sub
