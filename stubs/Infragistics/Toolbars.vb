@@ -728,7 +728,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Private Function CreateItem(tool As ToolBase, inMenu As Boolean, inMenuBar As Boolean) As ToolStripItem
             Dim item As ToolStripItem
             If TypeOf tool Is PopupMenuTool Then
-                Dim d As ToolStripDropDownItem = If(inMenu OrElse inMenuBar, New ToolStripMenuItem, DirectCast(New ToolStripDropDownButton, ToolStripDropDownItem))
+                Dim d As ToolStripDropDownItem = If(inMenu OrElse inMenuBar, New ToolMenuItem, DirectCast(New ToolStripDropDownButton, ToolStripDropDownItem))
                 d.Tag = tool
                 FillMenu(d.DropDownItems, DirectCast(tool, PopupMenuTool))
                 AddHandler d.DropDownOpening, AddressOf DropDownItem_Opening
@@ -738,7 +738,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             ElseIf TypeOf tool Is LabelTool Then
                 item = New ToolStripLabel
             Else
-                item = If(inMenu OrElse inMenuBar, New ToolStripMenuItem, DirectCast(New ToolStripButton, ToolStripItem))
+                item = If(inMenu OrElse inMenuBar, New ToolMenuItem, DirectCast(New ToolStripButton, ToolStripItem))
                 AddHandler item.Click, AddressOf Item_Click
             End If
             item.Tag = tool
@@ -812,6 +812,18 @@ Namespace Infragistics.Win.UltraWinToolbars
             End If
             MyBase.Dispose(disposing)
         End Sub
+    End Class
+
+    ''' <summary>A menu item whose shortcut works only while the bar or menu it hangs from is shown.</summary>
+    Friend Class ToolMenuItem
+        Inherits ToolStripMenuItem
+        Protected Overrides Function ProcessCmdKey(ByRef m As Message, keyData As Keys) As Boolean
+            Dim top As ToolStripItem = Me
+            While top.OwnerItem IsNot Nothing
+                top = top.OwnerItem
+            End While
+            Return top.Owner IsNot Nothing AndAlso top.Owner.Visible AndAlso MyBase.ProcessCmdKey(m, keyData)
+        End Function
     End Class
 
     ''' <summary>
