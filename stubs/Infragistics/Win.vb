@@ -45,6 +45,7 @@ Namespace Infragistics.Win
         WindowsVistaButton = 9
         Office2007ScrollbarButton = 10
         WindowsVista = 11
+        Button2D = 12
     End Enum
 
     ''' <summary>Phases of drawing an element; a draw filter names the ones it wants.</summary>
@@ -680,7 +681,7 @@ Namespace Infragistics.Win
     Public Structure UIElementDrawParams
         Public Property Element As UIElement
         Public Property Graphics As Graphics
-        Public Property AppearanceData As AppearanceData
+        Public AppearanceData As AppearanceData
         Public Property InvalidRect As Rectangle
         Public Property TextRenderingMode As TextRenderingMode
         Public Property ThemesDrawn As Boolean
