@@ -210,6 +210,10 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public Sub New(key As String)
             MyBase.New(key)
         End Sub
+        ''' <summary>The designers pass an empty option set key: the tool belongs to no option set.</summary>
+        Public Sub New(key As String, optionSetKey As String)
+            MyBase.New(key)
+        End Sub
 
         Public Property MenuDisplayStyle As StateButtonMenuDisplayStyle
         Public Property ToolbarDisplayStyle As StateButtonToolbarDisplayStyle

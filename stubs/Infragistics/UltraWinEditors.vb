@@ -860,3 +860,13 @@ Namespace Infragistics.Win
         End Sub
     End Class
 End Namespace
+
+Namespace Infragistics.Win
+    ''' <summary>An editor with its text part; draw filters look for it by type.</summary>
+    Public Class EditorWithTextUIElement
+        Inherits UIElement
+        Public Sub New(parent As UIElement)
+            MyBase.New(parent)
+        End Sub
+    End Class
+End Namespace

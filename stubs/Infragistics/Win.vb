@@ -479,6 +479,7 @@ Namespace Infragistics.Win
         Public Property SortStyle As ValueListSortStyle
         Public Property DisplayStyle As Integer
         Public ReadOnly Property ValueListItems As New ValueListItemsCollection
+        Public Property SelectedIndex As Integer = -1
         Public ReadOnly Property Appearance As New Appearance
     End Class
 
