@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports Core.UI.Culture.TSaver
+Imports Core.UI.Controls.TSaver
 
 ''' <summary>
 ''' A painted panel showing one customer's turnover figures and a per-period bar chart. It loads

@@ -51,7 +51,7 @@ Partial Public Class IForm
     Private Function CheckAeroEnabled() As Boolean
         ' dwmapi.dll exists only from major version 6 onward, so the call is skipped below that.
         ' The return code is ignored; if the call fails, enabled stays 0 and the result is False.
-        If (Environment.OSVersion.Version.Major >= 6) Then
+        If Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version.Major >= 6 Then
             Dim enabled As Integer = 0
             DwmIsCompositionEnabled(enabled)
             Return (enabled = 1)
@@ -374,6 +374,15 @@ Partial Public Class IForm
 
 #Region "AutoWaitCursor"
     Public Property EscAutoClose As Boolean
+
+    ''' <summary>
+    ''' The application's main window, as registered in UI.MDIForm.
+    ''' </summary>
+    Private Shared ReadOnly Property MDIForm As IMDIForm
+        Get
+            Return UI.MDIForm
+        End Get
+    End Property
 
     Public Sub AutoWaitCursorShow()
         ' DoEvents before and after lets the cursor change and the status text paint before the

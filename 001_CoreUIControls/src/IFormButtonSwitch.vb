@@ -516,7 +516,7 @@ Public Class IFormButtonSwitch
                             ' from an already translated one. Switches sharing a Key share one
                             ' origin.
                             If OriginValues.ContainsKey(key_) = False Then OriginValues.Add(key_, .Text)
-                            .Text = TSaver.LoadObject(Of String)(Me, key_, Me.OriginValues.Item(key_))
+                            .Text = TSaver.LoadObject(Me, key_, Me.OriginValues.Item(key_))
                         End If
                     End With
                 Next
@@ -537,7 +537,7 @@ Public Class IFormButtonSwitch
                     Dim key_ As String = "Switch_" & s.Key
                     Dim _TranslatorForm As New frmTranslator(Me, key_, s.Text)
                     If _TranslatorForm.ShowDialog = Windows.Forms.DialogResult.OK Then
-                        s.Text = TSaver.LoadObjectOnDemand(Of String)(Me, key_, s.Text, TSaver.ActiveLanguage, True)
+                        s.Text = TSaver.LoadObjectOnDemand(Me, key_, s.Text, TSaver.ActiveLanguage, True)
                     End If
                     _TranslatorForm.Dispose()
                     Me.Invalidate()

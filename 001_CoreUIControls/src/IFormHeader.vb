@@ -970,7 +970,7 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
     ''' Returns the first menu with the given key, or Nothing when none matches.
     ''' </summary>
     <Browsable(False)> <EditorBrowsable(EditorBrowsableState.Never)> <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
-    Default Public ReadOnly Property CustomMenus(ByVal Key As String) As IHeaderMenu
+    Public ReadOnly Property CustomMenus(ByVal Key As String) As IHeaderMenu
         Get
             For Each h As IHeaderMenu In CustomMenus
                 If h.Key = Key Then
@@ -1118,7 +1118,7 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
     ''' <summary>
     ''' Invalidates because the title is painted by this control, not held in a child control.
     ''' </summary>
-    <EditorBrowsable(True)> <Browsable(True)> _
+    <EditorBrowsable(EditorBrowsableState.Always)> <Browsable(True)> _
     Public Overrides Property Text As String
         Get
             Return MyBase.Text
@@ -1384,7 +1384,7 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
 
 #Region "KEYBOARD SHORTCUT LIST"
 
-    Public ReadOnly Property PriorityLevel As Integer Implements IKeyboardShortcutInterface.PriorityLevel
+    Public ReadOnly Property PriorityLevel As Integer Implements IKeyboardShortcutInterface.PriorityLevel, Infragistics.Win.UltraWinDock.IDockingArea.PriorityLevel
         Get
             Return 1000
         End Get

@@ -1168,14 +1168,14 @@ Public Class IFormMainBarToolbox
         RaiseSearchClick()
     End Sub
 
-    Public ReadOnly Property Focused As Boolean Implements IKeyboardNavigationSupport.Focused
+    Public Shadows ReadOnly Property Focused As Boolean
         Get
             If FieldSearch.Focused Or FieldDateFrom.Focused Or FieldDateTo.Focused Then Return True
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property CanFocus As Boolean Implements IKeyboardNavigationSupport.CanFocus
+    Public Shadows ReadOnly Property CanFocus As Boolean
         Get
             Return False
         End Get

@@ -86,7 +86,7 @@ Implements IKeyboardNavigationSupport
     ''' <summary>
     ''' Je to znemozneno
     ''' </summary>
-    <Browsable(False), EditorBrowsable(ComponentModel.EditorBrowsableState.Never), DesignerSerializationVisibility(ComponentModel.DesignerSerializationVisibility.Hidden)>
+    <Browsable(False), EditorBrowsable(EditorBrowsableState.Never), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Shadows Property Padding As Padding
         Get
             Return MyBase.Padding
@@ -98,7 +98,7 @@ Implements IKeyboardNavigationSupport
     ''' <summary>
     ''' Je to znemozneno
     ''' </summary>
-    <Browsable(False), DesignerSerializationVisibility(ComponentModel.DesignerSerializationVisibility.Hidden)>
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Shadows ReadOnly Property Controls As ControlCollection
         Get
             Return MyBase.Controls

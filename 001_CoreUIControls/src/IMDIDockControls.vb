@@ -311,4 +311,11 @@ Partial Public Class DockDrawFilter
         End If
     End Function
 
+    ''' <summary>
+    ''' Images keep their default drawing; the caption text gets no focus rectangle.
+    ''' </summary>
+    Public Function DrawElement(drawPhase As DrawPhase, ByRef drawParams As UIElementDrawParams) As Boolean Implements IUIElementDrawFilter.DrawElement
+        Return drawPhase = DrawPhase.BeforeDrawFocus
+    End Function
+
 End Class

@@ -102,12 +102,12 @@ Public Class IMDIFormCaption_Blue
     End Sub
 
     Private Sub CreateBaseMenu()
-        AddLanguageOption(Languages.ENG)
-        AddLanguageOption(Languages.GER)
-        AddLanguageOption(Languages.SVK)
-        AddLanguageOption(Languages.CZE)
-        AddLanguageOption(Languages.RUS)
-        AddLanguageOption(Languages.OTHER)
+        AddLanguageOption(Languages.en)
+        AddLanguageOption(Languages.de)
+        AddLanguageOption(Languages.sk)
+        AddLanguageOption(Languages.cs)
+        AddLanguageOption(Languages.ru)
+        AddLanguageOption(Languages._NA)
     End Sub
 
     ''' <summary>
@@ -140,7 +140,7 @@ Public Class IMDIFormCaption_Blue
             p.SharedProps.AppearancesSmall.PressedAppearance.BorderColor = Color.Transparent
 
             p.OptionSet = ITools.OptionSets("LanguageSelectorChoice")
-            If Lang = ActiveLanguage Then p.Checked = True
+            If Lang = TSaver.ActiveLanguage Then p.Checked = True
 
         End If
 
@@ -979,7 +979,7 @@ Public Class IMDIFormCaption_Blue
         ''' <summary>
         ''' Translated once, when the control is created.
         ''' </summary>
-        Private iLogOffText As String = TranslateObject("Odhlásit")
+        Private iLogOffText As String = TSaver.TranslateObject("Odhlásit")
         Public Property LogOffText As String
             Get
                 Return iLogOffText

@@ -147,11 +147,11 @@ Public Class IMDIFormCaption_Grey
         ' Same toggle as in MouseDown: only Maximized and Normal swap, and other parents are
         ' ignored.
         If Parent IsNot Nothing Then
-            If TypeOf Parent Is UI.Controls.IForm Then
-                If CType(Parent, UI.Controls.IForm).WindowState = FormWindowState.Maximized Then
-                    CType(Parent, UI.Controls.IForm).WindowState = FormWindowState.Normal
-                ElseIf CType(Parent, UI.Controls.IForm).WindowState = FormWindowState.Normal Then
-                    CType(Parent, UI.Controls.IForm).WindowState = FormWindowState.Maximized
+            If TypeOf Parent Is IForm Then
+                If CType(Parent, IForm).WindowState = FormWindowState.Maximized Then
+                    CType(Parent, IForm).WindowState = FormWindowState.Normal
+                ElseIf CType(Parent, IForm).WindowState = FormWindowState.Normal Then
+                    CType(Parent, IForm).WindowState = FormWindowState.Maximized
                 End If
             End If
         End If

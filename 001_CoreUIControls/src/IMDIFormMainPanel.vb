@@ -129,15 +129,6 @@ Public Class IMDIFormMainPanel
 
         iButtons = New IMDIFormMainPanelButtonList(Me)
 
-        iButtons.Home = New IMDIFormMainPanelButton
-        iButtons.Dashboard = New IMDIFormMainPanelButton
-        iButtons.Scheduler = New IMDIFormMainPanelButton
-        iButtons.Calendar = New IMDIFormMainPanelButton
-        iButtons.MessageCenter = New IMDIFormMainPanelButton
-        iButtons.Sellmanager = New IMDIFormMainPanelButton
-        iButtons.Favorites = New IMDIFormMainPanelButton
-        iButtons.Catalogs = New IMDIFormMainPanelButton
-
         BtnEshopInfo = New MainPanelEshopInfo()
         BtnEshopInfo.Text = "Eshop: 50"
 

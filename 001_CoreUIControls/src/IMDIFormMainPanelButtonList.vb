@@ -185,7 +185,7 @@ Public Class IMDIFormMainPanelButtonList
             ' Any language not listed below, including a new enum member, falls through to
             ' Case Else and gets the CZ images.
             Select Case TSaver.ActiveLanguage
-                Case Culture.Languages.CZ
+                Case Culture.Languages.cs
                     .Image = My.Resources.Resources.home_CZ_2
                     .ImageHover = My.Resources.Resources.home_CZ_1
                     .ImagePressed = My.Resources.Resources.home_CZ_3
@@ -217,7 +217,7 @@ Public Class IMDIFormMainPanelButtonList
         End With
         With BtnDashboard
             Select Case TSaver.ActiveLanguage
-                Case Culture.Languages.CZ
+                Case Culture.Languages.cs
                     .Image = My.Resources.Resources.das_CZ_2
                     .ImageHover = My.Resources.Resources.das_CZ_1
                     .ImagePressed = My.Resources.Resources.das_CZ_3
@@ -249,7 +249,7 @@ Public Class IMDIFormMainPanelButtonList
         End With
         With BtnScheduler
             Select Case TSaver.ActiveLanguage
-                Case Culture.Languages.CZ
+                Case Culture.Languages.cs
                     .Image = My.Resources.Resources.task_CZ_2
                     .ImageHover = My.Resources.Resources.task_CZ_1
                     .ImagePressed = My.Resources.Resources.task_CZ_3
@@ -281,7 +281,7 @@ Public Class IMDIFormMainPanelButtonList
         End With
         With BtnCalendar
             Select Case TSaver.ActiveLanguage
-                Case Culture.Languages.CZ
+                Case Culture.Languages.cs
                     .Image = My.Resources.Resources.kalen_CZ_2
                     .ImageHover = My.Resources.Resources.kalen_CZ_1
                     .ImagePressed = My.Resources.Resources.kalen_CZ_3
@@ -313,7 +313,7 @@ Public Class IMDIFormMainPanelButtonList
         End With
         With BtnSellmanager
             Select Case TSaver.ActiveLanguage
-                Case Culture.Languages.CZ
+                Case Culture.Languages.cs
                     .Image = My.Resources.Resources.sell_CZ_2
                     .ImageHover = My.Resources.Resources.sell_CZ_1
                     .ImagePressed = My.Resources.Resources.sell_CZ_3
@@ -345,7 +345,7 @@ Public Class IMDIFormMainPanelButtonList
         End With
         With BtnFavorites
             Select Case TSaver.ActiveLanguage
-                Case Culture.Languages.CZ
+                Case Culture.Languages.cs
                     .Image = My.Resources.Resources.fav_CZ_2
                     .ImageHover = My.Resources.Resources.fav_CZ_1
                     .ImagePressed = My.Resources.Resources.fav_CZ_3
@@ -379,7 +379,7 @@ Public Class IMDIFormMainPanelButtonList
         ' all languages. A language-specific image needs its own branch.
         With BtnCatalogs
             Select Case TSaver.ActiveLanguage
-                Case Culture.Languages.CZ
+                Case Culture.Languages.cs
                     .Image = My.Resources.Resources.cat_cz_2
                     .ImageHover = My.Resources.Resources.cat_cz_1
                     .ImagePressed = My.Resources.Resources.cat_cz_3
@@ -413,7 +413,7 @@ Public Class IMDIFormMainPanelButtonList
         ' all languages.
         With BtnMessageCenter
             Select Case TSaver.ActiveLanguage
-                Case Culture.Languages.CZ
+                Case Culture.Languages.cs
                     .Image = My.Resources.Resources.msg_CZ_2
                     .ImageHover = My.Resources.Resources.msg_CZ_1
                     .ImagePressed = My.Resources.Resources.msg_CZ_3

@@ -686,5 +686,7 @@ Partial Public Class IMDIFormMenu : Inherits IExplorerBar
             If TypeOf parent Is SeparatorUIElement Then Return False
             Return False
         End Function
+        Public Sub AfterCreateChildElements(ByVal parent As Infragistics.Win.UIElement) Implements Infragistics.Win.IUIElementCreationFilter.AfterCreateChildElements
+        End Sub
     End Class
 End Class

@@ -90,29 +90,29 @@ Public Class IMDIMessageCenter
     Private Sub RenderImages()
         With BtnScheduler
             Select Case TSaver.ActiveLanguage
-                Case Languages.czech
+                Case Languages.cs
                     ' Suffix _2 is the idle image, _1 the hover image and _3 the pressed image,
                     ' the same for every language.
                     .Image = My.Resources.msg_CZ_2
                     .ImageHover = My.Resources.msg_CZ_1
                     .ImagePressed = My.Resources.msg_CZ_3
-                Case Languages.deutsch
+                Case Languages.de
                     .Image = My.Resources.msg_DE_2
                     .ImageHover = My.Resources.msg_DE_1
                     .ImagePressed = My.Resources.msg_DE_3
-                Case Languages.english
+                Case Languages.en
                     .Image = My.Resources.msg_EN_2
                     .ImageHover = My.Resources.msg_EN_1
                     .ImagePressed = My.Resources.msg_EN_3
-                Case Languages.magyar
+                Case Languages.hu
                     .Image = My.Resources.msg_HU_2
                     .ImageHover = My.Resources.msg_HU_1
                     .ImagePressed = My.Resources.msg_HU_3
-                Case Languages.polski
+                Case Languages.pl
                     .Image = My.Resources.msg_PL_2
                     .ImageHover = My.Resources.msg_PL_1
                     .ImagePressed = My.Resources.msg_PL_3
-                Case Languages.slovencine
+                Case Languages.sk
                     .Image = My.Resources.msg_SK_2
                     .ImageHover = My.Resources.msg_SK_1
                     .ImagePressed = My.Resources.msg_SK_3

@@ -129,11 +129,13 @@ Public Class IMDIResourceProgress
 
   '  dwCount = GetGuiResources(hProcess, GR_GDIOBJECTS);
   Private Shared Function GetGuiResourcesGDICount(ByVal Proc As Process) As Integer
+    If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Return 0
     Return GetGuiResources(Proc.Handle, 0)
   End Function
 
   ' dwCount = GetGuiResources(hProcess, GR_USEROBJECTS);
   Private Shared Function GetGuiResourcesUserCount(ByVal Proc As Process) As Integer
+    If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Return 0
     Return GetGuiResources(Proc.Handle, 1)
   End Function
 #End Region

@@ -10,7 +10,7 @@ Public Module Painting
 
     Sub ResumeDrawing(ByVal Target As Control, Redraw As Boolean)
 
-        SendMessage(CInt(Target.Handle), WM_SETREDRAW, 1, 0)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then SendMessage(CInt(Target.Handle), WM_SETREDRAW, 1, 0)
         If Redraw Then
             ' Painting requested while redraw was off is lost, so Refresh repaints the control
             ' at once.
@@ -23,7 +23,7 @@ Public Module Painting
     ''' </summary>
     Sub SuspendDrawing(ByVal Target As Control)
         If Target.Visible Then
-            SendMessage(CInt(Target.Handle), WM_SETREDRAW, 0, 0)
+            If Environment.OSVersion.Platform = PlatformID.Win32NT Then SendMessage(CInt(Target.Handle), WM_SETREDRAW, 0, 0)
         End If
     End Sub
     Sub ResumeDrawing(ByVal Target As Control)

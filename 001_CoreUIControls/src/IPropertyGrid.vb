@@ -14,6 +14,7 @@ Public Class IPropertyGrid
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         MyBase.WndProc(m)
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Return
         Dim hDC As IntPtr = GetWindowDC(m.HWnd)
         Using g As Graphics = Graphics.FromHdc(hDC)
             TextRenderer.DrawText(g, "The text over my control.", Font, ClientRectangle, ForeColor)

@@ -1,5 +1,5 @@
 Imports Core.UI.Culture
-Imports Core.UI.Culture.TSaver
+Imports Core.UI.Controls.TSaver
 Imports Core.UI.Controls.ICS
 Imports Core.UI.Controls.Licencing
 

@@ -127,12 +127,12 @@ Imports System.Windows.Forms.Design
 
             If Tile IsNot Nothing Then
                 ' The target must be free for this container and differ from the current start,
-                ' and both Tile(Columns) and Tile.NextInColumn(Rows) must exist. And evaluates
+                ' and both Tile.NextInRow(Columns) and Tile.NextInColumn(Rows) must exist. And evaluates
                 ' every operand, so both lookups run even when earlier tests fail.
-                If Tile.IsAvailable(Me) And Tile.Index <> StartTileIndex And Tile(Columns) IsNot Nothing And Tile.NextInColumn(Rows) IsNot Nothing Then
+                If Tile.IsAvailable(Me) And Tile.Index <> StartTileIndex And Tile.NextInRow(Columns) IsNot Nothing And Tile.NextInColumn(Rows) IsNot Nothing Then
                     ' The availability checks sit in a separate If, so they run only once both
                     ' tiles are known to be non-Nothing.
-                    If Tile(Columns).IsAvailable(Me) And Tile.NextInColumn(Rows).IsAvailable(Me) Then
+                    If Tile.NextInRow(Columns).IsAvailable(Me) And Tile.NextInColumn(Rows).IsAvailable(Me) Then
                         ' The StartTileIndex setter already calls RefreshContianers when Owner is
                         ' set, so the call below makes a second refresh.
                         StartTileIndex = Tile.Index
@@ -167,7 +167,7 @@ Imports System.Windows.Forms.Design
             Dim FromTile As ITilePanel.Tile = Owner.Tiles(StartTileIndex)
             For j As Integer = 0 To Columns - 1
                 For i As Integer = 0 To Rows - 1
-                    Result.Add(Owner(FromTile.Column + j, FromTile.Row + i).Index)
+                    Result.Add(Owner.TileFromCoordinates(FromTile.Column + j, FromTile.Row + i).Index)
                 Next
             Next
             Return Result

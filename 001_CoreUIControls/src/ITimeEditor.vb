@@ -98,7 +98,7 @@ Public Class ITimeEditor
             Select Case TSaver.EnableTranslationMode
               Case TSaver.TranslatorMode._Translate, TSaver.TranslatorMode._ShowUntranslated,
                    TSaver.TranslatorMode._ShowTranslated, TSaver.TranslatorMode._TranslateOnDemand
-                Me.NullText = TSaver.LoadObject(Of String)(Me, "nulltext", NullText)
+                Me.NullText = TSaver.LoadObject(Me, "nulltext", NullText)
               Case TSaver.TranslatorMode._WriteUntranslated
                 TSaver.SaveObject(Me, "nulltext", NullText)
             End Select
@@ -152,7 +152,7 @@ Public Class ITimeEditor
         If e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Windows.Forms.Keys.Control Then
           Dim frm As New frmTranslator(Me, "nulltext", OriginValue)
           ' Reloaded only on OK. Cancel leaves the current placeholder.
-          If frm.ShowDialog = Windows.Forms.DialogResult.OK Then Me.NullText = TSaver.LoadObjectOnDemand(Of String)(Me, "nulltext", OriginValue, TSaver.ActiveLanguage, True)
+          If frm.ShowDialog = Windows.Forms.DialogResult.OK Then Me.NullText = TSaver.LoadObjectOnDemand(Me, "nulltext", OriginValue, TSaver.ActiveLanguage, True)
           frm.Dispose()
         End If
       Else

@@ -46,7 +46,7 @@ Public Class ITreeView
                      For Each c As Infragistics.Win.UltraWinTree.UltraTreeNodeColumn In Me.ColumnSettings.RootColumnSet.Columns
                         txt = "Col_" & c.Key
                         If OriginValues.ContainsKey(txt) = False Then OriginValues.Add(txt, c.Text)
-                        c.Text = TSaver.LoadObject(Of String)(Me, txt, OriginValues.Item(txt))
+                        c.Text = TSaver.LoadObject(Me, txt, OriginValues.Item(txt))
                      Next
                   Case TSaver.TranslatorMode._WriteUntranslated
                      For Each c As Infragistics.Win.UltraWinTree.UltraTreeNodeColumn In Me.ColumnSettings.RootColumnSet.Columns
@@ -99,7 +99,7 @@ Public Class ITreeView
          Case TSaver.TranslatorMode._Translate, TSaver.TranslatorMode._ShowUntranslated, TSaver.TranslatorMode._ShowTranslated, TSaver.TranslatorMode._TranslateOnDemand
             sTextToTranslate = "treenode_" & n.Key
             If OriginValues.ContainsKey(sTextToTranslate) = False Then OriginValues.Add(sTextToTranslate, n.Text)
-            n.Text = TSaver.LoadObject(Of String)(Me, sTextToTranslate, OriginValues.Item(sTextToTranslate))
+            n.Text = TSaver.LoadObject(Me, sTextToTranslate, OriginValues.Item(sTextToTranslate))
             ' Children are handled depth-first, after their parent.
             For Each SubNode As Infragistics.Win.UltraWinTree.UltraTreeNode In n.Nodes
                TranslateNode(SubNode)
@@ -118,7 +118,7 @@ Public Class ITreeView
    ''' Runs on every layout pass. The cache above keeps these repeated translations from stacking.
    ''' </summary>
    Private Sub ITreeView_Layout(sender As Object, e As LayoutEventArgs) Handles Me.Layout
-      Translate()
+      ITranslatable_Translate()
    End Sub
    Private Sub Me_Layout(sender As Object, e As LayoutEventArgs) Handles Me.Layout
 

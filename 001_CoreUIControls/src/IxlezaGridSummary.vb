@@ -1,6 +1,6 @@
 Imports Infragistics.Win.UltraWinListView
 Imports Infragistics.Win.UltraWinGrid
-Imports Core.UI.Culture.TSaver
+Imports Core.UI.Controls.TSaver
 
 Public Class IxlezaGridSummary
     ''' <summary>

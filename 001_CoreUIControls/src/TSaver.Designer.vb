@@ -40,7 +40,7 @@ Public Class TSaver
         _TranslateOnDemand = 9
     End Enum
     Public Shared Property EnableTranslationMode As TranslatorMode = TranslatorMode._Translate
-    Private Shared iActiveLanguage As Languages = Languages.CZ
+    Private Shared iActiveLanguage As Languages = Languages.cs
     Public Shared Property ActiveLanguage As Languages
         Get
             Return iActiveLanguage
@@ -60,7 +60,7 @@ Public Class TSaver
             Return New LanguageInfo(ActiveLanguage)
         End Get
     End Property
-    Public Shared Property BasicLanguage As Languages = Languages.CZ
+    Public Shared Property BasicLanguage As Languages = Languages.cs
 
     Private Shared iTranslateTime As Long = 0
     Public Shared ReadOnly Property TranslateTime As Long
@@ -73,7 +73,7 @@ Public Class TSaver
 
     Public Shared Function GetV8Language(lang As Languages) As LanguagesV8
         Select Case lang
-            Case Languages.CZ
+            Case Languages.cs
                 Return LanguagesV8.CZ
             Case Languages.PL
                 Return LanguagesV8.PL
@@ -476,7 +476,7 @@ Public Class TSaver
     Public Shared ReadOnly Property LastUsedLanguage As Languages
         Get
             Dim Lang As Languages = GetSetting(My.Application.Info.ProductName.ToString, "START_RUN_SCRIPT", ("LANGUAGE_USER_" & GetUserName), -1)
-            If Lang <> -1 Then Return Lang Else Return Languages.CZ
+            If Lang <> -1 Then Return Lang Else Return Languages.cs
         End Get
     End Property
 
