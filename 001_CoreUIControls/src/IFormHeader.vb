@@ -972,7 +972,7 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
     <Browsable(False)> <EditorBrowsable(EditorBrowsableState.Never)> <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
     Public ReadOnly Property CustomMenus(ByVal Key As String) As IHeaderMenu
         Get
-            For Each h As IHeaderMenu In CustomMenus
+            For Each h As IHeaderMenu In Me.CustomMenus
                 If h.Key = Key Then
                     Return h
                 End If

@@ -9,7 +9,7 @@ Imports Core.UI.Culture
 ''' the right. It paints the logo inside the 100 px left padding and the caption text in the space
 ''' between. The parent form must be an IForm for the window commands to work.
 ''' </summary>
-Public Class IMDIFormCaption
+Partial Public Class IMDIFormCaption
   Inherits Panel
   Implements Infragistics.Win.UltraWinDock.IDockingArea, IMDIFormCaptionExtensionSupport
   ''' <summary>

@@ -98,7 +98,7 @@ Public Class IMDITabsControlerItem
 	Private LastMousePos As Point = New Point(0, 0)
 
 	Public Sub New(Form As Form, c As IMDITabsControler)
-		GUID = Guid.NewGuid().ToString()
+		GUID = System.Guid.NewGuid().ToString()
 		iController = c
 		Forms.Add(Form)
 		AddHandler Form.TextChanged, AddressOf TextChanged

@@ -231,11 +231,11 @@ Public Class IStandardCheckBox
 		' Nothing. Stored as translated text, matching ICSValueNew.
 		Select Case Me.Checked
 			Case True
-				iICSValueOriginal = Core.UI.Culture.TSaver.TranslateObject("ANO")
+				iICSValueOriginal = TSaver.TranslateObject("ANO")
 			Case False
-				iICSValueOriginal = Core.UI.Culture.TSaver.TranslateObject("NE")
+				iICSValueOriginal = TSaver.TranslateObject("NE")
 			Case Else
-				iICSValueOriginal = Core.UI.Culture.TSaver.TranslateObject("(není informace)")
+				iICSValueOriginal = TSaver.TranslateObject("(není informace)")
 		End Select
 	End Sub
 
@@ -247,11 +247,11 @@ Public Class IStandardCheckBox
 		Get
 			Select Case Me.Checked
 				Case True
-					Return Core.UI.Culture.TSaver.TranslateObject("ANO")
+					Return TSaver.TranslateObject("ANO")
 				Case False
-					Return Core.UI.Culture.TSaver.TranslateObject("NE")
+					Return TSaver.TranslateObject("NE")
 			End Select
-			Return Core.UI.Culture.TSaver.TranslateObject("(není informace)")
+			Return TSaver.TranslateObject("(není informace)")
 		End Get
 	End Property
 
