@@ -97,11 +97,11 @@ Public Class IFormMainBarSearchConfiguration
                 Dim attr As Xml.XmlAttribute
 
                 'Default Search Options
-                attr = XMLDoc.SelectSingleNode("Configuration").Attributes.Item("DefaultSearchOptions")
+                attr = XMLDoc.SelectSingleNode("Configuration").Attributes("DefaultSearchOptions")
                 If attr IsNot Nothing Then Me.DefaultSearchOptions = CInt(attr.Value)
 
                 'Default Date Range Period.
-                attr = XMLDoc.SelectSingleNode("Configuration").Attributes.Item("DefaultDateRangePeriod")
+                attr = XMLDoc.SelectSingleNode("Configuration").Attributes("DefaultDateRangePeriod")
                 If attr IsNot Nothing Then Me.DefaultDateRangePeriod = CInt(attr.Value)
 
                 'Clear All Columns.

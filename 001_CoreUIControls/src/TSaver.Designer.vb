@@ -284,25 +284,25 @@ Public Class TSaver
                 xRoot.AppendChild(xElement)
             End If
             xCtrl = xRoot.SelectSingleNode(Path)
-            If xCtrl.Attributes.Item("LastModify") Is Nothing Then
+            If xCtrl.Attributes("LastModify") Is Nothing Then
                 Dim pXmlAttr As Xml.XmlAttribute = lXmlDoc.CreateAttribute("LastModify")
                 xCtrl.Attributes.Append(pXmlAttr)
-                xCtrl.Attributes.Item("LastModify").Value = Now
+                xCtrl.Attributes("LastModify").Value = Now
             Else
                 If ActiveLanguage = BasicLanguage Then
-                    If Not xCtrl.Attributes.Item(BasicLanguage.ToString) Is Nothing Then
-                        If xCtrl.Attributes.Item(BasicLanguage.ToString).Value <> Label Then
-                            xCtrl.Attributes.Item("LastModify").Value = Now
+                    If Not xCtrl.Attributes(BasicLanguage.ToString) Is Nothing Then
+                        If xCtrl.Attributes(BasicLanguage.ToString).Value <> Label Then
+                            xCtrl.Attributes("LastModify").Value = Now
                         End If
                     End If
                 End If
             End If
-            If xCtrl.Attributes.Item(BasicLanguage.ToString) Is Nothing Then
+            If xCtrl.Attributes(BasicLanguage.ToString) Is Nothing Then
                 Dim pXmlAttr As Xml.XmlAttribute = lXmlDoc.CreateAttribute(BasicLanguage.ToString)
                 xCtrl.Attributes.Append(pXmlAttr)
-                xCtrl.Attributes.Item(BasicLanguage.ToString).Value = Label
+                xCtrl.Attributes(BasicLanguage.ToString).Value = Label
             Else
-                xCtrl.Attributes.Item(BasicLanguage.ToString).Value = Label
+                xCtrl.Attributes(BasicLanguage.ToString).Value = Label
             End If
             lXmlDoc.Save(File)
         Catch ex As Exception
@@ -336,26 +336,26 @@ Public Class TSaver
                 xRoot.AppendChild(xElement)
             End If
             xCtrl = xRoot.SelectSingleNode(Path)
-            If xCtrl.Attributes.Item("LastModify") Is Nothing Then
+            If xCtrl.Attributes("LastModify") Is Nothing Then
                 Dim pXmlAttr As Xml.XmlAttribute = lXmlDoc.CreateAttribute("LastModify")
                 xCtrl.Attributes.Append(pXmlAttr)
-                xCtrl.Attributes.Item("LastModify").Value = Now
+                xCtrl.Attributes("LastModify").Value = Now
             Else
                 If ActiveLanguage = BasicLanguage Then
-                    If Not xCtrl.Attributes.Item(Lang.ToString) Is Nothing Then
-                        If xCtrl.Attributes.Item(BasicLanguage.ToString).Value <> Label Then
-                            xCtrl.Attributes.Item("LastModify").Value = Now
+                    If Not xCtrl.Attributes(Lang.ToString) Is Nothing Then
+                        If xCtrl.Attributes(BasicLanguage.ToString).Value <> Label Then
+                            xCtrl.Attributes("LastModify").Value = Now
                         End If
                     End If
                 End If
             End If
 
-            If xCtrl.Attributes.Item(Lang.ToString) Is Nothing Then
+            If xCtrl.Attributes(Lang.ToString) Is Nothing Then
                 Dim pXmlAttr As Xml.XmlAttribute = lXmlDoc.CreateAttribute(Lang.ToString)
                 xCtrl.Attributes.Append(pXmlAttr)
-                xCtrl.Attributes.Item(Lang.ToString).Value = Label
+                xCtrl.Attributes(Lang.ToString).Value = Label
             Else
-                xCtrl.Attributes.Item(Lang.ToString).Value = Label
+                xCtrl.Attributes(Lang.ToString).Value = Label
             End If
             lXmlDoc.Save(File)
             LoadTranslatorFile(File)
