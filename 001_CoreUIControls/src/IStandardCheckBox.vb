@@ -1,5 +1,5 @@
 Imports Core.UI.Culture
-Imports Core.UI.Culture.TSaver
+Imports Core.UI.Controls.TSaver
 Imports Core.UI.Controls.ICS
 Imports Core.UI.Controls.Licencing
 
@@ -231,11 +231,11 @@ Public Class IStandardCheckBox
 		' Nothing. Stored as translated text, matching ICSValueNew.
 		Select Case Me.Checked
 			Case True
-				iICSValueOriginal = Core.UI.Culture.TSaver.TranslateObject("ANO")
+				iICSValueOriginal = TSaver.TranslateObject("ANO")
 			Case False
-				iICSValueOriginal = Core.UI.Culture.TSaver.TranslateObject("NE")
+				iICSValueOriginal = TSaver.TranslateObject("NE")
 			Case Else
-				iICSValueOriginal = Core.UI.Culture.TSaver.TranslateObject("(není informace)")
+				iICSValueOriginal = TSaver.TranslateObject("(není informace)")
 		End Select
 	End Sub
 
@@ -247,11 +247,11 @@ Public Class IStandardCheckBox
 		Get
 			Select Case Me.Checked
 				Case True
-					Return Core.UI.Culture.TSaver.TranslateObject("ANO")
+					Return TSaver.TranslateObject("ANO")
 				Case False
-					Return Core.UI.Culture.TSaver.TranslateObject("NE")
+					Return TSaver.TranslateObject("NE")
 			End Select
-			Return Core.UI.Culture.TSaver.TranslateObject("(není informace)")
+			Return TSaver.TranslateObject("(není informace)")
 		End Get
 	End Property
 
