@@ -481,6 +481,7 @@ Partial Public Class IForm
             RaiseEvent TranslateStart()
             Translate()
             Translate(Me)
+            TranslateToolbars(Me)
             RaiseEvent TranslateFinish()
         End If
     End Sub
