@@ -726,10 +726,6 @@ Partial Public Class IForm
 
                     End If
                 End If
-
-                If TypeOf ctl Is UserControl Or TypeOf ctl Is IForm Or TypeOf ctl Is IMDIFormCaption Or TypeOf ctl Is IMDIFormMainPanel Or TypeOf ctl Is IFormHeader Or TypeOf ctl Is IFormHeaderWithSearch Then
-                    ICSCompareValues(ctl, TrackList)
-                End If
             Next
         Catch ex As Exception
             MsgBox("Track changes in IForm control: " & ex.ToString)
