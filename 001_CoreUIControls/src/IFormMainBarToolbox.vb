@@ -1028,7 +1028,7 @@ Public Class IFormMainBarToolbox
             End If
         Next
 
-        Return "(" & strQry & ")"
+        Return If(strQry.Length = 0, "", "(" & strQry & ")")
     End Function
     Public Function SQL_GetTextQry(ByVal OrigQry As String) As String
         Dim strResult As String = SQL_GetTextQry()
@@ -1062,7 +1062,7 @@ Public Class IFormMainBarToolbox
                 End If
             End If
         Next
-        If SearchColumnsDate.Count > 1 Then
+        If SearchColumnsDate.Count > 1 And strQry.Length > 0 Then
             strQry = "(" & strQry & ")"
         End If
         Return strQry
