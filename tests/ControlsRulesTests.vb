@@ -1,0 +1,223 @@
+Imports System.Windows.Forms
+Imports Core.UI.Controls
+Imports Core.UI.Controls.Enums
+Imports Core.UI.Controls.Licencing
+Imports Core.UI.Culture
+
+' The rules, branches and error paths of Core.UI.Controls that its jobs rest on.
+Public Class ControlsRulesTests
+    Inherits ControlsTestBase
+
+#Region "TSaver"
+    <Fact>
+    Public Sub TranslateObjectFollowsTheTranslationMode()
+        TSaver.ActiveLanguage = Languages.de
+        TSaver.EnableTranslationMode = TSaver.TranslatorMode._ShowUntranslated
+        Assert.Equal("CRF:Uložit", TSaver.TranslateObject("MENU", "SAVE", "Uložit")) ' no file yet
+        TSaver.EnableTranslationMode = TSaver.TranslatorMode._WriteUntranslated
+        Assert.Equal("Uložit", TSaver.TranslateObject("MENU", "SAVE", "Uložit"))
+        Dim file = IO.Path.Combine(LT, "Translator.MENU.MENU.xml")
+        Assert.Equal("Uložit", Xml.Linq.XDocument.Load(file).Root.Element("MENU.SAVE").Attribute("cs").Value)
+        TSaver.SaveObjectOnDemand("MENU", "MENU", "MENU", "SAVE", "Speichern", Languages.de)
+        TSaver.EnableTranslationMode = TSaver.TranslatorMode._ShowUntranslated
+        Assert.Equal("NT:Öffnen", TSaver.TranslateObject("MENU", "OPEN", "Öffnen"))
+        TSaver.EnableTranslationMode = TSaver.TranslatorMode._ShowTranslated
+        Assert.Equal("I:Speichern", TSaver.TranslateObject("MENU", "SAVE", "Uložit"))
+        TSaver.EnableTranslationMode = TSaver.TranslatorMode._Disable
+        Assert.Equal("Uložit", TSaver.TranslateObject("MENU", "SAVE", "Uložit"))
+        TSaver.EnableTranslationMode = TSaver.TranslatorMode._Translate
+        Assert.Equal("Speichern", TSaver.TranslateObject("MENU", "SAVE", "Uložit"))
+        Assert.Equal("Speichern", TSaver.LoadObjectOnDemand("MENU", "MENU", "MENU", "SAVE", "Uložit", Languages.de, False))
+        Assert.Equal("", TSaver.LoadObjectOnDemand("MENU", "MENU", "MENU", "SAVE", "Uložit", Languages.en, False))
+        Assert.Equal("Uložit", TSaver.LoadObjectOnDemand("MENU", "MENU", "MENU", "SAVE", "Uložit", Languages.en, True))
+    End Sub
+
+    <Fact>
+    Public Sub TextsAreKeptPerOwnerAndCaptionsSetByCodeStayUntranslated()
+        Dim street As New ILabel With {.Name = "lblStreet", .Text = "Ulice"}
+        Dim address As New UserControl With {.Name = "ucAddress"}
+        address.Controls.Add(street)
+        Dim status As New ILabel With {.Name = "lblStatus", .Text = "Nový"}
+        Dim unnamed As New ILabel With {.Text = "Bez jména"}
+        Using f As New ControlsTestForm(address, status, unnamed)
+            status.Text = "Uložený" ' set by the program before the form shows: a dynamic caption
+            f.Open()
+            TSaver.SaveObjectOnDemand(street, "text", "Straße", Languages.de)
+            TSaver.SaveObjectOnDemand(status, "text", "Gespeichert", Languages.de)
+            TSaver.SaveObject(unnamed, "text", "Bez jména")
+            Assert.Equal({"Translator.System.Windows.Forms.ucAddress.xml", "Translator.Tests.frmTest.xml"},
+                         IO.Directory.GetFiles(LT).Select(AddressOf IO.Path.GetFileName).OrderBy(Function(n) n))
+            Assert.Equal({"frmTest.lblStatus.text"}, ' the unnamed label is not stored
+                         Xml.Linq.XDocument.Load(IO.Path.Combine(LT, "Translator.Tests.frmTest.xml")).Root.Elements().Select(Function(e) e.Name.LocalName))
+            TSaver.ActiveLanguage = Languages.de
+            Assert.Equal({"Straße", "Uložený"}, {street.Text, status.Text})
+        End Using
+    End Sub
+#End Region
+
+#Region "Search bar"
+    <Fact>
+    Public Sub TextConditionFollowsTheSearchOptionAndActiveColumns()
+        Using bar As New IFormMainBarToolbox
+            Assert.Equal("", bar.SQL_GetTextQry()) ' no columns
+            bar.AddSearchColumn("Název", "Name")
+            bar.AddSearchColumn("Kód", "p.Code")
+            bar.AddSearchColumn("Poznámka", "Note", False)
+            Assert.Equal("SELECT 1", bar.SQL_GetTextQry("SELECT 1")) ' no text
+            bar.SearchText = "a'b"
+            Assert.Equal("( [Name] like 'a''b%'    OR p.Code like 'a''b%'   )", bar.SQL_GetTextQry())
+            bar.SelectedSearchOptions = SearchOptions.Contains
+            Assert.Contains("[Name] like '%a''b%'", bar.SQL_GetTextQry())
+            bar.SelectedSearchOptions = SearchOptions.EndsWith
+            Assert.Contains("[Name] like '%a''b'", bar.SQL_GetTextQry())
+            bar.SelectedSearchOptions = SearchOptions.Exact
+            Assert.Contains("[Name] like 'a''b'", bar.SQL_GetTextQry())
+        End Using
+        Using bar As New IFormMainBarToolbox
+            bar.AddSearchColumn("Název", "Name", False)
+            bar.SearchText = "x"
+            Assert.Equal("SELECT 1", bar.SQL_GetTextQry("SELECT 1")) ' every column switched off
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DateConditionCoversWholeDaysOfTheShownFields()
+        Using bar As New IFormMainBarToolbox With {.ViewDateFrom = True, .ViewDateTo = True}
+            bar.AddDateColumn("Vystaveno", "Issued")
+            bar.AddDateColumn("Splatnost", "Due", False)
+            bar.DateFrom = New Date(2024, 3, 5, 10, 0, 0)
+            bar.DateTo = New Date(2024, 3, 1) ' before the start: the start follows it
+            Assert.Equal(New Date(2024, 3, 1), bar.DateFrom)
+            bar.DateTo = New Date(2024, 3, 9)
+            Assert.Equal("( (Issued >= '01.03.2024 00:00:00'  AND Issued <= '09.03.2024 23:59:59') )", bar.SQL_GetDateQry())
+            bar.ViewDateTo = False
+            bar.AddDateColumn("Vytvořeno", "Created")
+            Assert.Equal("( (Issued >= '01.03.2024 00:00:00')  OR (Created >= '01.03.2024 00:00:00') )", bar.SQL_GetDateQry())
+            bar.ViewDateFrom = False
+            Assert.Equal("SELECT 1", bar.SQL_GetDateQry("SELECT 1")) ' no date field shown
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PresetPeriodsSetTheDateFields()
+        Dim today = Date.Today
+        Dim monday = today.AddDays(-((today.DayOfWeek + 6) Mod 7))
+        Dim firstOfMonth = New Date(today.Year, today.Month, 1)
+        Dim expected As New Dictionary(Of StartDateRanges, Date()) From {
+            {StartDateRanges.Yesterday, {today.AddDays(-1), today.AddDays(-1)}},
+            {StartDateRanges.LastWeek, {today.AddDays(-7), today}},
+            {StartDateRanges.ThisWeek, {monday, today}},
+            {StartDateRanges.ThisMonth, {firstOfMonth, today}},
+            {StartDateRanges.ThisQuarter, {New Date(today.Year, ((today.Month - 1) \ 3) * 3 + 1, 1), today}},
+            {StartDateRanges.LastCompleteMonth, {firstOfMonth.AddMonths(-1), firstOfMonth.AddDays(-1)}},
+            {StartDateRanges.LastCompleteYear, {New Date(today.Year - 1, 1, 1), New Date(today.Year - 1, 12, 31)}}}
+        Using bar As New IFormMainBarToolbox With {.ViewDateFrom = True, .ViewDateTo = True}
+            For Each p In expected
+                bar.StartDateRange = p.Key
+                Assert.Equal(p.Value, {CDate(bar.DateFrom).Date, CDate(bar.DateTo).Date})
+            Next
+        End Using
+    End Sub
+#End Region
+
+#Region "Change tracking (ICS)"
+    <Fact>
+    Public Sub OnlyChangedTrackedEditorsAreReportedOnceEach()
+        Dim note As New ITextEditor With {.Name = "txtNote", .Text = "x", .ICSEnabled = True, .ICSFieldDescription = "Poznámka"}
+        Dim price As New INumericEditor With {.Name = "numPrice", .Value = 10, .ICSEnabled = True, .ICSFieldDescription = "Cena"}
+        Dim active As New IStandardCheckBox With {.Name = "chkActive", .Text = "Aktivní", .ICSEnabled = True}
+        Dim untracked As New ITextEditor With {.Name = "txtFree", .Text = "a"}
+        Dim part As New UserControl
+        part.Controls.AddRange({note, price, active, untracked})
+        Dim tracked = Track(Sub(f)
+                                price.Value = 12.0 : active.Checked = True : untracked.Text = "b"
+                                f.Press(Keys.Control Or Keys.S)
+                            End Sub, part)
+        Dim items = Assert.Single(tracked).Item2
+        Assert.Equal({"Cena|10|12|numPrice", "Aktivní|NE|ANO|chkActive"},
+                     items.Select(Function(i) String.Join("|", i.FieldName, i.FieldOriginalValue, i.FieldNewValue, i.ControlName)))
+    End Sub
+
+    <Fact>
+    Public Sub ChangesAreReportedPerOpenModeAndOnlyOnConfirm()
+        Assert.Empty(Track(Sub(f) f.Press(Keys.Escape)))
+        Dim created = Assert.Single(Track(Sub(f)
+                                              f.OpenMode = OpenModeList._New
+                                              f.ICSCompareValues()
+                                          End Sub))
+        Assert.Equal(RecordEditMode.Created, created.Item3)
+        Dim perId = Track(Sub(f)
+                              f.IDs.AddRange({3, 5})
+                              f.ICSCompareValues()
+                              f.OpenMode = OpenModeList._New
+                              f.ICSCompareValues()
+                          End Sub)
+        Assert.Equal({"3/3/True", "5/5/True"}, perId.Select(Function(t) t.Item1))
+    End Sub
+
+    ' Shows a tracked form (ID 7, parent 1) holding the controls, runs the action and returns what
+    ' the program got from EventManager: "ID/parent/subform", the track list and the edit mode.
+    Private Shared Function Track(act As Action(Of ControlsTestForm), ParamArray controls() As Control) As List(Of Tuple(Of String, List(Of IForm.ICSTrackListItem), RecordEditMode))
+        Dim got As New List(Of Tuple(Of String, List(Of IForm.ICSTrackListItem), RecordEditMode))
+        Dim h As EventManager.OnICSChangeTrackedEventHandler =
+            Sub(id, parent, subForm, type, name, description, list, mode) got.Add(Tuple.Create(id & "/" & parent & "/" & subForm, list, mode))
+        AddHandler EventManager.Instance.OnICSChangeTracked, h
+        Try
+            Using f As New ControlsTestForm(controls) With {.ICSAutoTrack = True, .ID = 7, .IDParent = 1}
+                f.Open()
+                act(f)
+            End Using
+        Finally
+            RemoveHandler EventManager.Instance.OnICSChangeTracked, h
+        End Try
+        Return got
+    End Function
+
+    <Fact>
+    Public Sub RecordTypesHaveNoParentAmongThemselves()
+        For Each t As RecordType In [Enum].GetValues(GetType(RecordType))
+            Assert.Equal(RecordType._NA, ICS.ICSRecordRelations.ICSGetParentType(t))
+        Next
+    End Sub
+#End Region
+
+#Region "Licence"
+    <Fact>
+    Public Sub LicenceGatingCannotBeUndoneByTheProgram()
+        Licencing.LicenceLevel = LicenceLevels.Evoin
+        Dim gated As New ILabel With {.LicenceLevel = LicenceLevels.Enterprise}
+        Dim listed As New ITextEditor With {.LicenceLevel = LicenceLevels.Lite, .LicencesAllowed = New List(Of LicenceLevels) From {LicenceLevels.Enterprise}}
+        Dim free As New IFormButton With {.LicenceLevel = LicenceLevels.Enterprise, .LicencesAllowed = New List(Of LicenceLevels) From {LicenceLevels._independent}}
+        Using f As New ControlsTestForm(gated, listed, free)
+            f.Open()
+            gated.Visible = True
+            listed.Visible = True
+            Assert.Equal({False, False, True}, {gated.Visible, listed.Visible, free.Visible})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarHidesToolsAboveTheLicenceLevel()
+        Licencing.LicenceLevel = LicenceLevels.Evoin
+        Using tb As New IToolbar
+            tb.BeginInit()
+            For Each key In {"Save", "Export", "Admin", "Print", "Help"}
+                tb.Tools.Add(New Infragistics.Win.UltraWinToolbars.ButtonTool(key))
+            Next
+            tb.ToolsLicenceLevel = "Save;2;ButtonTool;Uložit│Export;5;ButtonTool;Export│Admin;-1;ButtonTool;Správa│Print;x;ButtonTool;Tisk│Gone;5;ButtonTool;X│Help"
+            tb.EndInit()
+            Assert.Equal({True, False, True, True, True}, {"Save", "Export", "Admin", "Print", "Help"}.Select(Function(k) tb.Tools(k).SharedProps.Visible))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarLicenceEditorWritesTheLevelsBack()
+        Using d As New IToolbarSet("save;2;ButtonTool;Uložit│export;5;ButtonTool;Export│help;-1;PopupMenuTool;Nápověda")
+            d.Show()
+            Find(Of Button)(d, "UltraButton1").PerformClick()
+            Assert.Equal(DialogResult.OK, d.DialogResult)
+            Assert.Equal("save;2;ButtonTool;Uložit│export;5;ButtonTool;Export│help;-1;PopupMenuTool;Nápověda", d.ReturnValue)
+        End Using
+    End Sub
+#End Region
+End Class
