@@ -343,7 +343,7 @@ Public Class TSaver
             Else
                 If ActiveLanguage = BasicLanguage Then
                     If Not xCtrl.Attributes(Lang.ToString) Is Nothing Then
-                        If xCtrl.Attributes(BasicLanguage.ToString).Value <> Label Then
+                        If xCtrl.Attributes(Lang.ToString).Value <> Label Then
                             xCtrl.Attributes("LastModify").Value = Now
                         End If
                     End If
