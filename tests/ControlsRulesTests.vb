@@ -33,6 +33,20 @@ Public Class ControlsRulesTests
     End Sub
 
     <Fact>
+    Public Sub ATranslationWithoutBaseTextCanBeSavedAgain()
+        ' The translator dialog stores no base text when the original is empty. An error here shows
+        ' a message box, so the saves run on a worker that must finish.
+        Dim save = Sub(text As String) TSaver.SaveObjectOnDemand("Tests", "frmTest.txtFind", "frmTest", "nulltext", text, Languages.de)
+        Dim worker As New Threading.Thread(Sub()
+                                               save("Suche")
+                                               save("Suchen")
+                                           End Sub) With {.IsBackground = True}
+        worker.Start()
+        Assert.True(worker.Join(20000), "saving showed an error")
+        Assert.Equal("Suchen", TSaver.LoadObjectOnDemand("Tests", "frmTest.txtFind", "frmTest", "nulltext", "", Languages.de, False))
+    End Sub
+
+    <Fact>
     Public Sub TextsAreKeptPerOwnerAndCaptionsSetByCodeStayUntranslated()
         Dim street As New ILabel With {.Name = "lblStreet", .Text = "Ulice"}
         Dim address As New UserControl With {.Name = "ucAddress"}
