@@ -134,6 +134,26 @@ Public Class ControlsRulesTests
     End Sub
 #End Region
 
+#Region "IForm"
+    <Fact>
+    Public Sub StoredWindowLayoutIsAppliedOnOpeningAndCanBeReset()
+        Dim h As EventManager.OnWindowConfigLoadEventHandler = Sub(key, screen, ByRef c)
+                                                                   If key = "Tests_frmTest" Then c.Size = New Drawing.Size(420, 310)
+                                                               End Sub
+        AddHandler EventManager.Instance.OnWindowConfigLoad, h
+        Try
+            Using f As New ControlsTestForm With {.Size = New Drawing.Size(300, 200)}
+                f.Open()
+                Assert.Equal(New Drawing.Size(420, 310), f.Size)
+                f.WindowConfigResetAll()
+                Assert.Equal(New Drawing.Size(300, 200), f.Size)
+            End Using
+        Finally
+            RemoveHandler EventManager.Instance.OnWindowConfigLoad, h
+        End Try
+    End Sub
+#End Region
+
 #Region "Change tracking (ICS)"
     <Fact>
     Public Sub OnlyChangedTrackedEditorsAreReportedOnceEach()
