@@ -107,18 +107,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L11_ControlsAboveTheLicenceLevelHideThemselves()
-        Licencing.LicenceLevel = LicenceLevels.Evoin
-        Dim lite As New ITextEditor With {.LicenceLevel = LicenceLevels.Lite}
-        Dim enterprise As New ILabel With {.LicenceLevel = LicenceLevels.Enterprise}
-        Dim liteOnly As New IFormButton With {.LicencesAllowed = New List(Of LicenceLevels) From {LicenceLevels.Lite}}
-        Using f As New ControlsTestForm(lite, enterprise, liteOnly)
-            f.Open()
-            Assert.Equal({True, False, False}, {lite.Visible, enterprise.Visible, liteOnly.Visible})
-        End Using
-    End Sub
-    <Fact>
-    Public Sub L2_MainWindowTakesTheChildFormsProgressAndCaption()
+    Public Sub L2_MainWindowHoldsTheProgressAndOpensFormsInside()
         Using mdi As New IMDIForm With {.IsMdiContainer = True}
             Dim caption As New IMDIFormCaption_Blue With {.Dock = DockStyle.Top}
             Dim status As New IMDIFormStatusBar With {.Dock = DockStyle.Bottom}
@@ -248,8 +237,21 @@ Public Class ControlsTests
             Assert.Equal("http://a.example/" & vbLf & "http://b.example/x", HTMLEditorSettings.Default.LinkDialogURLs)
         Finally
             HTMLEditorSettings.Default.LinkDialogURLs = ""
+            HTMLEditorSettings.Default.Save()
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", saved)
             If IO.Directory.Exists(data) Then IO.Directory.Delete(data, True)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub L11_ControlsAboveTheLicenceLevelHideThemselves()
+        Licencing.LicenceLevel = LicenceLevels.Evoin
+        Dim lite As New ITextEditor With {.LicenceLevel = LicenceLevels.Lite}
+        Dim enterprise As New ILabel With {.LicenceLevel = LicenceLevels.Enterprise}
+        Dim liteOnly As New IFormButton With {.LicencesAllowed = New List(Of LicenceLevels) From {LicenceLevels.Lite}}
+        Using f As New ControlsTestForm(lite, enterprise, liteOnly)
+            f.Open()
+            Assert.Equal({True, False, False}, {lite.Visible, enterprise.Visible, liteOnly.Visible})
+        End Using
     End Sub
 End Class
