@@ -481,6 +481,7 @@ Partial Public Class IForm
             RaiseEvent TranslateStart()
             Translate()
             Translate(Me)
+            TranslateToolbars(Me)
             RaiseEvent TranslateFinish()
         End If
     End Sub
@@ -724,10 +725,6 @@ Partial Public Class IForm
                         End If
 
                     End If
-                End If
-
-                If TypeOf ctl Is UserControl Or TypeOf ctl Is IForm Or TypeOf ctl Is IMDIFormCaption Or TypeOf ctl Is IMDIFormMainPanel Or TypeOf ctl Is IFormHeader Or TypeOf ctl Is IFormHeaderWithSearch Then
-                    ICSCompareValues(ctl, TrackList)
                 End If
             Next
         Catch ex As Exception
