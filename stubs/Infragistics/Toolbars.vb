@@ -117,7 +117,7 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Changed()
             End Set
         End Property
-        Public Property DescriptionOnMenu As String
+        Public Property DescriptionOnMenu As String = ""
         Public Property MergeOrder As Integer
         Public Property Spring As Boolean
         Public ReadOnly Property AppearancesSmall As New ToolAppearances
