@@ -30,7 +30,7 @@ Public Class IMDIResourceInfo
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        With IMDIResourceProgress.Info
+        With If(IMDIResourceProgress.Info, New IMDIResourceProgress.ProcInfo)
 
             lblGDI.Text = .GDIObjects
             UltraProgressBar1.Value = .GDIObjectsPercentage
