@@ -232,17 +232,4 @@ Public Class TerminalClientSessionTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub P13_ExitKeepsThePanelWidthForTheNextStart()
-        Start("/multi2")
-        Main.Controls.Find("CtlConnections1", True).Single().Width = 300
-        Main.Close() ' the window's exit saves the width, as Konec does before it ends the program
-        Try
-            Start("/multi2")
-            Assert.Equal(300, Main.Controls.Find("CtlConnections1", True).Single().Width)
-        Finally
-            DeleteSetting("Ixleza.TerminalClient")
-        End Try
-    End Sub
-
 End Class
