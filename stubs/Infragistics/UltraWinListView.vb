@@ -298,21 +298,15 @@ Namespace Infragistics.Win.UltraWinListView
 
     ''' <summary>The items of a list, in order; an item is also found by its key.</summary>
     Public Class UltraListViewItemsCollection
-        Inherits System.Collections.ObjectModel.Collection(Of UltraListViewItem)
+        Inherits KeyedItemsCollection(Of UltraListViewItem)
 
         Private ReadOnly _owner As UltraListView
         Friend Sub New(owner As UltraListView)
             _owner = owner
         End Sub
-
-        Default Public Overloads ReadOnly Property Item(key As String) As UltraListViewItem
-            Get
-                For Each i In Items
-                    If i.Key = key Then Return i
-                Next
-                Throw New KeyNotFoundException("No item with key '" & key & "'.")
-            End Get
-        End Property
+        Protected Overrides Function KeyOf(item As UltraListViewItem) As String
+            Return item.Key
+        End Function
 
         Public Overloads Function Add(key As String) As UltraListViewItem
             Return Add(key, Nothing)
@@ -464,22 +458,14 @@ Namespace Infragistics.Win.UltraWinListView
     End Class
 
     Public Class UltraListViewGroupsCollection
-        Inherits System.Collections.ObjectModel.Collection(Of UltraListViewGroup)
+        Inherits KeyedItemsCollection(Of UltraListViewGroup)
 
         Private ReadOnly _owner As UltraListView
         Friend Sub New(owner As UltraListView)
             _owner = owner
         End Sub
-        Default Public Overloads ReadOnly Property Item(key As String) As UltraListViewGroup
-            Get
-                For Each g In Items
-                    If g.Key = key Then Return g
-                Next
-                Throw New KeyNotFoundException("No group with key '" & key & "'.")
-            End Get
-        End Property
-        Public Function Exists(key As String) As Boolean
-            Return Items.Any(Function(g) g.Key = key)
+        Protected Overrides Function KeyOf(item As UltraListViewGroup) As String
+            Return item.Key
         End Function
         Public Overloads Function Add(key As String) As UltraListViewGroup
             Dim g As New UltraListViewGroup(key)

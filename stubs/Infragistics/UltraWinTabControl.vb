@@ -89,22 +89,14 @@ Namespace Infragistics.Win.UltraWinTabControl
     End Class
 
     Public Class UltraTabsCollection
-        Inherits System.Collections.ObjectModel.Collection(Of UltraTab)
+        Inherits KeyedItemsCollection(Of UltraTab)
 
         Private ReadOnly _owner As UltraTabControl
         Friend Sub New(owner As UltraTabControl)
             _owner = owner
         End Sub
-        Default Public Overloads ReadOnly Property Item(key As String) As UltraTab
-            Get
-                For Each t In Items
-                    If t.Key = key Then Return t
-                Next
-                Throw New KeyNotFoundException("No tab with key '" & key & "'.")
-            End Get
-        End Property
-        Public Function Exists(key As String) As Boolean
-            Return Items.Any(Function(t) t.Key = key)
+        Protected Overrides Function KeyOf(item As UltraTab) As String
+            Return item.Key
         End Function
         Public Sub AddRange(tabs As UltraTab())
             For Each t In tabs

@@ -751,3 +751,24 @@ Namespace Infragistics.Shared
         End Function
     End Class
 End Namespace
+
+Namespace Infragistics.Win
+    ''' <summary>A collection whose items are also found by their key (compared as written).</summary>
+    Public MustInherit Class KeyedItemsCollection(Of T)
+        Inherits System.Collections.ObjectModel.Collection(Of T)
+
+        Protected MustOverride Function KeyOf(item As T) As String
+
+        Default Public Overloads ReadOnly Property Item(key As String) As T
+            Get
+                For Each i In Items
+                    If KeyOf(i) = key Then Return i
+                Next
+                Throw New KeyNotFoundException("No " & GetType(T).Name & " with key '" & key & "'.")
+            End Get
+        End Property
+        Public Function Exists(key As String) As Boolean
+            Return Items.Any(Function(i) KeyOf(i) = key)
+        End Function
+    End Class
+End Namespace
