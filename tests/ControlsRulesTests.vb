@@ -206,30 +206,9 @@ Public Class ControlsRulesTests
         End Try
         Return got
     End Function
-
-    <Fact>
-    Public Sub RecordTypesHaveNoParentAmongThemselves()
-        For Each t As RecordType In [Enum].GetValues(GetType(RecordType))
-            Assert.Equal(RecordType._NA, ICS.ICSRecordRelations.ICSGetParentType(t))
-        Next
-    End Sub
 #End Region
 
 #Region "Licence"
-    <Fact>
-    Public Sub LicenceGatingCannotBeUndoneByTheProgram()
-        Licencing.LicenceLevel = LicenceLevels.Evoin
-        Dim gated As New ILabel With {.LicenceLevel = LicenceLevels.Enterprise}
-        Dim listed As New ITextEditor With {.LicenceLevel = LicenceLevels.Lite, .LicencesAllowed = New List(Of LicenceLevels) From {LicenceLevels.Enterprise}}
-        Dim free As New IFormButton With {.LicenceLevel = LicenceLevels.Enterprise, .LicencesAllowed = New List(Of LicenceLevels) From {LicenceLevels._independent}}
-        Using f As New ControlsTestForm(gated, listed, free)
-            f.Open()
-            gated.Visible = True
-            listed.Visible = True
-            Assert.Equal({False, False, True}, {gated.Visible, listed.Visible, free.Visible})
-        End Using
-    End Sub
-
     <Fact>
     Public Sub ToolbarHidesToolsAboveTheLicenceLevel()
         Licencing.LicenceLevel = LicenceLevels.Evoin

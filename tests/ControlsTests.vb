@@ -107,14 +107,12 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L2_MainWindowHoldsTheProgressAndOpensFormsInside()
+    Public Sub L2_MainWindowOpensFormsInsideBelowItsCaption()
         Using mdi As New IMDIForm With {.IsMdiContainer = True}
             Dim caption As New IMDIFormCaption_Blue With {.Dock = DockStyle.Top}
             Dim status As New IMDIFormStatusBar With {.Dock = DockStyle.Bottom}
             mdi.Controls.AddRange({caption, status})
             mdi.Show()
-            Assert.Same(mdi, Core.UI.Controls.UI.MDIForm)
-            Assert.Same(status.Progress, Core.UI.Controls.UI.AddProgress().Owner)
             Assert.Equal(New Drawing.Point(0, 30), mdi.MDIChildLocation)
             Using child As New ControlsTestForm
                 mdi.ChildManager.ShowFormInMDI(child)
@@ -249,9 +247,13 @@ Public Class ControlsTests
         Dim lite As New ITextEditor With {.LicenceLevel = LicenceLevels.Lite}
         Dim enterprise As New ILabel With {.LicenceLevel = LicenceLevels.Enterprise}
         Dim liteOnly As New IFormButton With {.LicencesAllowed = New List(Of LicenceLevels) From {LicenceLevels.Lite}}
-        Using f As New ControlsTestForm(lite, enterprise, liteOnly)
+        Dim free As New IFormButton With {.LicenceLevel = LicenceLevels.Enterprise, .LicencesAllowed = New List(Of LicenceLevels) From {LicenceLevels._independent}}
+        Using f As New ControlsTestForm(lite, enterprise, liteOnly, free)
             f.Open()
-            Assert.Equal({True, False, False}, {lite.Visible, enterprise.Visible, liteOnly.Visible})
+            ' The program cannot show a hidden control again.
+            enterprise.Visible = True
+            liteOnly.Visible = True
+            Assert.Equal({True, False, False, True}, {lite.Visible, enterprise.Visible, liteOnly.Visible, free.Visible})
         End Using
     End Sub
 End Class

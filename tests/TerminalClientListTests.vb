@@ -84,7 +84,7 @@ Public Class TerminalClientListTests
 
     ' Clicks the tool with this key where the user finds it: in the screen's toolbars and menus
     ' (opened on the way), else in the list's right-click menu.
-    Private Shared Sub ClickTool(ui As Control, key As String)
+    Friend Shared Sub ClickTool(ui As Control, key As String)
         Dim item As ToolStripItem = Nothing
         For Each strip In Descendants(ui).OfType(Of ToolStrip)()
             item = If(item, FindTool(strip.Items, key))
@@ -152,6 +152,18 @@ Public Class TerminalClientListTests
     End Function
 
     Private Shared ReadOnly Yes As Action(Of Form) = Sub(f) Press(f, "Yes")
+
+    ' What the dialog of this tool shows for the row (its text boxes joined by "/"), confirmed with OK.
+    Private Function Shown(ui As Control, row As String, key As String, ParamArray boxes() As String) As String
+        SelectRow(ui, row)
+        Dim text As String = Nothing
+        Answer(Sub(f)
+                   text = String.Join("/", boxes.Select(Function(b) Find(Of TextBox)(f, b).Text))
+                   Press(f, "OK")
+               End Sub)
+        ClickTool(ui, key)
+        Return text
+    End Function
 #End Region
 
 #Region "Jobs"
@@ -199,14 +211,19 @@ Public Class TerminalClientListTests
 
     <Fact>
     Public Sub P4_StartupProbesRdpAndReadsAdminModeFromTheConfigFile()
-        ' The start runs the probe and reads the config, then (with no command line at all)
-        ' stops at the command line before opening a window.
+        ' The probe of the start: were it to fail, the start would show the RDP-10 message and end.
+        Using probe As New frmTestRDP
+        End Using
+        ' The start then reads AdminMode from the config file (the tests' sets True) and, given no
+        ' command line at all, stops where it reads the command line, before opening a window.
         Dim app = GetType(frmSubterminal).Assembly.GetType("Ixleza._7.TerminalClient.My.MyApplication")
         Dim startup = app.GetMethod("MyApplication_Startup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim adminMode = app.Assembly.GetType("Ixleza._7.TerminalClient.GlobalSettings").GetField("AdminMode")
+        adminMode.SetValue(Nothing, False)
         Dim ex = Assert.Throws(Of Reflection.TargetInvocationException)(
             Sub() startup.Invoke(Activator.CreateInstance(app), {Nothing, New ApplicationServices.StartupEventArgs(Nothing)}))
         Assert.IsType(Of NullReferenceException)(ex.InnerException)
-        Dim adminMode = app.Assembly.GetType("Ixleza._7.TerminalClient.GlobalSettings").GetField("AdminMode")
+        Assert.Same(startup, ex.InnerException.TargetSite)
         Assert.True(CBool(adminMode.GetValue(Nothing)))
     End Sub
 
@@ -285,14 +302,7 @@ Public Class TerminalClientListTests
     Public Sub P7_CopyAddsTheSelectedConnectionAsKopie()
         WriteList("Firma|Alfa|a.host|tajné")
         Dim ui = Open(Screen.Connections)
-        SelectRow(ui, "Alfa")
-        Dim shown As String = Nothing
-        Answer(Sub(f)
-                   shown = Find(Of TextBox)(f, "txtNazev").Text & "/" & Find(Of TextBox)(f, "txtHeslo").Text
-                   Press(f, "OK")
-               End Sub)
-        ClickTool(ui, "Copy")
-        Assert.Equal("Alfa - kopie/tajné", shown)
+        Assert.Equal("Alfa - kopie/tajné", Shown(ui, "Alfa", "Copy", "txtNazev", "txtHeslo"))
         Assert.Equal({"Firma: Alfa a.host Odpojeno", "Firma: Alfa - kopie a.host Odpojeno"}, Rows(ui))
         Dim ids = XDocument.Load(ListFile).Root.Elements("Session").Select(Function(e) e.@ID).Distinct()
         Assert.Equal(2, ids.Count())
@@ -319,15 +329,7 @@ Public Class TerminalClientListTests
         Dim pwd = "Tajné heslo+1"
         WriteList("Firma|Alfa|a.host|" & pwd)
         For Each s In {Screen.Welcome, Screen.Connections, Screen.Welcome}
-            Dim ui = Open(s)
-            SelectRow(ui, "Alfa")
-            Dim shown As String = Nothing
-            Answer(Sub(f)
-                       shown = Find(Of TextBox)(f, "txtHeslo").Text
-                       Press(f, "OK")
-                   End Sub)
-            ClickTool(ui, "Edit")
-            Assert.Equal(pwd, shown)
+            Assert.Equal(pwd, Shown(Open(s), "Alfa", "Edit", "txtHeslo"))
             Dim stored = XDocument.Load(ListFile).Root.Element("Session").@Pwd
             Assert.DoesNotContain("heslo", stored)
             Assert.Equal(pwd, Utils.DeCrypt("NTC", stored))

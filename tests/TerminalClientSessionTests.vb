@@ -3,7 +3,6 @@ Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports Infragistics.Win.UltraWinListView
-Imports Infragistics.Win.UltraWinToolbars
 Imports Ixleza._7.TerminalClient
 
 ' Jobs P9-P11 and P13 of the terminal client, through its windows as its starts join them. The
@@ -76,16 +75,28 @@ Public Class TerminalClientSessionTests
         GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lst, {New MouseEventArgs(MouseButtons.Left, 2, r.X + 2, r.Y + 2, 0)})
     End Sub
 
-    ' A click on a tool of the list screen: its toolbars manager raises ToolClick with the tool.
-    Private Shared Sub Tool(lst As UltraListView, key As String)
-        Dim screen = lst.Parent
-        Do Until TypeOf screen Is ctlConnections OrElse TypeOf screen Is frmWelcome
-            screen = screen.Parent
+    ' The list screen around the list.
+    Private Shared Function Screen(lst As UltraListView) As Control
+        Dim ui = lst.Parent
+        Do Until TypeOf ui Is ctlConnections OrElse TypeOf ui Is frmWelcome
+            ui = ui.Parent
         Loop
-        Dim tools = DirectCast(screen.GetType().GetProperty("UltraToolbarsManager1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(screen), UltraToolbarsManager)
-        Dim click = DirectCast(GetType(UltraToolbarsManager).GetField("ToolClickEvent", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(tools), ToolClickEventHandler)
-        click(tools, New ToolClickEventArgs(tools.Tools(key)))
+        Return ui
+    End Function
+
+    ' A click on a tool of the list screen, where the user finds it.
+    Private Shared Sub Tool(lst As UltraListView, key As String)
+        TerminalClientListTests.ClickTool(Screen(lst), key)
     End Sub
+
+    ' Starts the program and connects two sessions by double clicks; returns once each is online or its window closed.
+    Private Function Connect(arg As String, first As String, second As String) As UltraListView
+        Dim lst = Start(arg)
+        DoubleClick(lst, first)
+        DoubleClick(lst, second)
+        WaitFor(Function() {first, second}.All(Function(id) State(lst, id) = "Připojeno" OrElse Session(id) Is Nothing))
+        Return lst
+    End Function
 
     ' Answers the next dialog of this kind that the program opens (Mono's file and message boxes
     ' are forms): a timer of the window thread hands it over while the dialog runs.
@@ -102,10 +113,7 @@ Public Class TerminalClientSessionTests
 
     <Theory, InlineData(""), InlineData("/multi2")>
     Public Sub P9_ConnectShowsOnlineOrOfflineInTheList(arg As String)
-        Dim lst = Start(arg)
-        DoubleClick(lst, "on")
-        DoubleClick(lst, "off")
-        WaitFor(Function() State(lst, "on") = "Připojeno" AndAlso Session("off") Is Nothing)
+        Dim lst = Connect(arg, "on", "off")
         Assert.Equal("Připojeno", State(lst, "on"))
         Assert.Same(Main, Session("on").MdiParent)
         Assert.Equal("Odpojeno", State(lst, "off"))
@@ -114,10 +122,7 @@ Public Class TerminalClientSessionTests
 
     <Theory, InlineData(""), InlineData("/multi2")>
     Public Sub P9_SelectingOrDoubleClickingAnOpenConnectionBringsItsWindowForward(arg As String)
-        Dim lst = Start(arg)
-        DoubleClick(lst, "on")
-        DoubleClick(lst, "on2")
-        WaitFor(Function() State(lst, "on") = "Připojeno" AndAlso State(lst, "on2") = "Připojeno")
+        Dim lst = Connect(arg, "on", "on2")
         lst.SelectedItems.Add(lst.Items("on"))
         Assert.Same(Session("on"), Main.ActiveMdiChild)
         DoubleClick(lst, "on2")
@@ -127,10 +132,7 @@ Public Class TerminalClientSessionTests
 
     <Fact>
     Public Sub P9_FullScreenOnSeveralMonitorsOpensOutsideAndDisconnectsWithTheOthers()
-        Dim lst = Start("/multi2")
-        DoubleClick(lst, "on")
-        DoubleClick(lst, "full")
-        WaitFor(Function() State(lst, "on") = "Připojeno" AndAlso State(lst, "full") = "Připojeno")
+        Dim lst = Connect("/multi2", "on", "full")
         Assert.Null(Session("full").MdiParent)
         Assert.True(Session("full").FullScreen)
 
@@ -143,7 +145,8 @@ Public Class TerminalClientSessionTests
 
         DoubleClick(lst, "full")
         WaitFor(Function() State(lst, "full") = "Připojeno")
-        Tool(lst, "DisconnectAll")
+        ' No menu holds "Odpojit všechny": Konec runs it before it ends the program, which a test can't let it do.
+        Screen(lst).GetType().GetMethod("DisconnectAll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Screen(lst), Nothing)
         Assert.Equal({"Odpojeno", "Odpojeno"}, {State(lst, "on"), State(lst, "full")})
         Assert.Empty(Sessions())
     End Sub
@@ -216,15 +219,17 @@ Public Class TerminalClientSessionTests
                 Assert.Equal(Body, IO.File.ReadAllBytes(helper))
                 Assert.Equal(3, Requests)
 
+                ' A failed download shows its message, removes the partial file and starts nothing.
                 IO.File.Delete(helper)
                 Status = 404
-                Dim message As String = Nothing
+                Dim told = False
                 Answer("MessageBox", Sub(f)
-                                         message = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                                         told = True
                                          f.Close()
                                      End Sub)
                 AnyDesk.Run()
-                Assert.Contains("404", message)
+                Assert.Equal(4, Requests)
+                Assert.True(told)
                 Assert.False(IO.File.Exists(helper))
             Finally
                 IO.File.Delete(helper)

@@ -311,11 +311,8 @@ Partial Public Class DockDrawFilter
         End If
     End Function
 
-    ''' <summary>
-    ''' Images keep their default drawing; the caption text gets no focus rectangle.
-    ''' </summary>
     Public Function DrawElement(drawPhase As DrawPhase, ByRef drawParams As UIElementDrawParams) As Boolean Implements IUIElementDrawFilter.DrawElement
-        Return drawPhase = DrawPhase.BeforeDrawFocus
+        Return False
     End Function
 
 End Class

@@ -11,9 +11,6 @@ Public Class IMDIFormStatusBarProgress
 End Class
 
 Public Class IMDIFormStatusBarProgressItem
-    Public ReadOnly Property Owner As IMDIFormStatusBarProgress
-
     Public Sub New(Owner As IMDIFormStatusBarProgress)
-        Me.Owner = Owner
     End Sub
 End Class
