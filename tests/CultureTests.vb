@@ -37,6 +37,7 @@ Public Class CultureTests
             Assert.Equal(13, combo.Items.Count)
             Assert.Equal("CS", combo.Items(0).DisplayText)
             Assert.Equal(0, combo.SelectedIndex)
+            Assert.Null(combo.Items(0).Appearance.Image) ' no flags unless CountryFlags
         End Using
     End Sub
 

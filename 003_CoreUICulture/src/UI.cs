@@ -127,7 +127,7 @@ namespace Core.UI.Culture
         }
         
         /// <summary>
-        /// Fills an Infragistics combo with supported languages and flags; the optional null entry
+        /// Fills an Infragistics combo with supported languages and, if CountryFlags, flags; the optional null entry
         /// uses data value -1.
         /// </summary>
         public static void FillListOfSupportedLanguages(UltraComboEditor cBox, int SelectedID, bool NullValue, string NullValueText, bool CountryFlags, bool ShowDescription)
@@ -144,6 +144,7 @@ namespace Core.UI.Culture
                 }
               
                 Infragistics.Win.ValueListItem val = cBox.Items.Add(l, Description);
+                if (!CountryFlags) continue;
                 // English shows the us flag and sl the si flag; ar has a branch but is not in the
                 // supported list.
                 if (l == Languages.cs) val.Appearance.Image = Core.UI.Culture.My.Resources.Resources.cz;
