@@ -96,6 +96,7 @@ Public Class ControlsRulesTests
 
     <Fact>
     Public Sub DateConditionCoversWholeDaysOfTheShownFields()
+        TSaver.ActiveLanguage = Languages.sr ' its culture writes times with dots: the SQL keeps its colons
         Using bar As New IFormMainBarToolbox With {.ViewDateFrom = True, .ViewDateTo = True}
             bar.AddDateColumn("Vystaveno", "Issued")
             bar.AddDateColumn("Splatnost", "Due", False)

@@ -61,6 +61,9 @@ Public Class CultureTests
             Assert.Equal("05.03.2024", Core.UI.Culture.DateTime.Format(d, Core.UI.Culture.DateTime.DateTimeFormat.ShortDate))
             Assert.Equal("05.03.2024 09:07:30", Core.UI.Culture.DateTime.Format(d, Core.UI.Culture.DateTime.DateTimeFormat.LongDateTime))
             Assert.Equal("05.03.2024 09:07", Core.UI.Culture.DateTime.Format(d, CType(99, Core.UI.Culture.DateTime.DateTimeFormat)))
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("sr") ' times with dots: SQL literals keep their colons
+            Assert.Equal("'05.03.2024 09:07:30'", Core.UI.Culture.DateTime.cSQLDat(d))
+            Assert.Equal("'05.03.2024 23:59:59'", Core.UI.Culture.DateTime.cSQLDat(d, False))
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = saved
         End Try

@@ -1071,7 +1071,7 @@ Public Class IFormMainBarToolbox
         Try
             If d Is Nothing Then Return "Null"
             If CDate(d).Year = 1 And CDate(d).Month = 1 And CDate(d).Day = 1 Then Return "Null"
-            Return "'" & Format(CDate(d), "dd.MM.yyyy HH:mm:ss") & "'"
+            Return "'" & Format(CDate(d), "dd.MM.yyyy HH':'mm':'ss") & "'"
         Catch ex As Exception
             Return "Null"
         End Try
@@ -1081,9 +1081,9 @@ Public Class IFormMainBarToolbox
             If d Is Nothing Then Return "Null"
             If CDate(d).Year = 1 Then Return "Null"
             If BeginDay = True Then
-                Return "'" & Format(CDate(d), "dd.MM.yyyy 00:00:00") & "'"
+                Return "'" & Format(CDate(d), "dd.MM.yyyy 00':'00':'00") & "'"
             Else
-                Return "'" & Format(CDate(d), "dd.MM.yyyy 23:59:59") & "'"
+                Return "'" & Format(CDate(d), "dd.MM.yyyy 23':'59':'59") & "'"
             End If
         Catch ex As Exception
             Return "Null"

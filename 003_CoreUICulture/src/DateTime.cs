@@ -129,7 +129,7 @@ namespace Core.UI.Culture
                 if (Information.IsDBNull(d)) return "Null";
                 System.DateTime dt = Conversions.ToDate(d);
                 if ((dt.Year == 1) & (dt.Month == 1) & (dt.Day == 1)) return "Null";
-                return "'" + Strings.Format(dt, Core.UI.Culture.DateTime.SQLPattern) + "'";
+                return "'" + dt.ToString(Core.UI.Culture.DateTime.SQLPattern, System.Globalization.CultureInfo.InvariantCulture) + "'";
             }
             catch (System.Exception ex)
             {
@@ -161,9 +161,9 @@ namespace Core.UI.Culture
                 if (dt.Year == 1) return NullValue;
                 if (BeginDay)
                 {
-                    return "'" + Strings.Format(dt, "dd.MM.yyyy 00:00:00") + "'";
+                    return "'" + Strings.Format(dt, "dd.MM.yyyy 00':'00':'00") + "'";
                 }
-                return "'" + Strings.Format(dt, "dd.MM.yyyy 23:59:59") + "'";
+                return "'" + Strings.Format(dt, "dd.MM.yyyy 23':'59':'59") + "'";
             }
             catch (System.Exception ex)
             {
