@@ -47,7 +47,8 @@ Public Class frmSubterminal
         End Get
         Set(value As Boolean)
             Rdp.FullScreen = value
-            If value Then WindowState = FormWindowState.Maximized
+            ' The control takes the screen itself; maximising an MDI child sets Mono's MDI layout looping.
+            If value AndAlso MdiParent Is Nothing Then WindowState = FormWindowState.Maximized
         End Set
     End Property
 

@@ -1,7 +1,7 @@
 ' Stand-in for the RDP ActiveX control (AxMSTSCLib), written from the program's callers
 ' (frmTestRDP's designer and frmSubterminal). There is no ActiveX under Mono: this is a plain
 ' WinForms control that keeps the connection settings, opens a TCP connection to Server:Port,
-' raises its events from what really happens on that connection and shows server and state.
+' raises its events from what really happens on that connection and shows server, state and full screen.
 ' It draws no remote desktop and speaks no RDP.
 Imports System.ComponentModel
 Imports System.Net.Sockets
@@ -28,6 +28,8 @@ Namespace AxMSTSCLib
         ' The connection that is current; callbacks of an older one are dropped.
         Private iClient As TcpClient
         Private iBuffer(4095) As Byte
+        Private iFullScreen As Boolean
+        Private iState As String = ""
 
         Public Property OcxState As AxHost.State
         Public Property Server As String = ""
@@ -41,6 +43,14 @@ Namespace AxMSTSCLib
         Public Property ConsoleUser As Boolean
         Public Property SmartSize As Boolean
         Public Property FullScreen As Boolean
+            Get
+                Return iFullScreen
+            End Get
+            Set(value As Boolean)
+                iFullScreen = value
+                ShowState(iState)
+            End Set
+        End Property
         Public Property MultiMon As Boolean
 
         Public Sub New()
@@ -126,7 +136,8 @@ Namespace AxMSTSCLib
         End Sub
 
         Private Sub ShowState(state As String)
-            Text = Server & ":" & Port & vbCrLf & state
+            iState = state
+            Text = Server & ":" & Port & vbCrLf & state & If(FullScreen, " (Full Screen)", "")
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
