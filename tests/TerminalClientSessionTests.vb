@@ -125,6 +125,21 @@ Public Class TerminalClientSessionTests
         Assert.Equal(2, Sessions().Count)
     End Sub
 
+    ' Full Screen on a session inside the window: the window answers at once, the session is full screen.
+    <Fact>
+    Public Sub P9_FullScreenOnAnOpenSessionKeepsTheWindowWorking()
+        Dim lst = Start("/multi2")
+        DoubleClick(lst, "on")
+        WaitFor(Function() State(lst, "on") = "Připojeno")
+        Tool(lst, "Fullscreen")
+        Dim took = Diagnostics.Stopwatch.StartNew()
+        Dim answered = False
+        Main.BeginInvoke(New Action(Sub() answered = True))
+        WaitFor(Function() answered)
+        Assert.InRange(took.ElapsedMilliseconds, 0, 5000)
+        Assert.True(Session("on").FullScreen)
+    End Sub
+
     <Fact>
     Public Sub P9_FullScreenOnSeveralMonitorsOpensOutsideAndDisconnectsWithTheOthers()
         Dim lst = Start("/multi2")
