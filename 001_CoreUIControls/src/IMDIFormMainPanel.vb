@@ -230,7 +230,6 @@ Public Class IMDIFormMainPanel
             .ShortcutControl = True
             .Top = 9
             .Left = LeftPos
-            .LicenceLevel = RGMenuProgram.Left
             If .Visible Then LeftPos += .Width + 10
         End With
 
