@@ -81,7 +81,7 @@ Public Class IFormDialogPanel
                 AcceptButton.Location = lAccept
             End If
         Else
-            Dim lAccept As Point = New Point(MyBase.Width - 5, 6)
+            Dim lAccept As Point = New Point(MyBase.Width - AcceptButton.Width - 5, 6)
             If AcceptButton.Location.Equals(lAccept) = False Then
                 AcceptButton.Location = lAccept
             End If
