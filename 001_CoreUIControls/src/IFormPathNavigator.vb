@@ -106,7 +106,7 @@ Public Class IFormPathNavigator
         ' Only the first item with a matching key is removed. The Exit For is required, because
         ' continuing a For Each over a list after removing from it throws.
         For Each Item In Path : If (Item.Key = Key) Then Path.Remove(Item) : Exit For
-        Next : Invalidate()
+        Next : CalculateRectangleInfo() : Invalidate()
     End Sub
 
     Default Public Property PathText(Key As String) As String
@@ -132,7 +132,7 @@ Public Class IFormPathNavigator
 
     Public Sub RemoveItem(Item As PathInfo)
         For Each PI In Path : If (PI Is Item) Then Path.Remove(PI) : Exit For
-        Next : Invalidate()
+        Next : CalculateRectangleInfo() : Invalidate()
     End Sub
 
     Public Sub ClearItems()
