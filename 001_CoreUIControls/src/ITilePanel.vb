@@ -218,10 +218,8 @@ Public Class ITilePanel : Inherits Control
 
         Public ReadOnly Property NextInRow(ByVal Offset As Integer) As Tile
             Get
-                If IsLastInRow = True Then Return Nothing
                 ' This returns the last tile of a span Offset columns wide that starts here, and
-                ' Offset 1 is this tile. It returns Nothing when this tile is last in its row or
-                ' when the span passes the last column.
+                ' Offset 1 is this tile. It returns Nothing when the span passes the last column.
                 Return Owner.TileFromCoordinates(Column + Offset - 1, Row)
             End Get
         End Property
@@ -242,10 +240,8 @@ Public Class ITilePanel : Inherits Control
 
         Public ReadOnly Property NextInColumn(ByVal Offset As Integer) As Tile
             Get
-                If IsLastInColumn = True Then Return Nothing
                 ' This returns the last tile of a span Offset rows high that starts here. It
-                ' returns Nothing when this tile is last in its column or when the span passes the
-                ' last row.
+                ' returns Nothing when the span passes the last row.
                 Return Owner.TileFromCoordinates(Column, Row + Offset - 1)
             End Get
         End Property
