@@ -111,7 +111,6 @@ Public Class frmEditSource
             Me.lblLoading.Visible = True
             Me.txtSource.Visible = False
 
-            Me.txtSource.Text = Me.iSourceData
         Catch ex As Exception
         Finally
             Me.txtSource.Visible = True
