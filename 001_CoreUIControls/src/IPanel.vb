@@ -68,7 +68,7 @@ Public Class IPanel
         'Draw Border.
         If BorderStyle = BorderStyle.FixedSingle Then
             Using pen As New System.Drawing.Pen(Me.BorderColor)
-                Dim rect As New Rectangle(New Point(e.ClipRectangle.Location.X, e.ClipRectangle.Location.Y), New Size(e.ClipRectangle.Width, e.ClipRectangle.Height))
+                Dim rect As New Rectangle(New Point(0, 0), Me.ClientSize)
                 ControlPaint.DrawBorder(e.Graphics, rect, Me.BorderColor, ButtonBorderStyle.Solid)
             End Using
         End If
@@ -77,8 +77,7 @@ Public Class IPanel
 
     'Resize.
     Private Sub IPanel_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' Invalidates the whole panel so the clip rectangle used for the border covers the new
-        ' size.
+        ' Invalidates the whole panel so the border is redrawn at the new size.
         If BorderStyle = BorderStyle.FixedSingle And Me.Visible Then Me.Invalidate(False)
     End Sub
 
