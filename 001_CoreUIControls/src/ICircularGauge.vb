@@ -2,7 +2,7 @@ Imports System.Drawing.Drawing2D
 
 ''' <summary>
 ''' Draws a white ring with twelve red ticks on its outer edge, sized from the control's width
-''' and height.
+''' and height, and the Value as a red arc on the ring from twelve o'clock, 36 degrees a unit.
 ''' </summary>
 Public Class ICircularGauge
     Inherits Control
@@ -53,6 +53,9 @@ Public Class ICircularGauge
         End Using
 
         Dim iAngle As Integer = iValue * 36
+        Using p As New Pen(Color.Red, iThickness)
+            e.Graphics.DrawArc(p, iMargin, iMargin, Me.Width - (iMargin * 2), Me.Height - (iMargin * 2), -90, iAngle)
+        End Using
         Dim iCX = iMargin + iCenter
         Dim iCY = iMargin + iCenter
         Dim dblAngle As Double = 0
