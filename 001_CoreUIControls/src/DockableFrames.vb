@@ -36,11 +36,15 @@ Public Class IFramePanel
     End Property
 
     Private Sub IFramePanel_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
-        Using _pen As New Pen(Color.FromArgb(170, 170, 170))
+        Using _pen As New Pen(Me.BorderColor)
             ' Width - 1 and Height - 1 are used because DrawRectangle covers one pixel more than
             ' its size. Without them the right and bottom edges are clipped.
             e.Graphics.DrawRectangle(_pen, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
         End Using
+        ' The image (16 x 16) and the caption go into the strip the top padding keeps clear.
+        Dim iLeft As Integer = 5
+        If Me.iImage IsNot Nothing Then e.Graphics.DrawImage(Me.iImage, iLeft, CInt((Me.Padding.Top - 16) / 2), 16, 16) : iLeft += 21
+        TextRenderer.DrawText(e.Graphics, Me.iCaption, Me.Font, New Rectangle(iLeft, 0, Me.Width - iLeft - 5, Me.Padding.Top), Me.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
     End Sub
 
     Private Sub IFramePanel_Layout(sender As Object, e As LayoutEventArgs) Handles Me.Layout
