@@ -830,10 +830,10 @@ Partial Public Class IForm
                                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                                 Me.Close()
                             Else
-                                SendKeys.Send("{TAB}")
+                                Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
                             End If
                         Else
-                            SendKeys.Send("{TAB}")
+                            Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
                         End If
                 End Select
             Case Keys.Escape

@@ -144,12 +144,12 @@ Public Class NFormPrint
                                 Me.DialogResult = Windows.Forms.DialogResult.OK
                                 Me.Close()
                             Else
-                                ' Enter on any control other than LastControl is turned into a Tab
-                                ' keystroke, so focus follows the tab order.
-                                System.Windows.Forms.SendKeys.Send("{TAB}")
+                                ' Enter on any control other than LastControl moves the focus on
+                                ' as Tab does, so focus follows the tab order.
+                                Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
                             End If
                         Else
-                            System.Windows.Forms.SendKeys.Send("{TAB}")
+                            Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
                         End If
 
                 End Select

@@ -140,7 +140,7 @@ Public Class NPrintForm
                         Me.Close()
 
                     Case KeyPressActions_Enter._NextTabControl
-                        SendKeys.Send("{TAB}")
+                        Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
 
                 End Select
 
