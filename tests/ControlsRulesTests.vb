@@ -152,6 +152,17 @@ Public Class ControlsRulesTests
             RemoveHandler EventManager.Instance.OnWindowConfigLoad, h
         End Try
     End Sub
+
+    <Fact>
+    Public Sub EnterMovesTheFocusToTheNextControl()
+        Dim first As New ITextEditor With {.Name = "txtFirst", .TabIndex = 0}, second As New ITextEditor With {.Name = "txtSecond", .TabIndex = 1}
+        Using f As New ControlsTestForm(first, second) With {.KeyNavigationActionEnter = IForm.KeyPressActions_Enter._NextTabControl}
+            f.Open()
+            first.Focus()
+            f.Press(Keys.Enter) : Application.DoEvents()
+            Assert.Same(second, f.ActiveControl)
+        End Using
+    End Sub
 #End Region
 
 #Region "Change tracking (ICS)"
@@ -215,6 +226,52 @@ Public Class ControlsRulesTests
     End Sub
 #End Region
 
+#Region "Panels"
+    <Fact>
+    Public Sub DialogPanelKeepsOkInsideTheBarWithoutCancel()
+        Dim bar As New IFormDialogPanel With {.CancelButtonVisible = False}
+        Using f As New ControlsTestForm(bar)
+            f.Open()
+            Assert.Equal(bar.Width - 5, bar.Accept.Right)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PathNavigatorClosesUpWhereItemsWereRemoved()
+        Dim nav = Navigator("a", "b", "c", "d")
+        nav.RemoveItem("b")
+        Assert.Equal(DropDownsAlong(Navigator("a", "c", "d")), DropDownsAlong(nav))
+        nav.RemoveItem(nav.Path(1))
+        Assert.Equal(DropDownsAlong(Navigator("a", "d")), DropDownsAlong(nav))
+    End Sub
+
+    Private Shared Function Navigator(ParamArray items() As String) As IFormPathNavigator
+        Navigator = New IFormPathNavigator
+        For Each k In items : Navigator.AddItem(k, "Položka " & k) : Next
+    End Function
+
+    ' The keys of the items whose drop-down a press at each pixel along the bar opens.
+    Private Shared Function DropDownsAlong(nav As IFormPathNavigator) As String
+        Dim keys As New Text.StringBuilder
+        AddHandler nav.PathDropDown, Sub(p) keys.Append(p.Key)
+        For x = 0 To 300
+            Raise(nav, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x, 10, 0)) : keys.Append(".")
+        Next
+        Return keys.ToString()
+    End Function
+
+    <Fact>
+    Public Sub TilePanelPlacesContainersInItsLastColumnAndRow()
+        Dim panel As New ITilePanel, c As ITailPanelContainer = Nothing
+        panel.GridSize.Rows = 2 : panel.GridSize.Columns = 3
+        Assert.Equal(0, panel.AddContainer(2, 1, c))
+        Assert.Equal(0, panel.AddContainer(1, 1, c))
+        Assert.Equal(3, c.StartTileIndex)
+        Assert.Equal(0, panel.AddContainer(3, 1, c))
+        Assert.Equal(4, c.StartTileIndex)
+    End Sub
+#End Region
+
 #Region "Licence"
     <Fact>
     Public Sub LicenceGatingCannotBeUndoneByTheProgram()
@@ -227,6 +284,18 @@ Public Class ControlsRulesTests
             gated.Visible = True
             listed.Visible = True
             Assert.Equal({False, False, True}, {gated.Visible, listed.Visible, free.Visible})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MainPanelKeepsTheEshopBoxOfItsLevelAcrossLanguageChanges()
+        Licencing.LicenceLevel = LicenceLevels.Evoin
+        Using mdi As New IMDIForm With {.Width = 1200}
+            Dim panel As New IMDIFormMainPanel With {.Dock = DockStyle.Top, .LicenceLevelEshopInfo = LicenceLevels.Lite}
+            mdi.Controls.Add(panel)
+            mdi.Show()
+            TSaver.ActiveLanguage = Languages.de
+            Assert.True(panel.EshopInfo.Visible)
         End Using
     End Sub
 
