@@ -520,7 +520,8 @@ Namespace Infragistics.Win.UltraWinToolbars
     ''' <summary>
     ''' Keeps the tools and toolbars of a container. Toolbars are shown as tool strips (a menu
     ''' strip for the main menu bar) in the top dock area that names this manager; popup menu tools
-    ''' open as drop-downs. Clicking a shown tool raises ToolClick; a state button toggles first.
+    ''' open as drop-downs. Clicking a shown tool, or pressing its shortcut in the manager's form,
+    ''' raises ToolClick; a state button toggles first.
     ''' </summary>
     Public Class UltraToolbarsManager
         Inherits Component
@@ -542,6 +543,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public Sub New()
             Tools = New ToolsCollection(Me)
             Toolbars = New UltraToolbarsCollection(Me)
+            ToolShortcuts.Add(Me)
         End Sub
         Public Sub New(container As IContainer)
             Me.New()
@@ -732,7 +734,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Private Function CreateItem(tool As ToolBase, inMenu As Boolean, inMenuBar As Boolean) As ToolStripItem
             Dim item As ToolStripItem
             If TypeOf tool Is PopupMenuTool Then
-                Dim d As ToolStripDropDownItem = If(inMenu OrElse inMenuBar, New ToolMenuItem, DirectCast(New ToolStripDropDownButton, ToolStripDropDownItem))
+                Dim d As ToolStripDropDownItem = If(inMenu OrElse inMenuBar, New ToolStripMenuItem, DirectCast(New ToolStripDropDownButton, ToolStripDropDownItem))
                 d.Tag = tool
                 FillMenu(d.DropDownItems, DirectCast(tool, PopupMenuTool))
                 AddHandler d.DropDownOpening, AddressOf DropDownItem_Opening
@@ -742,7 +744,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             ElseIf TypeOf tool Is LabelTool Then
                 item = New ToolStripLabel
             Else
-                item = If(inMenu OrElse inMenuBar, New ToolMenuItem, DirectCast(New ToolStripButton, ToolStripItem))
+                item = If(inMenu OrElse inMenuBar, New ToolStripMenuItem, DirectCast(New ToolStripButton, ToolStripItem))
                 AddHandler item.Click, AddressOf Item_Click
             End If
             item.Tag = tool
@@ -770,12 +772,8 @@ Namespace Infragistics.Win.UltraWinToolbars
             If TypeOf item Is ToolStripMenuItem Then
                 Dim mi = DirectCast(item, ToolStripMenuItem)
                 If state IsNot Nothing Then mi.Checked = state.Checked
-                If sp.Shortcut <> Shortcut.None AndAlso inMenu Then
-                    Try
-                        mi.ShortcutKeys = CType(sp.Shortcut, Keys)
-                    Catch ex As ArgumentException
-                    End Try
-                End If
+                ' Only shown: ToolShortcuts handles the key.
+                If sp.Shortcut <> Shortcut.None AndAlso inMenu Then mi.ShortcutKeyDisplayString = TypeDescriptor.GetConverter(GetType(Keys)).ConvertToString(CType(sp.Shortcut, Keys))
             ElseIf TypeOf item Is ToolStripButton AndAlso state IsNot Nothing Then
                 DirectCast(item, ToolStripButton).Checked = state.Checked
             End If
@@ -789,7 +787,30 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Sub
 
         Private Sub Item_Click(sender As Object, e As EventArgs)
-            Dim tool = DirectCast(DirectCast(sender, ToolStripItem).Tag, ToolBase)
+            ClickTool(DirectCast(DirectCast(sender, ToolStripItem).Tag, ToolBase))
+        End Sub
+
+        ''' <summary>
+        ''' Clicks the visible, enabled tool with this shortcut when the key is pressed in the
+        ''' manager's form: that of DockWithinContainer, or else of a control handling ToolClick.
+        ''' </summary>
+        Friend Function ProcessShortcut(key As Keys, focused As Control) As Boolean
+            Dim tool = Tools.FirstOrDefault(Function(t) t.SharedProps.Shortcut <> Shortcut.None AndAlso CType(t.SharedProps.Shortcut, Keys) = key AndAlso t.SharedProps.Enabled AndAlso t.SharedProps.Visible)
+            If tool Is Nothing Then Return False
+            Dim homes As IEnumerable(Of Object) = {_dockWithinContainer}
+            If _dockWithinContainer Is Nothing AndAlso ToolClickEvent IsNot Nothing Then homes = ToolClickEvent.GetInvocationList().Select(Function(d) d.Target)
+            Dim forms = homes.OfType(Of Control)().Select(Function(h) h.FindForm()).ToList()
+            Dim c = focused
+            While c IsNot Nothing AndAlso Not forms.Any(Function(f) f Is c)
+                c = c.Parent
+            End While
+            If c Is Nothing Then Return False
+            ClickTool(tool)
+            Return True
+        End Function
+
+        ''' <summary>A click on a tool: a state button toggles first, then ToolClick.</summary>
+        Private Sub ClickTool(tool As ToolBase)
             Dim state = TryCast(tool, StateButtonTool)
             If state IsNot Nothing Then
                 Dim os = state.OptionSet
@@ -813,20 +834,50 @@ Namespace Infragistics.Win.UltraWinToolbars
                 _contextMenus.Clear()
                 If _popup IsNot Nothing Then _popup.Dispose()
                 _popup = Nothing
+                ToolShortcuts.Remove(Me)
             End If
             MyBase.Dispose(disposing)
         End Sub
     End Class
 
-    ''' <summary>A menu item whose shortcut works only while the bar or menu it hangs from is shown.</summary>
-    Friend Class ToolMenuItem
-        Inherits ToolStripMenuItem
-        Protected Overrides Function ProcessCmdKey(ByRef m As Message, keyData As Keys) As Boolean
-            Dim top As ToolStripItem = Me
-            While top.OwnerItem IsNot Nothing
-                top = top.OwnerItem
-            End While
-            Return top.Owner IsNot Nothing AndAlso top.Owner.Visible AndAlso MyBase.ProcessCmdKey(m, keyData)
+    ''' <summary>
+    ''' The one way a tool's SharedProps.Shortcut works, for a tool in a toolbar, the menu bar or a
+    ''' popup menu alike: a key pressed in a form goes to the managers (UltraToolbarsManager.ProcessShortcut).
+    ''' </summary>
+    Friend Class ToolShortcuts
+        Implements IMessageFilter
+        Private Shared ReadOnly Managers As New List(Of WeakReference)
+
+        Shared Sub New()
+            Application.AddMessageFilter(New ToolShortcuts)
+        End Sub
+        Friend Shared Sub Add(manager As UltraToolbarsManager)
+            SyncLock Managers
+                Managers.RemoveAll(Function(w) w.Target Is Nothing)
+                Managers.Add(New WeakReference(manager))
+            End SyncLock
+        End Sub
+        Friend Shared Sub Remove(manager As UltraToolbarsManager)
+            SyncLock Managers
+                Managers.RemoveAll(Function(w) w.Target Is manager)
+            End SyncLock
+        End Sub
+
+        Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+            Const WM_KEYDOWN = &H100, WM_SYSKEYDOWN = &H104
+            If m.Msg <> WM_KEYDOWN AndAlso m.Msg <> WM_SYSKEYDOWN Then Return False
+            Dim focused = Control.FromChildHandle(m.HWnd)
+            If focused Is Nothing Then Return False
+            Dim key = CType(m.WParam.ToInt32(), Keys) Or Control.ModifierKeys
+            Dim all As List(Of UltraToolbarsManager)
+            SyncLock Managers
+                all = Managers.Select(Function(w) TryCast(w.Target, UltraToolbarsManager)).Where(Function(x) x IsNot Nothing).ToList()
+            End SyncLock
+            Dim handled = False
+            For Each manager In all
+                If manager.ProcessShortcut(key, focused) Then handled = True
+            Next
+            Return handled
         End Function
     End Class
 
