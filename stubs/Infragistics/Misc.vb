@@ -51,6 +51,14 @@ Namespace Infragistics.Win.Misc
             End Set
         End Property
 
+        ''' <summary>The text's size in the font OnPaint draws it with, and the padding.</summary>
+        Public Overrides Function GetPreferredSize(proposedSize As Size) As Size
+            Using f = Appearance.FontData.ToFont(Font)
+                Dim s = If(Text = "", New Size(0, f.Height), TextRenderer.MeasureText(Text, f))
+                Return s + MyBase.Padding.Size
+            End Using
+        End Function
+
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             Dim p = MyBase.Padding
             Dim r As New Rectangle(p.Left, p.Top, Width - p.Horizontal, Height - p.Vertical)
@@ -188,6 +196,9 @@ Namespace Infragistics.Win.Misc
                 Host = New ToolStripControlHost(PopupControl) With {.AutoSize = False, .Margin = Padding.Empty, .Padding = Padding.Empty}
                 DropDown.Items.Add(Host)
             End If
+            ' The control keeps its own font: in the drop-down's font Mono would scale it again
+            ' after the popup took its size, and cut it off.
+            DropDown.Font = PopupControl.Font
             Host.Size = PopupControl.Size
             DropDown.Show(location)
         End Sub
