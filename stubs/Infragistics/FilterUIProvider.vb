@@ -10,7 +10,6 @@ Namespace Infragistics.Win.SupportDialogs.FilterUIProvider
         Standard = 1
         Office2007 = 2
         Office2010 = 3
-        Office2013 = 4
     End Enum
 
     Public Class FilterUIProviderButtonSettings

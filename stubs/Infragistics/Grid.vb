@@ -1,8 +1,8 @@
 ' Stand-in for the Infragistics WinForms suite (Infragistics.Win.UltraWinGrid): the data grid,
 ' written from the project's callers. It is a WinForms DataGridView in virtual mode whose cells
 ' read and write its data source (DataTable, DataSet, DataView, UltraDataSource, lists): band 0
-' holds a column per data field, rows hold cells, and selection, editing, row filters and summaries
-' work on them and raise the grid's events. Appearances, themes and styling are kept as plain
+' holds a column per data field, rows hold cells, and selection, editing and summaries work on
+' them and raise the grid's events. Appearances, themes and styling are kept as plain
 ' values and not drawn; no draw or creation filter is called.
 Imports System.Collections
 Imports System.ComponentModel
@@ -32,12 +32,7 @@ Namespace Infragistics.Win.UltraWinGrid
     Public Enum SummaryDisplayAreas
         [Default] = 0
         Top = 1
-        TopFixed = 2
-        InGroupByRows = 4
-        GroupByRowsFooter = 8
         Bottom = 16
-        BottomFixed = 32
-        RootRowsFootersOnly = 64
     End Enum
 
     Public Enum SelectType
@@ -50,20 +45,16 @@ Namespace Infragistics.Win.UltraWinGrid
     Public Enum CellClickAction
         [Default] = 0
         Edit = 1
-        RowSelect = 2
-        CellSelect = 3
         EditAndSelectText = 4
     End Enum
 
     Public Enum HeaderClickAction
         [Default] = 0
         [Select] = 1
-        SortSingle = 2
     End Enum
 
     Public Enum Activation
         AllowEdit = 0
-        ActivateOnly = 1
         NoEdit = 2
         Disabled = 3
     End Enum
@@ -79,13 +70,11 @@ Namespace Infragistics.Win.UltraWinGrid
     Public Enum AllowColMoving
         [Default] = 0
         NotAllowed = 1
-        WithinBand = 2
     End Enum
 
     Public Enum AllowGroupSwapping
         [Default] = 0
         NotAllowed = 1
-        WithinBand = 2
     End Enum
 
     Public Enum GroupBySummaryDisplayStyle
@@ -97,11 +86,9 @@ Namespace Infragistics.Win.UltraWinGrid
     Public Enum GroupByRowExpansionStyle
         [Default] = 0
         Disabled = 1
-        ExpansionIndicator = 2
     End Enum
 
     Public Enum ViewStyle
-        MultiBand = 0
         SingleBand = 1
     End Enum
 
@@ -113,7 +100,6 @@ Namespace Infragistics.Win.UltraWinGrid
     Public Enum RowLayoutStyle
         None = 0
         ColumnLayout = 1
-        GroupLayout = 2
     End Enum
 
     Public Enum ButtonDisplayStyle
@@ -127,19 +113,6 @@ Namespace Infragistics.Win.UltraWinGrid
         EnterEditMode = 1
         AboveCell = 2
         BelowCell = 3
-    End Enum
-
-    Public Enum FilterComparisionOperator
-        Equals = 0
-        NotEquals = 1
-        LessThan = 2
-        GreaterThan = 3
-        Contains = 4
-        StartsWith = 5
-    End Enum
-
-    Public Enum PropertyIds
-        Caption = 1
     End Enum
 
     '------------------------------------------------------------------------------------------
@@ -174,12 +147,6 @@ Namespace Infragistics.Win.UltraWinGrid
 
     Public Class AfterRowFilterChangedEventArgs
         Inherits EventArgs
-        Public Sub New(column As UltraGridColumn, newColumnFilter As ColumnFilter)
-            Me.Column = column
-            Me.NewColumnFilter = newColumnFilter
-        End Sub
-        Public ReadOnly Property Column As UltraGridColumn
-        Public ReadOnly Property NewColumnFilter As ColumnFilter
     End Class
 
     Public Class CellEventArgs
@@ -193,11 +160,13 @@ Namespace Infragistics.Win.UltraWinGrid
     ''' <summary>A property change of a grid part; its text is "SourceType.Property".</summary>
     Friend Class GridPropChangeInfo
         Inherits Infragistics.Shared.PropChangeInfo
-        Public Sub New(source As Object, propId As [Enum])
-            MyBase.New(source, propId, Nothing)
+        Private ReadOnly _property As String
+        Public Sub New(source As Object, [property] As String)
+            MyBase.New(source, Nothing, Nothing)
+            _property = [property]
         End Sub
         Public Overrides Function ToString() As String
-            Return Source.GetType().Name & "." & PropId.ToString()
+            Return Source.GetType().Name & "." & _property
         End Function
     End Class
 
@@ -418,8 +387,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim selectors = If(bo.RowSelectors <> DefaultableBoolean.Default, bo.RowSelectors, o.RowSelectors)
             RowHeadersVisible = selectors <> DefaultableBoolean.False
             AllowUserToOrderColumns = o.AllowColMoving <> AllowColMoving.NotAllowed
-            Dim mode = If(o.CellClickAction = CellClickAction.CellSelect, DataGridViewSelectionMode.RowHeaderSelect, DataGridViewSelectionMode.FullRowSelect)
-            If SelectionMode <> mode Then SelectionMode = mode
+            If SelectionMode <> DataGridViewSelectionMode.FullRowSelect Then SelectionMode = DataGridViewSelectionMode.FullRowSelect
             Dim fitMode = If(DisplayLayout.AutoFitStyle = AutoFitStyle.ResizeAllColumns, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
             Dim refit = AutoSizeColumnsMode <> fitMode
             AutoSizeColumnsMode = fitMode
@@ -473,7 +441,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Friend Sub OnHeaderCaptionChanged(header As ColumnHeader)
             SyncColumn(header.Column, False)
             If EventManager.AllEventsEnabled Then
-                RaiseEvent PropertyChanged(Me, New Infragistics.Win.PropertyChangedEventArgs(New GridPropChangeInfo(header, PropertyIds.Caption)))
+                RaiseEvent PropertyChanged(Me, New Infragistics.Win.PropertyChangedEventArgs(New GridPropChangeInfo(header, "Caption")))
             End If
         End Sub
 
@@ -697,21 +665,10 @@ Namespace Infragistics.Win.UltraWinGrid
             gr.Visible = show
         End Sub
 
-        Friend Sub OnFilterChanged(band As UltraGridBand, column As UltraGridColumn)
-            If band.Index <> 0 Then Return
-            For Each r In GridRows
-                ApplyRowVisibility(r)
-            Next
-            RefreshFooter()
-            If EventManager.AllEventsEnabled Then
-                RaiseEvent AfterRowFilterChanged(Me, New AfterRowFilterChangedEventArgs(column, If(column Is Nothing, Nothing, band.ColumnFilters(column.Key))))
-            End If
-        End Sub
-
         Friend Sub RefreshFooter()
             If _footer Is Nothing Then Return
             Dim area = DisplayLayout.Override.SummaryDisplayArea
-            Dim bottom = area = SummaryDisplayAreas.Default OrElse (area And (SummaryDisplayAreas.Bottom Or SummaryDisplayAreas.BottomFixed)) <> 0
+            Dim bottom = area = SummaryDisplayAreas.Default OrElse (area And SummaryDisplayAreas.Bottom) <> 0
             _footer.Visible = bottom AndAlso GridRows.Count > 0 AndAlso DisplayLayout.Bands.Count > 0 AndAlso DisplayLayout.Bands(0).Summaries.Count > 0
             PlaceFooter()
             _footer.Invalidate()
@@ -1206,12 +1163,8 @@ Namespace Infragistics.Win.UltraWinGrid
             End Set
         End Property
 
-        ''' <summary>True when a condition of the band's column filters fails for this row.</summary>
+        ''' <summary>No row is filtered out: the project adds no filter conditions.</summary>
         Public ReadOnly Property IsFilteredOut As Boolean
-            Get
-                Return Band.ColumnFilters.FilterOut(Me)
-            End Get
-        End Property
 
         ''' <summary>Commits the row's pending edit to the data source.</summary>
         Public Function Update() As Boolean
@@ -1415,7 +1368,7 @@ Namespace Infragistics.Win.UltraWinGrid
     ' Row filters
     '------------------------------------------------------------------------------------------
 
-    ''' <summary>The band's filter of each column; a row passes when it meets every condition.</summary>
+    ''' <summary>The band's filter of each column.</summary>
     Public Class ColumnFiltersCollection
         Implements IEnumerable(Of ColumnFilter)
         Private ReadOnly _band As UltraGridBand
@@ -1425,7 +1378,7 @@ Namespace Infragistics.Win.UltraWinGrid
             _band = band
         End Sub
 
-        Default Public ReadOnly Property Item(key As String) As ColumnFilter
+        Private ReadOnly Property Item(key As String) As ColumnFilter
             Get
                 Dim f As ColumnFilter = Nothing
                 If Not _filters.TryGetValue(key, f) Then
@@ -1437,28 +1390,10 @@ Namespace Infragistics.Win.UltraWinGrid
         End Property
 
         Public Sub ClearAllFilters()
-            Dim any = False
             For Each f In _filters.Values
-                If f.FilterConditions.Count > 0 Then any = True
-                f.FilterConditions.ClearSilently()
+                f.FilterConditions.Clear()
             Next
-            If any Then Changed(Nothing)
         End Sub
-
-        Friend Sub Changed(column As UltraGridColumn)
-            If _band.Grid IsNot Nothing Then _band.Grid.OnFilterChanged(_band, column)
-        End Sub
-
-        Friend Function FilterOut(row As UltraGridRow) As Boolean
-            For Each f In _filters.Values
-                If f.FilterConditions.Count = 0 OrElse Not _band.Columns.Exists(f.Key) Then Continue For
-                Dim v = row.Cells(f.Key).Value
-                For Each c In f.FilterConditions
-                    If Not c.MeetsCriteria(v) Then Return True
-                Next
-            Next
-            Return False
-        End Function
 
         Public Function GetEnumerator() As IEnumerator(Of ColumnFilter) Implements IEnumerable(Of ColumnFilter).GetEnumerator
             Dim all As New List(Of ColumnFilter)
@@ -1479,7 +1414,6 @@ Namespace Infragistics.Win.UltraWinGrid
         Friend Sub New(band As UltraGridBand, key As String)
             _band = band
             Me.Key = key
-            FilterConditions = New FilterConditionsCollection(Me)
         End Sub
 
         Public ReadOnly Property Column As UltraGridColumn
@@ -1487,81 +1421,12 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return If(_band.Columns.Exists(Key), _band.Columns(Key), Nothing)
             End Get
         End Property
-        Public ReadOnly Property FilterConditions As FilterConditionsCollection
-
-        Friend Sub Changed()
-            _band.ColumnFilters.Changed(Column)
-        End Sub
+        Public ReadOnly Property FilterConditions As New FilterConditionsCollection
     End Class
 
+    ''' <summary>A column's filter conditions: the project counts and clears them and adds none.</summary>
     Public Class FilterConditionsCollection
-        Inherits System.Collections.ObjectModel.Collection(Of FilterCondition)
-        Private ReadOnly _filter As ColumnFilter
-        Private _silent As Boolean
-
-        Friend Sub New(filter As ColumnFilter)
-            _filter = filter
-        End Sub
-
-        Public Overloads Function Add(comparisionOperator As FilterComparisionOperator, compareValue As Object) As FilterCondition
-            Dim c As New FilterCondition(comparisionOperator, compareValue)
-            Add(c)
-            Return c
-        End Function
-
-        Friend Sub ClearSilently()
-            _silent = True
-            Clear()
-            _silent = False
-        End Sub
-
-        Protected Overrides Sub InsertItem(index As Integer, item As FilterCondition)
-            MyBase.InsertItem(index, item)
-            If Not _silent Then _filter.Changed()
-        End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index)
-            If Not _silent Then _filter.Changed()
-        End Sub
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
-            If Not _silent Then _filter.Changed()
-        End Sub
-    End Class
-
-    Public Class FilterCondition
-        Public Sub New(comparisionOperator As FilterComparisionOperator, compareValue As Object)
-            Me.ComparisionOperator = comparisionOperator
-            Me.CompareValue = compareValue
-        End Sub
-        Public ReadOnly Property ComparisionOperator As FilterComparisionOperator
-        Public ReadOnly Property CompareValue As Object
-
-        ''' <summary>Numbers compare as numbers, anything else as text without regard to case.</summary>
-        Public Function MeetsCriteria(value As Object) As Boolean
-            If TypeOf value Is DBNull Then value = Nothing
-            Dim order As Integer
-            If value IsNot Nothing AndAlso CompareValue IsNot Nothing AndAlso IsNumeric(value) AndAlso IsNumeric(CompareValue) Then
-                order = CDbl(value).CompareTo(CDbl(CompareValue))
-            Else
-                order = String.Compare(CStr(If(value, "")), CStr(If(CompareValue, "")), StringComparison.CurrentCultureIgnoreCase)
-            End If
-            Dim text = CStr(If(value, "")), wanted = CStr(If(CompareValue, ""))
-            Select Case ComparisionOperator
-                Case FilterComparisionOperator.Equals
-                    Return order = 0
-                Case FilterComparisionOperator.NotEquals
-                    Return order <> 0
-                Case FilterComparisionOperator.LessThan
-                    Return order < 0
-                Case FilterComparisionOperator.GreaterThan
-                    Return order > 0
-                Case FilterComparisionOperator.Contains
-                    Return text.IndexOf(wanted, StringComparison.CurrentCultureIgnoreCase) >= 0
-                Case Else
-                    Return text.StartsWith(wanted, StringComparison.CurrentCultureIgnoreCase)
-            End Select
-        End Function
+        Inherits System.Collections.ObjectModel.Collection(Of Object)
     End Class
 
     '------------------------------------------------------------------------------------------

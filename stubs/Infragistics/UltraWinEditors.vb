@@ -405,8 +405,6 @@ Namespace Infragistics.Win.UltraWinEditors
     Public Enum TickmarkLocation
         [Default] = 0
         None = 1
-        TopOrLeft = 2
-        BottomOrRight = 3
         Both = 4
     End Enum
 
@@ -772,7 +770,6 @@ Namespace Infragistics.Win.UltraWinEditors
             Dim selected = SelectedItem
             Dim shown As IEnumerable(Of ValueListItem) = _items
             If _sortStyle = ValueListSortStyle.Ascending Then shown = _items.OrderBy(Function(i) i.ToString(), StringComparer.CurrentCulture)
-            If _sortStyle = ValueListSortStyle.Descending Then shown = _items.OrderByDescending(Function(i) i.ToString(), StringComparer.CurrentCulture)
             MyBase.BeginUpdate()
             MyBase.Items.Clear()
             For Each i In shown

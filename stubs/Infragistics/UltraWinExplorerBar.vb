@@ -1,8 +1,8 @@
 ' Stand-in for the Infragistics WinForms suite (Infragistics.Win.UltraWinExplorerBar): a bar of
 ' groups and items, written from the project's callers. The control lays the visible groups out
 ' one under another (header, then the items of an expanded group), paints their texts and item
-' images, scrolls, and takes clicks: a header click expands or collapses its group, an item click
-' raises ItemClick. Appearances, styles and filters are kept as plain values; no filter is called.
+' images, scrolls, and takes clicks: a header click expands or collapses its group. Appearances,
+' styles and filters are kept as plain values; no filter is called.
 Imports System.Linq
 Imports Infragistics.Win
 
@@ -205,22 +205,6 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         End Sub
     End Class
 
-    Public Class ItemEventArgs
-        Inherits EventArgs
-        Public Sub New(item As UltraExplorerBarItem)
-            Me.Item = item
-        End Sub
-        Public ReadOnly Property Item As UltraExplorerBarItem
-    End Class
-
-    Public Class GroupEventArgs
-        Inherits EventArgs
-        Public Sub New(group As UltraExplorerBarGroup)
-            Me.Group = group
-        End Sub
-        Public ReadOnly Property Group As UltraExplorerBarGroup
-    End Class
-
     ''' <summary>The bar: groups under one another, scrolled when they do not fit.</summary>
     Public Class UltraExplorerBar
         Inherits ScrollableControl
@@ -228,9 +212,6 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         Private _updating As Integer
         Private ReadOnly _headerRects As New Dictionary(Of UltraExplorerBarGroup, Rectangle)
         Private ReadOnly _itemRects As New Dictionary(Of UltraExplorerBarItem, Rectangle)
-
-        Public Event ItemClick(sender As Object, e As ItemEventArgs)
-        Public Event GroupClick(sender As Object, e As GroupEventArgs)
 
         Public Sub New()
             Groups = New UltraExplorerBarGroupsCollection(Me)
@@ -354,16 +335,8 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
             MyBase.OnMouseClick(e)
             If e.Button <> MouseButtons.Left Then Return
-            Dim item = ItemFromPoint(e.Location)
-            If item IsNot Nothing Then
-                If StyleOf(item) <> ItemStyle.Label AndAlso StyleOf(item) <> ItemStyle.Separator Then RaiseEvent ItemClick(Me, New ItemEventArgs(item))
-                Return
-            End If
             Dim group = GroupFromPoint(e.Location)
-            If group IsNot Nothing Then
-                group.Expanded = Not group.Expanded
-                RaiseEvent GroupClick(Me, New GroupEventArgs(group))
-            End If
+            If group IsNot Nothing Then group.Expanded = Not group.Expanded
         End Sub
     End Class
 

@@ -690,7 +690,7 @@ Namespace Infragistics.Win.UltraWinListView
         End Property
 
         ''' <summary>The item that has the focus; it need not be selected.</summary>
-        Public Property ActiveItem As UltraListViewItem
+        Friend Property ActiveItem As UltraListViewItem
             Get
                 Return _activeItem
             End Get

@@ -10,15 +10,10 @@ Namespace Infragistics.Win.UltraWinMaskedEdit
     ''' <summary>What the text of a masked editor includes besides the entered characters.</summary>
     Public Enum MaskMode
         Raw = 0
-        IncludeLiterals = 1
-        IncludePromptChars = 2
-        IncludeBoth = 3
-        IncludeLiteralsWithPadding = 4
     End Enum
 
     ''' <summary>The kind of value a masked editor edits.</summary>
     Public Enum EditAsType
-        UseSpecifiedMask = 0
         [Integer] = 1
         [Double] = 2
         [Date] = 3

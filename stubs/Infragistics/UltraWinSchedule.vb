@@ -13,7 +13,6 @@ Namespace Infragistics.Win.UltraWinSchedule
     End Enum
 
     Public Enum DateButtonType
-        Today = 0
         Custom = 5
     End Enum
 

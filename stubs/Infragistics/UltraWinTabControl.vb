@@ -1,6 +1,6 @@
 ' Stand-in for the Infragistics WinForms suite (Infragistics.Win.UltraWinTabControl): a tab control
 ' on the WinForms TabControl, written from the project's callers. Each visible tab shows its page
-' (an UltraTabPageControl, a TabPage); selecting a tab shows its page and raises SelectedTabChanged.
+' (an UltraTabPageControl, a TabPage); selecting a tab shows its page.
 ' Appearances, styles and filters are kept as plain values; no filter is called.
 Imports System.ComponentModel
 Imports System.Linq
@@ -122,16 +122,6 @@ Namespace Infragistics.Win.UltraWinTabControl
         End Sub
     End Class
 
-    Public Class SelectedTabChangedEventArgs
-        Inherits EventArgs
-        Public Sub New(previousSelectedTab As UltraTab, tab As UltraTab)
-            Me.PreviousSelectedTab = previousSelectedTab
-            Me.Tab = tab
-        End Sub
-        Public ReadOnly Property PreviousSelectedTab As UltraTab
-        Public ReadOnly Property Tab As UltraTab
-    End Class
-
     Public Class TabHeaderAreaUIElement
         Inherits UIElement
         Public Sub New(parent As UIElement)
@@ -160,10 +150,6 @@ Namespace Infragistics.Win.UltraWinTabControl
 
         Private _sharedPage As UltraTabSharedControlsPage
         Private _tabOrientation As TabOrientation
-        Private _syncing As Boolean
-        Private _lastTab As UltraTab
-
-        Public Event SelectedTabChanged(sender As Object, e As SelectedTabChangedEventArgs)
 
         Public Sub New()
             Tabs = New UltraTabsCollection(Me)
@@ -233,7 +219,6 @@ Namespace Infragistics.Win.UltraWinTabControl
             End Get
             Set(value As UltraTab)
                 If value IsNot Nothing AndAlso value.TabPage IsNot Nothing AndAlso TabPages.Contains(value.TabPage) Then MyBase.SelectedTab = value.TabPage
-                CheckSelectedTab()
             End Set
         End Property
 
@@ -254,27 +239,10 @@ Namespace Infragistics.Win.UltraWinTabControl
             Next
             If Not TabPages.Cast(Of TabPage).SequenceEqual(pages) Then
                 Dim selected = SelectedTab
-                _syncing = True
                 TabPages.Clear()
                 TabPages.AddRange(pages.ToArray())
                 SelectedTab = selected
-                _syncing = False
             End If
-            CheckSelectedTab()
-        End Sub
-
-        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
-            MyBase.OnSelectedIndexChanged(e)
-            CheckSelectedTab()
-        End Sub
-
-        Private Sub CheckSelectedTab()
-            If _syncing Then Return
-            Dim tab = SelectedTab
-            If tab Is _lastTab Then Return
-            Dim previous = _lastTab
-            _lastTab = tab
-            RaiseEvent SelectedTabChanged(Me, New SelectedTabChangedEventArgs(previous, tab))
         End Sub
 
         Private Sub BeginInit() Implements ISupportInitialize.BeginInit

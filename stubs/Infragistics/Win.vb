@@ -12,88 +12,58 @@ Namespace Infragistics.Win
     End Enum
 
     Public Enum UIElementBorderStyle
-        [Default] = 0
-        None = 1
-        Solid = 2
-        Dashed = 3
-        Dotted = 4
-        Inset = 5
-        Raised = 6
-        InsetSoft = 7
-        RaisedSoft = 8
-        Etched = 9
-        Rounded1 = 10
-        Rounded1Etched = 11
-        Rounded2 = 12
-        Rounded3 = 13
-        Rounded4 = 14
-        TwoColor = 15
-        WindowsVista = 16
-        ThickSolid = 17
+        [Default]
+        None
+        Solid
+        Dashed
+        Raised
+        InsetSoft
+        Etched
+        Rounded1
+        Rounded1Etched
+        Rounded2
+        ThickSolid
     End Enum
 
     Public Enum UIElementButtonStyle
-        [Default] = 0
-        Button = 1
-        Button3D = 2
-        Flat = 3
-        FlatBorderless = 4
-        Borderless = 5
-        PopupSoft = 6
-        Popup = 7
-        WindowsXPCommandButton = 8
-        WindowsVistaButton = 9
-        Office2007ScrollbarButton = 10
-        WindowsVista = 11
-        Button2D = 12
+        Button
+        FlatBorderless
+        Borderless
+        WindowsVistaButton
+        WindowsVista
+        Button2D
     End Enum
 
     ''' <summary>Phases of drawing an element; a draw filter names the ones it wants.</summary>
     <Flags>
     Public Enum DrawPhase
-        None = 0
-        BeforeDrawElement = 1
-        AfterDrawElement = 2
-        BeforeDrawBackColor = 4
-        AfterDrawBackColor = 8
-        BeforeDrawImageBackground = 16
-        AfterDrawImageBackground = 32
-        BeforeDrawImage = 64
-        AfterDrawImage = 128
-        BeforeDrawForeground = 256
-        AfterDrawForeground = 512
-        BeforeDrawChildElements = 1024
-        AfterDrawChildElements = 2048
-        BeforeDrawBorders = 4096
-        AfterDrawBorders = 8192
-        BeforeDrawFocus = 16384
-        AfterDrawFocus = 32768
-        BeforeDrawTheme = 65536
-        AfterDrawTheme = 131072
+        None
+        BeforeDrawElement
+        AfterDrawElement
+        BeforeDrawBackColor
+        BeforeDrawImageBackground
+        AfterDrawImageBackground
+        BeforeDrawImage
+        BeforeDrawForeground
+        BeforeDrawBorders
+        BeforeDrawFocus
+        AfterDrawFocus
+        BeforeDrawTheme
     End Enum
 
     Public Enum Alpha
         [Default] = 0
         Opaque = 1
         Transparent = 2
-        UseAlphaLevel = 3
     End Enum
 
     Public Enum GradientStyle
-        [Default] = 0
-        None = 1
-        Vertical = 2
-        Horizontal = 3
-        ForwardDiagonal = 4
-        BackwardDiagonal = 5
-        Elliptical = 6
-        Rectangular = 7
-        Circular = 8
-        VerticalBump = 9
-        HorizontalBump = 10
-        GlassTop20 = 11
-        GlassTop37 = 12
-        GlassTop50 = 13
+        None
+        Vertical
+        ForwardDiagonal
+        BackwardDiagonal
+        Elliptical
+        VerticalBump
     End Enum
 
     Public Enum GradientAlignment
@@ -121,31 +91,17 @@ Namespace Infragistics.Win
     Public Enum ButtonDisplayStyle
         Always = 0
         OnMouseEnter = 1
-        OnMouseHover = 2
-        OnFocus = 3
-        OnMouseEnterOrFocus = 4
         Never = 5
     End Enum
 
     Public Enum EmbeddableElementDisplayStyle
-        [Default] = 0
-        Standard = 1
-        Office2000 = 2
-        OfficeXP = 3
-        Office2003 = 4
-        VisualStudio2005 = 5
-        Office2007 = 6
-        WindowsVista = 7
-        ScenicRibbon = 8
-        Office2010 = 9
-        Office2013 = 10
+        VisualStudio2005
     End Enum
 
     Public Enum HeaderStyle
         [Default] = 0
         Standard = 1
         WindowsXPCommand = 2
-        XPThemed = 3
         Office2007 = 4
         Office2010 = 5
     End Enum
@@ -159,7 +115,6 @@ Namespace Infragistics.Win
     Public Enum ValueListSortStyle
         None = 0
         Ascending = 1
-        Descending = 2
     End Enum
 
     Public Enum TextRenderingMode
@@ -171,7 +126,6 @@ Namespace Infragistics.Win
     Public Enum SpinButtonDisplayStyle
         None = 0
         OnRight = 1
-        OnLeft = 2
     End Enum
 
     Public Enum EditCheckStyle
@@ -185,7 +139,6 @@ Namespace Infragistics.Win
         [Default] = 0
         None = 1
         DiagonalResize = 2
-        VerticalResize = 3
     End Enum
 
     Public Enum AutoSuggestFilterMode
@@ -199,36 +152,22 @@ Namespace Infragistics.Win
         None = 1
         Append = 2
         Suggest = 3
-        SuggestAppend = 4
     End Enum
 
     <Flags>
     Public Enum AppearancePropFlags As Long
-        None = 0
-        BackColor = 1
-        ForeColor = 2
-        BorderColor = 4
-        Image = 8
-        FontData = 16
-        AllRender = &HFFFFFF
+        None
     End Enum
 
     ''' <summary>A whole number that may be left at its default.</summary>
     Public Structure DefaultableInteger
         Private _value As Integer
-        Private _set As Boolean
         Public Sub New(value As Integer)
             _value = value
-            _set = True
         End Sub
         Public ReadOnly Property Value As Integer
             Get
                 Return _value
-            End Get
-        End Property
-        Public ReadOnly Property IsDefault As Boolean
-            Get
-                Return Not _set
             End Get
         End Property
         Public Shared ReadOnly Property [Default] As DefaultableInteger
@@ -261,7 +200,6 @@ Namespace Infragistics.Win
         Public Property Bold As DefaultableBoolean
         Public Property Italic As DefaultableBoolean
         Public Property Underline As DefaultableBoolean
-        Public Property Strikeout As DefaultableBoolean
 
         Public Property BoldAsString As String
             Get
@@ -318,30 +256,22 @@ Namespace Infragistics.Win
         Public Property Key As String
         Public Property Image As Object
         Public Property ImageBackground As Image
-        Public Property ImageBackgroundAlpha As Alpha
         Public Property ImageBackgroundStyle As ImageBackgroundStyle
         Public Property ImageHAlign As HAlign
         Public Property ImageVAlign As VAlign
-        Public Property ImageAlpha As Alpha
         Public Property BackColor As Color = Color.Empty
         Public Property BackColor2 As Color = Color.Empty
-        Public Property BackColorDisabled As Color = Color.Empty
         Public Property BackColorDisabled2 As Color = Color.Empty
         Public Property BackColorAlpha As Alpha
         Public Property BackGradientStyle As GradientStyle
         Public Property BackGradientAlignment As GradientAlignment
-        Public Property BackHatchStyle As Integer
         Public Property ForeColor As Color = Color.Empty
         Public Property ForeColorDisabled As Color = Color.Empty
         Public Property BorderColor As Color = Color.Empty
         Public Property BorderColor2 As Color = Color.Empty
         Public Property BorderColor3DBase As Color = Color.Empty
-        Public Property BorderAlpha As Alpha
-        Public Property AlphaLevel As Short
-        Public Property ThemedElementAlpha As Alpha
         Public Property TextHAlign As HAlign
         Public Property TextVAlign As VAlign
-        Public Property TextTrimming As Integer
         Public Property Cursor As Cursor
         Public Property TextHAlignAsString As String
             Get
@@ -360,16 +290,6 @@ Namespace Infragistics.Win
             End Set
         End Property
         Public ReadOnly Property FontData As New FontData
-
-        Public Sub Reset()
-            Image = Nothing : ImageBackground = Nothing
-            BackColor = Color.Empty : BackColor2 = Color.Empty : ForeColor = Color.Empty
-            BorderColor = Color.Empty
-        End Sub
-
-        Public Function Clone() As Appearance
-            Return DirectCast(MemberwiseClone(), Appearance)
-        End Function
     End Class
 
     Public Enum ImageBackgroundStyle
@@ -382,33 +302,14 @@ Namespace Infragistics.Win
     ''' <summary>The resolved appearance values of an element while it is drawn.</summary>
     Public Structure AppearanceData
         Public Property BackColor As Color
-        Public Property BackColor2 As Color
-        Public Property BackGradientStyle As GradientStyle
         Public Property ForeColor As Color
         Public Property BorderColor As Color
         Public Property BorderColor2 As Color
         Public Property BorderColor3DBase As Color
-        Public Property Image As Object
         Public Property ImageBackground As Image
         Public Property ImageBackgroundAlpha As Alpha
         Public Property ThemedElementAlpha As Alpha
-        Public Property BackColorAlpha As Alpha
-        Public Property TextHAlign As HAlign
-        Public Property TextVAlign As VAlign
     End Structure
-
-    ''' <summary>The collection of a control's named appearances.</summary>
-    Public Class AppearancesCollection
-        Inherits System.Collections.ObjectModel.KeyedCollection(Of String, Appearance)
-        Protected Overrides Function GetKeyForItem(item As Appearance) As String
-            Return item.Key
-        End Function
-        Public Overloads Function Add(key As String) As Appearance
-            Dim a As New Appearance(key)
-            Add(a)
-            Return a
-        End Function
-    End Class
 
     Public Class ValueListItem
         Public Sub New()
@@ -592,10 +493,6 @@ Namespace Infragistics.Win
         Public Sub Invalidate(recalcRects As Boolean)
             Invalidate()
         End Sub
-        Public Sub DirtyChildElements()
-        End Sub
-        Public Sub DirtyChildElements(invalidate As Boolean)
-        End Sub
         Public Sub Draw(graphics As Graphics, invalidRectangle As Rectangle, doubleBuffer As Boolean, alphaBlendMode As Integer)
         End Sub
 
@@ -615,7 +512,7 @@ Namespace Infragistics.Win
         End Sub
     End Class
 
-    ''' <summary>An element that acts as a button: it raises ElementClick when clicked.</summary>
+    ''' <summary>An element that acts as a button; no element is created here (no filter is called).</summary>
     Public Class ButtonUIElementBase
         Inherits UIElement
         Public Sub New(parent As UIElement)
@@ -625,12 +522,6 @@ Namespace Infragistics.Win
         Public Property IsHotTracked As Boolean
         Public Property ButtonStyle As UIElementButtonStyle
         Public Event ElementClick As UIElementEventHandler
-        Public Sub PerformClick()
-            OnClick()
-        End Sub
-        Protected Overridable Sub OnClick()
-            RaiseEvent ElementClick(Me, New UIElementEventArgs(Me))
-        End Sub
     End Class
 
     Public Class ButtonUIElement
@@ -683,9 +574,7 @@ Namespace Infragistics.Win
         Public Property Element As UIElement
         Public Property Graphics As Graphics
         Public AppearanceData As AppearanceData
-        Public Property InvalidRect As Rectangle
         Public Property TextRenderingMode As TextRenderingMode
-        Public Property ThemesDrawn As Boolean
 
         Public Sub DrawBackColor(rect As Rectangle)
         End Sub
