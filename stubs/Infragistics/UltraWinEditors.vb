@@ -573,7 +573,7 @@ Namespace Infragistics.Win.UltraWinEditors
     End Class
     ''' <summary>
     ''' A date picker whose Value may be empty (Nothing): an empty picker shows its null text in
-    ''' place of the date. Shared by the date and calendar editors.
+    ''' place of the date. Kept by DateEditorBase.
     ''' </summary>
     Friend Class NullableDate
         Private ReadOnly _picker As DateTimePicker
@@ -649,13 +649,15 @@ Namespace Infragistics.Win.UltraWinEditors
         End Sub
     End Class
 
-    ''' <summary>A date or time editor on a WinForms DateTimePicker; the "{time}" mask edits with spin buttons.</summary>
-    Public Class UltraDateTimeEditor
+    ''' <summary>
+    ''' The date editors (UltraDateTimeEditor, UltraCalendarCombo): a WinForms DateTimePicker whose
+    ''' Value is a date, or Nothing while the editor is empty.
+    ''' </summary>
+    Public MustInherit Class DateEditorBase
         Inherits DateTimePicker
         Implements ISupportInitialize
 
-        Private ReadOnly _date As NullableDate
-        Private _maskInput As String = ""
+        Friend ReadOnly _date As NullableDate
 
         Public Sub New()
             _date = New NullableDate(Me, Sub() MyBase.OnValueChanged(EventArgs.Empty))
@@ -679,6 +681,25 @@ Namespace Infragistics.Win.UltraWinEditors
             MyBase.OnCloseUp(e)
             _date.ClosedUp()
         End Sub
+
+        Public Property ButtonStyle As UIElementButtonStyle
+        Public Property BorderStyle As UIElementBorderStyle
+        Public Property Appearance As New Appearance
+        Public Property UseAppStyling As Boolean = True
+        Public Property UseOsThemes As DefaultableBoolean
+        Public Property DrawFilter As IUIElementDrawFilter
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+    ''' <summary>A date or time editor; the "{time}" mask edits with spin buttons.</summary>
+    Public Class UltraDateTimeEditor
+        Inherits DateEditorBase
+
+        Private _maskInput As String = ""
 
         Public Property FormatString As String
             Get
@@ -709,17 +730,6 @@ Namespace Infragistics.Win.UltraWinEditors
 
         Public Property DropDownButtonDisplayStyle As ButtonDisplayStyle
         Public Property SpinButtonDisplayStyle As ButtonDisplayStyle
-        Public Property ButtonStyle As UIElementButtonStyle
-        Public Property BorderStyle As UIElementBorderStyle
-        Public Property Appearance As New Appearance
-        Public Property UseAppStyling As Boolean = True
-        Public Property UseOsThemes As DefaultableBoolean
-        Public Property DrawFilter As IUIElementDrawFilter
-
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
     End Class
 
     ''' <summary>A picture box that shows its image whole, scaled to fit.</summary>

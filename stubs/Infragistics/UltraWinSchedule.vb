@@ -18,32 +18,7 @@ Namespace Infragistics.Win.UltraWinSchedule
 
     ''' <summary>A date editor with a drop-down calendar; its Value is a date, or Nothing while empty.</summary>
     Public Class UltraCalendarCombo
-        Inherits DateTimePicker
-        Implements ISupportInitialize
-
-        Private ReadOnly _date As NullableDate
-
-        Public Sub New()
-            _date = New NullableDate(Me, Sub() MyBase.OnValueChanged(EventArgs.Empty))
-        End Sub
-
-        Public Shadows Property Value As Object
-            Get
-                Return _date.GetValue()
-            End Get
-            Set(value As Object)
-                _date.SetValue(value)
-            End Set
-        End Property
-
-        Protected Overrides Sub OnValueChanged(e As EventArgs)
-            _date?.Picked()
-            MyBase.OnValueChanged(e)
-        End Sub
-        Protected Overrides Sub OnCloseUp(e As EventArgs)
-            MyBase.OnCloseUp(e)
-            _date.ClosedUp()
-        End Sub
+        Inherits DateEditorBase
 
         ''' <summary>The date format, e.g. "dd.MM.yyyy".</summary>
         Public Shadows Property Format As String
@@ -65,18 +40,7 @@ Namespace Infragistics.Win.UltraWinSchedule
         End Property
 
         Public ReadOnly Property DateButtons As New CalendarCombo.DateButtonsCollection
-        Public Property ButtonStyle As UIElementButtonStyle
-        Public Property BorderStyle As UIElementBorderStyle
-        Public Property Appearance As New Appearance
         Public Property UseFlatMode As DefaultableBoolean
-        Public Property UseAppStyling As Boolean = True
-        Public Property UseOsThemes As DefaultableBoolean
-        Public Property DrawFilter As IUIElementDrawFilter
-
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
     End Class
 
 End Namespace
