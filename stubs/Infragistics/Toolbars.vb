@@ -334,7 +334,7 @@ Namespace Infragistics.Win.UltraWinToolbars
     ''' matched without regard to case.
     ''' </summary>
     Public Class ToolsCollection
-        Inherits Collection(Of ToolBase)
+        Inherits OwnedItemsCollection(Of ToolBase)
         Private ReadOnly _owner As Object
 
         Friend Sub New(owner As Object)
@@ -389,31 +389,10 @@ Namespace Infragistics.Win.UltraWinToolbars
             Return New ToolEnumerator(Items)
         End Function
 
-        Protected Overrides Sub InsertItem(index As Integer, item As ToolBase)
-            item.Parent = Me
-            MyBase.InsertItem(index, item)
-            Changed()
+        Protected Overrides Sub Own(item As ToolBase, owned As Boolean)
+            item.Parent = If(owned, Me, Nothing)
         End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            Items(index).Parent = Nothing
-            MyBase.RemoveItem(index)
-            Changed()
-        End Sub
-        Protected Overrides Sub ClearItems()
-            For Each t In Items
-                t.Parent = Nothing
-            Next
-            MyBase.ClearItems()
-            Changed()
-        End Sub
-        Protected Overrides Sub SetItem(index As Integer, item As ToolBase)
-            Items(index).Parent = Nothing
-            item.Parent = Me
-            MyBase.SetItem(index, item)
-            Changed()
-        End Sub
-
-        Private Sub Changed()
+        Protected Overrides Sub Changed()
             Dim m = Manager
             If m IsNot Nothing Then m.RebuildToolbars()
         End Sub
@@ -467,7 +446,7 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class UltraToolbarsCollection
-        Inherits Collection(Of UltraToolbar)
+        Inherits OwnedItemsCollection(Of UltraToolbar)
         Private ReadOnly _manager As UltraToolbarsManager
 
         Friend Sub New(manager As UltraToolbarsManager)
@@ -478,14 +457,10 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Add(t)
             Next
         End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As UltraToolbar)
-            item.Manager = _manager
-            MyBase.InsertItem(index, item)
-            _manager.RebuildToolbars()
+        Protected Overrides Sub Own(item As UltraToolbar, owned As Boolean)
+            item.Manager = If(owned, _manager, Nothing)
         End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            Items(index).Manager = Nothing
-            MyBase.RemoveItem(index)
+        Protected Overrides Sub Changed()
             _manager.RebuildToolbars()
         End Sub
     End Class

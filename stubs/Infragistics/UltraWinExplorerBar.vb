@@ -118,20 +118,16 @@ Namespace Infragistics.Win.UltraWinExplorerBar
     End Class
 
     Public Class UltraExplorerBarItemsCollection
-        Inherits System.Collections.ObjectModel.Collection(Of UltraExplorerBarItem)
+        Inherits OwnedItemsCollection(Of UltraExplorerBarItem)
 
         Private ReadOnly _group As UltraExplorerBarGroup
         Friend Sub New(group As UltraExplorerBarGroup)
             _group = group
         End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As UltraExplorerBarItem)
-            MyBase.InsertItem(index, item)
-            item.GroupOwner = _group
-            _group.Changed()
+        Protected Overrides Sub Own(item As UltraExplorerBarItem, owned As Boolean)
+            item.GroupOwner = If(owned, _group, Nothing)
         End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            Me(index).GroupOwner = Nothing
-            MyBase.RemoveItem(index)
+        Protected Overrides Sub Changed()
             _group.Changed()
         End Sub
     End Class
@@ -187,20 +183,16 @@ Namespace Infragistics.Win.UltraWinExplorerBar
     End Class
 
     Public Class UltraExplorerBarGroupsCollection
-        Inherits System.Collections.ObjectModel.Collection(Of UltraExplorerBarGroup)
+        Inherits OwnedItemsCollection(Of UltraExplorerBarGroup)
 
         Private ReadOnly _owner As UltraExplorerBar
         Friend Sub New(owner As UltraExplorerBar)
             _owner = owner
         End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As UltraExplorerBarGroup)
-            MyBase.InsertItem(index, item)
-            item.Owner = _owner
-            _owner.Changed()
+        Protected Overrides Sub Own(item As UltraExplorerBarGroup, owned As Boolean)
+            item.Owner = If(owned, _owner, Nothing)
         End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            Me(index).Owner = Nothing
-            MyBase.RemoveItem(index)
+        Protected Overrides Sub Changed()
             _owner.Changed()
         End Sub
     End Class

@@ -93,7 +93,7 @@ Namespace Infragistics.Win.UltraWinListView
     End Class
 
     Public Class UltraListViewSubItemColumnsCollection
-        Inherits System.Collections.ObjectModel.Collection(Of UltraListViewSubItemColumn)
+        Inherits OwnedItemsCollection(Of UltraListViewSubItemColumn)
 
         Private ReadOnly _owner As UltraListView
         Friend Sub New(owner As UltraListView)
@@ -110,14 +110,10 @@ Namespace Infragistics.Win.UltraWinListView
                 Add(c)
             Next
         End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As UltraListViewSubItemColumn)
-            MyBase.InsertItem(index, item)
-            item.Owner = _owner
-            _owner.SyncColumns()
+        Protected Overrides Sub Own(item As UltraListViewSubItemColumn, owned As Boolean)
+            item.Owner = If(owned, _owner, Nothing)
         End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            Me(index).Owner = Nothing
-            MyBase.RemoveItem(index)
+        Protected Overrides Sub Changed()
             _owner.SyncColumns()
         End Sub
     End Class
@@ -338,29 +334,15 @@ Namespace Infragistics.Win.UltraWinListView
             Return New UltraListViewItemEnumerator(Items)
         End Function
 
-        Protected Overrides Sub InsertItem(index As Integer, item As UltraListViewItem)
-            MyBase.InsertItem(index, item)
+        Protected Overrides Sub Own(item As UltraListViewItem, owned As Boolean)
+            If Not owned Then
+                item.Detach()
+                Return
+            End If
             item.Owner = _owner
             item.RefreshView()
-            _owner.SyncItems()
         End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            Me(index).Detach()
-            MyBase.RemoveItem(index)
-            _owner.SyncItems()
-        End Sub
-        Protected Overrides Sub ClearItems()
-            For Each i In Items
-                i.Detach()
-            Next
-            MyBase.ClearItems()
-            _owner.SyncItems()
-        End Sub
-        Protected Overrides Sub SetItem(index As Integer, item As UltraListViewItem)
-            Me(index).Detach()
-            MyBase.SetItem(index, item)
-            item.Owner = _owner
-            item.RefreshView()
+        Protected Overrides Sub Changed()
             _owner.SyncItems()
         End Sub
 
@@ -472,21 +454,10 @@ Namespace Infragistics.Win.UltraWinListView
             Add(g)
             Return g
         End Function
-        Protected Overrides Sub InsertItem(index As Integer, item As UltraListViewGroup)
-            MyBase.InsertItem(index, item)
-            item.Owner = _owner
-            _owner.SyncItems()
+        Protected Overrides Sub Own(item As UltraListViewGroup, owned As Boolean)
+            item.Owner = If(owned, _owner, Nothing)
         End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            Me(index).Owner = Nothing
-            MyBase.RemoveItem(index)
-            _owner.SyncItems()
-        End Sub
-        Protected Overrides Sub ClearItems()
-            For Each g In Items
-                g.Owner = Nothing
-            Next
-            MyBase.ClearItems()
+        Protected Overrides Sub Changed()
             _owner.SyncItems()
         End Sub
     End Class

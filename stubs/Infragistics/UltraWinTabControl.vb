@@ -103,21 +103,10 @@ Namespace Infragistics.Win.UltraWinTabControl
                 Add(t)
             Next
         End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As UltraTab)
-            MyBase.InsertItem(index, item)
-            item.Owner = _owner
-            _owner.SyncPages()
+        Protected Overrides Sub Own(item As UltraTab, owned As Boolean)
+            item.Owner = If(owned, _owner, Nothing)
         End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            Me(index).Owner = Nothing
-            MyBase.RemoveItem(index)
-            _owner.SyncPages()
-        End Sub
-        Protected Overrides Sub ClearItems()
-            For Each t In Items
-                t.Owner = Nothing
-            Next
-            MyBase.ClearItems()
+        Protected Overrides Sub Changed()
             _owner.SyncPages()
         End Sub
     End Class

@@ -642,9 +642,46 @@ Namespace Infragistics.Shared
 End Namespace
 
 Namespace Infragistics.Win
-    ''' <summary>A collection whose items are also found by their key (compared as written).</summary>
-    Public MustInherit Class KeyedItemsCollection(Of T)
+    ''' <summary>
+    ''' The items of an owner (a list, a tab control, a bar, a toolbars manager): an item added is
+    ''' given to the owner, one removed is taken from it, and the owner is told of each change.
+    ''' </summary>
+    Public MustInherit Class OwnedItemsCollection(Of T)
         Inherits System.Collections.ObjectModel.Collection(Of T)
+
+        ''' <summary>Gives the item to the owner (True) or takes it away (False).</summary>
+        Protected MustOverride Sub Own(item As T, owned As Boolean)
+        ''' <summary>Shows the owner its changed items.</summary>
+        Protected MustOverride Sub Changed()
+
+        Protected Overrides Sub InsertItem(index As Integer, item As T)
+            MyBase.InsertItem(index, item)
+            Own(item, True)
+            Changed()
+        End Sub
+        Protected Overrides Sub RemoveItem(index As Integer)
+            Own(Me(index), False)
+            MyBase.RemoveItem(index)
+            Changed()
+        End Sub
+        Protected Overrides Sub ClearItems()
+            For Each i In Items
+                Own(i, False)
+            Next
+            MyBase.ClearItems()
+            Changed()
+        End Sub
+        Protected Overrides Sub SetItem(index As Integer, item As T)
+            Own(Me(index), False)
+            MyBase.SetItem(index, item)
+            Own(item, True)
+            Changed()
+        End Sub
+    End Class
+
+    ''' <summary>Owned items that are also found by their key (compared as written).</summary>
+    Public MustInherit Class KeyedItemsCollection(Of T)
+        Inherits OwnedItemsCollection(Of T)
 
         Protected MustOverride Function KeyOf(item As T) As String
 
