@@ -767,14 +767,15 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         ''' <summary>
         ''' Clicks the visible, enabled tool with this shortcut when the key is pressed in the
-        ''' manager's form: that of DockWithinContainer, or else of a control handling ToolClick.
+        ''' manager's form: that of DockWithinContainer, or else of a control handling ToolClick,
+        ''' while that control is shown and the manager is visible.
         ''' </summary>
         Friend Function ProcessShortcut(key As Keys, focused As Control) As Boolean
             Dim tool = Tools.FirstOrDefault(Function(t) t.SharedProps.Shortcut <> Shortcut.None AndAlso CType(t.SharedProps.Shortcut, Keys) = key AndAlso t.SharedProps.Enabled AndAlso t.SharedProps.Visible)
-            If tool Is Nothing Then Return False
+            If tool Is Nothing OrElse Not _visible Then Return False
             Dim homes As IEnumerable(Of Object) = {_dockWithinContainer}
             If _dockWithinContainer Is Nothing AndAlso ToolClickEvent IsNot Nothing Then homes = ToolClickEvent.GetInvocationList().Select(Function(d) d.Target)
-            Dim forms = homes.OfType(Of Control)().Select(Function(h) h.FindForm()).ToList()
+            Dim forms = homes.OfType(Of Control)().Where(Function(h) h.Visible).Select(Function(h) h.FindForm()).ToList()
             Dim c = focused
             While c IsNot Nothing AndAlso Not forms.Any(Function(f) f Is c)
                 c = c.Parent
