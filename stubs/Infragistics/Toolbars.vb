@@ -334,7 +334,7 @@ Namespace Infragistics.Win.UltraWinToolbars
     ''' matched without regard to case.
     ''' </summary>
     Public Class ToolsCollection
-        Inherits Collection(Of ToolBase)
+        Inherits OwnedItemsCollection(Of ToolBase)
         Private ReadOnly _owner As Object
 
         Friend Sub New(owner As Object)
@@ -389,31 +389,10 @@ Namespace Infragistics.Win.UltraWinToolbars
             Return New ToolEnumerator(Items)
         End Function
 
-        Protected Overrides Sub InsertItem(index As Integer, item As ToolBase)
-            item.Parent = Me
-            MyBase.InsertItem(index, item)
-            Changed()
+        Protected Overrides Sub Own(item As ToolBase, owned As Boolean)
+            item.Parent = If(owned, Me, Nothing)
         End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            Items(index).Parent = Nothing
-            MyBase.RemoveItem(index)
-            Changed()
-        End Sub
-        Protected Overrides Sub ClearItems()
-            For Each t In Items
-                t.Parent = Nothing
-            Next
-            MyBase.ClearItems()
-            Changed()
-        End Sub
-        Protected Overrides Sub SetItem(index As Integer, item As ToolBase)
-            Items(index).Parent = Nothing
-            item.Parent = Me
-            MyBase.SetItem(index, item)
-            Changed()
-        End Sub
-
-        Private Sub Changed()
+        Protected Overrides Sub Changed()
             Dim m = Manager
             If m IsNot Nothing Then m.RebuildToolbars()
         End Sub
@@ -467,7 +446,7 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class UltraToolbarsCollection
-        Inherits Collection(Of UltraToolbar)
+        Inherits OwnedItemsCollection(Of UltraToolbar)
         Private ReadOnly _manager As UltraToolbarsManager
 
         Friend Sub New(manager As UltraToolbarsManager)
@@ -478,14 +457,10 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Add(t)
             Next
         End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As UltraToolbar)
-            item.Manager = _manager
-            MyBase.InsertItem(index, item)
-            _manager.RebuildToolbars()
+        Protected Overrides Sub Own(item As UltraToolbar, owned As Boolean)
+            item.Manager = If(owned, _manager, Nothing)
         End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            Items(index).Manager = Nothing
-            MyBase.RemoveItem(index)
+        Protected Overrides Sub Changed()
             _manager.RebuildToolbars()
         End Sub
     End Class
@@ -520,7 +495,8 @@ Namespace Infragistics.Win.UltraWinToolbars
     ''' <summary>
     ''' Keeps the tools and toolbars of a container. Toolbars are shown as tool strips (a menu
     ''' strip for the main menu bar) in the top dock area that names this manager; popup menu tools
-    ''' open as drop-downs. Clicking a shown tool raises ToolClick; a state button toggles first.
+    ''' open as drop-downs. Clicking a shown tool, or pressing its shortcut in the manager's form,
+    ''' raises ToolClick; a state button toggles first.
     ''' </summary>
     Public Class UltraToolbarsManager
         Inherits Component
@@ -542,6 +518,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public Sub New()
             Tools = New ToolsCollection(Me)
             Toolbars = New UltraToolbarsCollection(Me)
+            ToolShortcuts.Add(Me)
         End Sub
         Public Sub New(container As IContainer)
             Me.New()
@@ -732,7 +709,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Private Function CreateItem(tool As ToolBase, inMenu As Boolean, inMenuBar As Boolean) As ToolStripItem
             Dim item As ToolStripItem
             If TypeOf tool Is PopupMenuTool Then
-                Dim d As ToolStripDropDownItem = If(inMenu OrElse inMenuBar, New ToolMenuItem, DirectCast(New ToolStripDropDownButton, ToolStripDropDownItem))
+                Dim d As ToolStripDropDownItem = If(inMenu OrElse inMenuBar, New ToolStripMenuItem, DirectCast(New ToolStripDropDownButton, ToolStripDropDownItem))
                 d.Tag = tool
                 FillMenu(d.DropDownItems, DirectCast(tool, PopupMenuTool))
                 AddHandler d.DropDownOpening, AddressOf DropDownItem_Opening
@@ -742,7 +719,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             ElseIf TypeOf tool Is LabelTool Then
                 item = New ToolStripLabel
             Else
-                item = If(inMenu OrElse inMenuBar, New ToolMenuItem, DirectCast(New ToolStripButton, ToolStripItem))
+                item = If(inMenu OrElse inMenuBar, New ToolStripMenuItem, DirectCast(New ToolStripButton, ToolStripItem))
                 AddHandler item.Click, AddressOf Item_Click
             End If
             item.Tag = tool
@@ -770,12 +747,8 @@ Namespace Infragistics.Win.UltraWinToolbars
             If TypeOf item Is ToolStripMenuItem Then
                 Dim mi = DirectCast(item, ToolStripMenuItem)
                 If state IsNot Nothing Then mi.Checked = state.Checked
-                If sp.Shortcut <> Shortcut.None AndAlso inMenu Then
-                    Try
-                        mi.ShortcutKeys = CType(sp.Shortcut, Keys)
-                    Catch ex As ArgumentException
-                    End Try
-                End If
+                ' Only shown: ToolShortcuts handles the key.
+                If sp.Shortcut <> Shortcut.None AndAlso inMenu Then mi.ShortcutKeyDisplayString = TypeDescriptor.GetConverter(GetType(Keys)).ConvertToString(CType(sp.Shortcut, Keys))
             ElseIf TypeOf item Is ToolStripButton AndAlso state IsNot Nothing Then
                 DirectCast(item, ToolStripButton).Checked = state.Checked
             End If
@@ -789,7 +762,31 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Sub
 
         Private Sub Item_Click(sender As Object, e As EventArgs)
-            Dim tool = DirectCast(DirectCast(sender, ToolStripItem).Tag, ToolBase)
+            ClickTool(DirectCast(DirectCast(sender, ToolStripItem).Tag, ToolBase))
+        End Sub
+
+        ''' <summary>
+        ''' Clicks the visible, enabled tool with this shortcut when the key is pressed in the
+        ''' manager's form: that of DockWithinContainer, or else of a control handling ToolClick,
+        ''' while that control is shown and the manager is visible.
+        ''' </summary>
+        Friend Function ProcessShortcut(key As Keys, focused As Control) As Boolean
+            Dim tool = Tools.FirstOrDefault(Function(t) t.SharedProps.Shortcut <> Shortcut.None AndAlso CType(t.SharedProps.Shortcut, Keys) = key AndAlso t.SharedProps.Enabled AndAlso t.SharedProps.Visible)
+            If tool Is Nothing OrElse Not _visible Then Return False
+            Dim homes As IEnumerable(Of Object) = {_dockWithinContainer}
+            If _dockWithinContainer Is Nothing AndAlso ToolClickEvent IsNot Nothing Then homes = ToolClickEvent.GetInvocationList().Select(Function(d) d.Target)
+            Dim forms = homes.OfType(Of Control)().Where(Function(h) h.Visible).Select(Function(h) h.FindForm()).ToList()
+            Dim c = focused
+            While c IsNot Nothing AndAlso Not forms.Any(Function(f) f Is c)
+                c = c.Parent
+            End While
+            If c Is Nothing Then Return False
+            ClickTool(tool)
+            Return True
+        End Function
+
+        ''' <summary>A click on a tool: a state button toggles first, then ToolClick.</summary>
+        Private Sub ClickTool(tool As ToolBase)
             Dim state = TryCast(tool, StateButtonTool)
             If state IsNot Nothing Then
                 Dim os = state.OptionSet
@@ -813,20 +810,50 @@ Namespace Infragistics.Win.UltraWinToolbars
                 _contextMenus.Clear()
                 If _popup IsNot Nothing Then _popup.Dispose()
                 _popup = Nothing
+                ToolShortcuts.Remove(Me)
             End If
             MyBase.Dispose(disposing)
         End Sub
     End Class
 
-    ''' <summary>A menu item whose shortcut works only while the bar or menu it hangs from is shown.</summary>
-    Friend Class ToolMenuItem
-        Inherits ToolStripMenuItem
-        Protected Overrides Function ProcessCmdKey(ByRef m As Message, keyData As Keys) As Boolean
-            Dim top As ToolStripItem = Me
-            While top.OwnerItem IsNot Nothing
-                top = top.OwnerItem
-            End While
-            Return top.Owner IsNot Nothing AndAlso top.Owner.Visible AndAlso MyBase.ProcessCmdKey(m, keyData)
+    ''' <summary>
+    ''' The one way a tool's SharedProps.Shortcut works, for a tool in a toolbar, the menu bar or a
+    ''' popup menu alike: a key pressed in a form goes to the managers (UltraToolbarsManager.ProcessShortcut).
+    ''' </summary>
+    Friend Class ToolShortcuts
+        Implements IMessageFilter
+        Private Shared ReadOnly Managers As New List(Of WeakReference)
+
+        Shared Sub New()
+            Application.AddMessageFilter(New ToolShortcuts)
+        End Sub
+        Friend Shared Sub Add(manager As UltraToolbarsManager)
+            SyncLock Managers
+                Managers.RemoveAll(Function(w) w.Target Is Nothing)
+                Managers.Add(New WeakReference(manager))
+            End SyncLock
+        End Sub
+        Friend Shared Sub Remove(manager As UltraToolbarsManager)
+            SyncLock Managers
+                Managers.RemoveAll(Function(w) w.Target Is manager)
+            End SyncLock
+        End Sub
+
+        Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+            Const WM_KEYDOWN = &H100, WM_SYSKEYDOWN = &H104
+            If m.Msg <> WM_KEYDOWN AndAlso m.Msg <> WM_SYSKEYDOWN Then Return False
+            Dim focused = Control.FromChildHandle(m.HWnd)
+            If focused Is Nothing Then Return False
+            Dim key = CType(m.WParam.ToInt32(), Keys) Or Control.ModifierKeys
+            Dim all As List(Of UltraToolbarsManager)
+            SyncLock Managers
+                all = Managers.Select(Function(w) TryCast(w.Target, UltraToolbarsManager)).Where(Function(x) x IsNot Nothing).ToList()
+            End SyncLock
+            Dim handled = False
+            For Each manager In all
+                If manager.ProcessShortcut(key, focused) Then handled = True
+            Next
+            Return handled
         End Function
     End Class
 
