@@ -10,11 +10,6 @@ Namespace AxMSTSCLib
 
     Public Class DisconnectedEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Reason As String
-
-        Public Sub New(reason As String)
-            Me.Reason = reason
-        End Sub
     End Class
 
     Public Class AxMsRdpClient9NotSafeForScripting
@@ -89,7 +84,7 @@ Namespace AxMSTSCLib
             iClient.Close()
             iClient = Nothing
             ShowState("Odpojeno")
-            If reason IsNot Nothing Then RaiseEvent Disconnected(Me, New DisconnectedEventArgs(reason))
+            If reason IsNot Nothing Then RaiseEvent Disconnected(Me, New DisconnectedEventArgs)
         End Sub
 
         Private Sub Connected_Callback(client As TcpClient, ar As IAsyncResult)
@@ -122,7 +117,7 @@ Namespace AxMSTSCLib
             Post(client, Sub()
                              Disconnect(Nothing)
                              ShowState("Odpojeno: " & reason)
-                             RaiseEvent Disconnected(Me, New DisconnectedEventArgs(reason))
+                             RaiseEvent Disconnected(Me, New DisconnectedEventArgs)
                          End Sub)
         End Sub
 
