@@ -3,7 +3,8 @@ Imports Core.UI.Controls
 Imports Core.UI.Controls.Licencing
 Imports Core.UI.Culture
 
-' A window as a program derives it from IForm; Press hands it a key as the keyboard does.
+' A window as a program derives it from IForm; Press hands it a key as the keyboard does: the
+' message filters (tool shortcuts) first, then the form.
 Public Class ControlsTestForm
     Inherits IForm
     Public WithEvents Tools As IToolbar
@@ -12,7 +13,8 @@ Public Class ControlsTestForm
         Controls.AddRange(children)
     End Sub
     Public Sub Press(k As Keys)
-        OnKeyDown(New KeyEventArgs(k))
+        Dim m = Message.Create(Handle, &H100, New IntPtr(k), IntPtr.Zero)
+        If Not Application.FilterMessage(m) Then OnKeyDown(New KeyEventArgs(k))
     End Sub
     Public Function Open() As ControlsTestForm
         Show() : Application.DoEvents() : Return Me
@@ -70,7 +72,9 @@ Public Class ControlsTests
                                                                 End Sub
         AddHandler EventManager.Instance.OnICSChangeTracked, h
         Try
-            Using f As New ControlsTestForm(caption, name) With {.ICSAutoTrack = True, .ID = 7}
+            Using f As New ControlsTestForm(caption, name, New IFormHeader) With {.ICSAutoTrack = True, .ID = 7}
+                ' The form's own settings dialog, so that a settings window taking Ctrl+S fails the test instead of waiting.
+                AddHandler f.Configure, Sub(ByRef custom As Boolean) custom = True
                 f.Open()
                 name.Text = "Petr"
                 f.Press(Keys.Control Or Keys.S)

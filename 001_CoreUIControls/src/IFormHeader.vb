@@ -669,6 +669,7 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
             Else
                 Me.ButtonConfigure.Visible = False
             End If
+            Me.Toolbar.Tools("BtnConfigure").SharedProps.Visible = FormConfigureButton
             If ParentForm.MinimizeBox = True And Not Me.ParentForm.Modal Then
                 Me.ButtonMinimize.Visible = Me.iFormController
             Else
