@@ -1434,23 +1434,17 @@ Namespace Infragistics.Win.UltraWinGrid
     '------------------------------------------------------------------------------------------
 
     Public Class UltraGridUIElement
-        Inherits UIElement
+        Inherits ControlUIElementBase
         Private ReadOnly _grid As UltraGrid
 
         Friend Sub New(grid As UltraGrid)
-            MyBase.New(Nothing)
+            MyBase.New(grid)
             _grid = grid
         End Sub
 
-        Public Overrides ReadOnly Property Control As Control
-            Get
-                Return _grid
-            End Get
-        End Property
-
         ''' <summary>A header's text element (its parent a HeaderUIElement), a cell element (its
         ''' parent a RowUIElement), a RowUIElement for a row selector, else this element.</summary>
-        Public Function ElementFromPoint(point As Point) As UIElement
+        Public Overrides Function ElementFromPoint(point As Point) As UIElement
             Rect = _grid.ClientRectangle
             Dim hit = _grid.HitTest(point.X, point.Y)
             Dim column As UltraGridColumn = Nothing

@@ -153,17 +153,12 @@ Namespace Infragistics.Win.Misc
 
     ''' <summary>The element of a splitter, as draw filters see it.</summary>
     Public Class UltraSplitterControlUIElement
-        Inherits UIElement
+        Inherits ControlUIElementBase
         Public Sub New(splitter As UltraSplitter)
-            MyBase.New(Nothing)
+            MyBase.New(splitter)
             Me.Splitter = splitter
         End Sub
         Public ReadOnly Property Splitter As UltraSplitter
-        Public Overrides ReadOnly Property Control As Control
-            Get
-                Return Splitter
-            End Get
-        End Property
     End Class
 
     ''' <summary>Shows its PopupControl in a drop-down at a screen point.</summary>

@@ -522,26 +522,12 @@ Namespace Infragistics.Win.UltraWinListView
         Inherits EventArgs
     End Class
 
-    ''' <summary>The list's root element. The ListView draws the list, so no element tree is built
-    ''' beneath it and no point finds an element.</summary>
+    ''' <summary>The list's root element; the ListView draws the list.</summary>
     Public Class UltraListViewUIElement
-        Inherits UIElement
-        Private ReadOnly _owner As UltraListView
+        Inherits ControlUIElementBase
         Friend Sub New(owner As UltraListView)
-            MyBase.New(Nothing)
-            _owner = owner
+            MyBase.New(owner)
         End Sub
-        Public Overrides ReadOnly Property Control As Control
-            Get
-                Return _owner
-            End Get
-        End Property
-        Public Function ElementFromPoint(point As Point) As UIElement
-            For Each c In ChildElements
-                If c.Rect.Contains(point) Then Return c
-            Next
-            Return Nothing
-        End Function
     End Class
 
     Public Class UltraListViewColumnHeaderUIElement

@@ -120,17 +120,10 @@ Namespace Infragistics.Win.UltraWinTabControl
 
     ''' <summary>The control's root element; the TabControl draws the tabs, so it has no children.</summary>
     Public Class UltraTabControlUIElement
-        Inherits UIElement
-        Private ReadOnly _owner As UltraTabControl
+        Inherits ControlUIElementBase
         Friend Sub New(owner As UltraTabControl)
-            MyBase.New(Nothing)
-            _owner = owner
+            MyBase.New(owner)
         End Sub
-        Public Overrides ReadOnly Property Control As Control
-            Get
-                Return _owner
-            End Get
-        End Property
     End Class
 
     Public Class UltraTabControl

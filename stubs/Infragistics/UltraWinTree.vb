@@ -89,26 +89,12 @@ Namespace Infragistics.Win.UltraWinTree
         Public ReadOnly Property Column As UltraTreeNodeColumn
     End Class
 
-    ''' <summary>The tree's root element. The TreeView draws the tree, so no element tree is built
-    ''' beneath it and no point finds an element.</summary>
+    ''' <summary>The tree's root element; the TreeView draws the tree.</summary>
     Public Class UltraTreeUIElement
-        Inherits UIElement
-        Private ReadOnly _owner As UltraTree
+        Inherits ControlUIElementBase
         Friend Sub New(owner As UltraTree)
-            MyBase.New(Nothing)
-            _owner = owner
+            MyBase.New(owner)
         End Sub
-        Public Overrides ReadOnly Property Control As Control
-            Get
-                Return _owner
-            End Get
-        End Property
-        Public Function ElementFromPoint(point As Point) As UIElement
-            For Each c In ChildElements
-                If c.Rect.Contains(point) Then Return c
-            Next
-            Return Nothing
-        End Function
     End Class
 
     Public Class UltraTree

@@ -512,6 +512,28 @@ Namespace Infragistics.Win
         End Sub
     End Class
 
+    ''' <summary>A control's root element: the control draws itself, so no element tree is built
+    ''' beneath it and a point finds only a child that was added to it.</summary>
+    Public MustInherit Class ControlUIElementBase
+        Inherits UIElement
+        Private ReadOnly _control As Control
+        Protected Sub New(control As Control)
+            MyBase.New(Nothing)
+            _control = control
+        End Sub
+        Public Overrides ReadOnly Property Control As Control
+            Get
+                Return _control
+            End Get
+        End Property
+        Public Overridable Function ElementFromPoint(point As Point) As UIElement
+            For Each c In ChildElements
+                If c.Rect.Contains(point) Then Return c
+            Next
+            Return Nothing
+        End Function
+    End Class
+
     ''' <summary>An element that acts as a button; no element is created here (no filter is called).</summary>
     Public Class ButtonUIElementBase
         Inherits UIElement
