@@ -15,7 +15,7 @@ Namespace CreationFilters
         ' True skips the default border drawing, so headers show only this bottom line.
         Return True
       Else
-        Return True
+        Return False
       End If
     End Function
 
