@@ -9,9 +9,10 @@ Namespace CreationFilters
     Implements IUIElementCreationFilter
 
     Public Sub AfterCreateChildElements(parent As UIElement) Implements IUIElementCreationFilter.AfterCreateChildElements
-      Dim gr As Graphics
+      Dim gr As Graphics = Nothing
       Try
         If TypeOf parent Is UltraExplorerBarGroupHeaderUIElement Then
+          gr = parent.Control.CreateGraphics()
           gr.DrawLine(New Pen(Brushes.Crimson), 1, 1, 10, 10)
           parent.Draw(gr, parent.RectInsideBorders, True, AlphaBlendMode.Optimized)
         Else
@@ -19,6 +20,8 @@ Namespace CreationFilters
         End If
       Catch ex As Exception
         MsgBox(ex.ToString)
+      Finally
+        If gr IsNot Nothing Then gr.Dispose()
       End Try
 
     End Sub
