@@ -11,8 +11,8 @@ Namespace DrawFilters
         End Function
 
         Public Function GetPhasesToFilter(ByRef drawParams As UIElementDrawParams) As DrawPhase Implements IUIElementDrawFilter.GetPhasesToFilter
-            ' Only the AfterDrawFocus phase reaches DrawElement.
-            Return Infragistics.Win.DrawPhase.AfterDrawFocus
+            ' Only the BeforeDrawFocus phase reaches DrawElement.
+            Return Infragistics.Win.DrawPhase.BeforeDrawFocus
         End Function
 
     End Class
