@@ -535,9 +535,9 @@ Public Class GoogleMap
                 CarLat = lat
                 CarLng = lng
 
-                ' Only positive latitude and longitude are drawn. A zero or negative value still
-                ' updates the stored coordinates, but nothing is sent to the page.
-                If lat > 0 And lng > 0 Then
+                ' Position (0, 0) is treated as unset. It still updates the stored coordinates,
+                ' but nothing is sent to the page.
+                If lat <> 0 Or lng <> 0 Then
                     Dim res = WBForPlanning.Document.InvokeScript("CarMarker", New Object() {CarLat, CarLng})
                 End If
             End If
@@ -606,6 +606,7 @@ Public Class GoogleMap
                         Integer.TryParse(versionString.Substring(0, periodIndex), result)
                     End If
                 End If
+                ieKey.Close()
             End If
         Catch ex As Exception
         End Try
@@ -626,6 +627,7 @@ Public Class GoogleMap
                 If value IsNot Nothing Then
                     result = CType(Convert.ToInt32(value), BrowserEmulationVersion)
                 End If
+                regKey.Close()
             End If
         Catch ex As Exception
         End Try
@@ -643,12 +645,13 @@ Public Class GoogleMap
             Dim regKey As Microsoft.Win32.RegistryKey
             regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(BrowserEmulationKey, True)
             If regKey Is Nothing Then
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BrowserEmulationKey, True)
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BrowserEmulationKey, True).Close()
                 regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(BrowserEmulationKey, True)
             Else
                 Dim programName As String = IO.Path.GetFileName(Environment.GetCommandLineArgs()(0))
-                regKey.DeleteSubKey(programName, False)
+                regKey.DeleteValue(programName, False)
             End If
+            If regKey IsNot Nothing Then regKey.Close()
 
         Catch ex As Exception
 
@@ -663,7 +666,7 @@ Public Class GoogleMap
             Dim regKey As Microsoft.Win32.RegistryKey
             regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(BrowserEmulationKey, True)
             If regKey Is Nothing Then
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BrowserEmulationKey, True)
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BrowserEmulationKey, True).Close()
                 regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(BrowserEmulationKey, True)
             End If
 
@@ -681,6 +684,7 @@ Public Class GoogleMap
                 End If
 
                 result = True
+                regKey.Close()
             End If
 
         Catch ex As Exception
@@ -726,11 +730,10 @@ Public Class GoogleMap
     Private Sub InitPage()
         If String.IsNullOrEmpty(Webpage) Then
             Dim xmlDoc As New System.Xml.XmlDocument
-            ' This is a relative path, so it resolves against the current working directory, while
-            ' map.js below is located from the executable's folder. The file must be well-formed
+            ' This file, like map.js below, is located from the executable's folder. The file must be well-formed
             ' XML with script elements carrying name="APIKey" and name="jsFile". Otherwise
             ' SelectSingleNode returns Nothing and the next line throws.
-            xmlDoc.Load("Google/map.html")
+            xmlDoc.Load(IO.Path.Combine(IO.Path.GetDirectoryName(Application.ExecutablePath), "Google", "map.html"))
 
             Dim ApiKeyNode As Xml.XmlNode
             ApiKeyNode = xmlDoc.SelectSingleNode("/html/head/script[@name='APIKey']")
@@ -868,7 +871,7 @@ Public Class GoogleMap
 
             Dim serialized = js.Serialize(groupList)
 
-            Dim finalResult As String = System.Text.RegularExpressions.Regex.Unescape(serialized).Replace("\", "\\")
+            Dim finalResult As String = serialized
 
             Return finalResult
         Catch ex As Exception
