@@ -35,11 +35,12 @@ Public Class ICircularGauge
         e.Graphics.CompositingQuality = CompositingQuality.HighQuality
 
         Dim iMargin As Integer = 15
-        ' The radius comes from the width only. For example, Width 130 gives diameter 100,
-        ' radius 50 and centre (65, 65), so the ticks meet the ring only when Width equals
-        ' Height.
+        ' The horizontal radius comes from the width and the vertical radius from the height.
+        ' For example, Width 130 gives diameter 100, radius 50 and centre X 65, so the ticks
+        ' follow the ring for any Width and Height.
         Dim iDiameter = Me.Width - (iMargin * 2)
         Dim iCenter As Integer = CInt(iDiameter / 2)
+        Dim iCenterY As Integer = CInt((Me.Height - (iMargin * 2)) / 2)
 
         e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
 
@@ -47,7 +48,7 @@ Public Class ICircularGauge
 
         Dim iThickness As Integer = 5
 
-        Using p As New Pen(New SolidBrush(Color.White))
+        Using p As New Pen(Color.White)
             p.Width = iThickness
             e.Graphics.DrawEllipse(p, iMargin, iMargin, Me.Width - (iMargin * 2), Me.Height - (iMargin * 2))
         End Using
@@ -57,7 +58,7 @@ Public Class ICircularGauge
             e.Graphics.DrawArc(p, iMargin, iMargin, Me.Width - (iMargin * 2), Me.Height - (iMargin * 2), -90, iAngle)
         End Using
         Dim iCX = iMargin + iCenter
-        Dim iCY = iMargin + iCenter
+        Dim iCY = iMargin + iCenterY
         Dim dblAngle As Double = 0
         ' Twelve 30-degree steps start at three o'clock and run clockwise, because Y grows
         ' downward.
@@ -65,9 +66,9 @@ Public Class ICircularGauge
 
         For A As Integer = 1 To 12
             Dim iX1 As Integer = CInt(iCX + Math.Cos(dblAngle) * iCenter)
-            Dim iY1 As Integer = CInt(iCY + Math.Sin(dblAngle) * iCenter)
+            Dim iY1 As Integer = CInt(iCY + Math.Sin(dblAngle) * iCenterY)
             Dim iX2 As Integer = CInt(iCX + Math.Cos(dblAngle) * (iCenter + 5))
-            Dim iY2 As Integer = CInt(iCY + Math.Sin(dblAngle) * (iCenter + 5))
+            Dim iY2 As Integer = CInt(iCY + Math.Sin(dblAngle) * (iCenterY + 5))
             e.Graphics.DrawLine(Pens.Red, iX1, iY1, iX2, iY2)
             dblAngle += dblStep
         Next
