@@ -28,16 +28,16 @@ Public Class ICustomerCreditInfo
         ' In the base language the captured originals are restored rather than loaded, so
         ' switching back undoes an earlier translation.
         If TSaver.BasicLanguage = TSaver.ActiveLanguage Then
-            Me.Text = OriginValueText
-            Me.TextCreditBefore = OriginValueTextCreditBefore
-            Me.TextDebtsNonOverdue = OriginValueTextDebtsNonOverdue
-            Me.TextCreditAfter = OriginValueTextCreditAfter
-            Me.TextDebtsOverdue = OriginValueTextDebtsOverdue
-            Me.TextRating = OriginValueTextRating
-            Me.TextWarning = OriginValueTextWarning
-            Me.TextSummaryDeliveryNotes = OriginValueTextSummaryDeliveryNotes
-            Me.TextSummaryInvoices = OriginValueTextSummaryInvoices
-            Me.TextSummary = OriginValueTextSummary
+            If OriginValueText.Length > 0 Then Me.Text = OriginValueText
+            If OriginValueTextCreditBefore.Length > 0 Then Me.TextCreditBefore = OriginValueTextCreditBefore
+            If OriginValueTextDebtsNonOverdue.Length > 0 Then Me.TextDebtsNonOverdue = OriginValueTextDebtsNonOverdue
+            If OriginValueTextCreditAfter.Length > 0 Then Me.TextCreditAfter = OriginValueTextCreditAfter
+            If OriginValueTextDebtsOverdue.Length > 0 Then Me.TextDebtsOverdue = OriginValueTextDebtsOverdue
+            If OriginValueTextRating.Length > 0 Then Me.TextRating = OriginValueTextRating
+            If OriginValueTextWarning.Length > 0 Then Me.TextWarning = OriginValueTextWarning
+            If OriginValueTextSummaryDeliveryNotes.Length > 0 Then Me.TextSummaryDeliveryNotes = OriginValueTextSummaryDeliveryNotes
+            If OriginValueTextSummaryInvoices.Length > 0 Then Me.TextSummaryInvoices = OriginValueTextSummaryInvoices
+            If OriginValueTextSummary.Length > 0 Then Me.TextSummary = OriginValueTextSummary
         Else
             Select Case TSaver.EnableTranslationMode
                 Case TSaver.TranslatorMode._Translate,
@@ -189,6 +189,7 @@ Public Class ICustomerCreditInfo
     ''' </summary>
     Dim IDCustomer As Integer = -1
     Dim Loading As Boolean = False
+    Dim LoadIDCustomer As Integer = -1
     Public Sub Init(IDCustomer As Integer, Data As ICustomerCreditInfoData)
         Loading = True
         Invalidate()
@@ -210,21 +211,28 @@ Public Class ICustomerCreditInfo
         Loading = True
         Invalidate()
         Me.IDCustomer = IDCustomer
-        ' A call while the worker is busy starts no second load. IDCustomer changes, but the
-        ' running load still delivers its own result.
-        If BG.IsBusy = False Then BG.RunWorkerAsync()
+        ' A call while the worker is busy starts no second load at once. IDCustomer changes, and
+        ' when the running load completes, the newest IDCustomer is loaded in its place.
+        If BG.IsBusy = False Then
+            LoadIDCustomer = IDCustomer
+            BG.RunWorkerAsync(IDCustomer)
+        End If
     End Sub
     Private Sub BG_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BG.DoWork
         Dim Data As New ICustomerCreditInfoData
-        ' The handler gets the ID current at this moment. Because the argument is ByRef, it may
+        ' The handler gets the ID passed when this load started. Because the argument is ByRef, it may
         ' fill the passed object or replace it.
-        RaiseEvent GetData(IDCustomer, Data)
+        RaiseEvent GetData(CInt(e.Argument), Data)
         e.Result = Data
     End Sub
     Private Sub BG_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BG.RunWorkerCompleted
-        ' If a GetData handler threw, reading e.Result raises that error here and Loading is not
-        ' reset.
-        Me.Data = CType(e.Result, ICustomerCreditInfoData)
+        If LoadIDCustomer <> IDCustomer Then
+            LoadIDCustomer = IDCustomer
+            BG.RunWorkerAsync(IDCustomer)
+            Exit Sub
+        End If
+        ' If a GetData handler threw, no data is shown and Loading is still reset.
+        If e.Error Is Nothing Then Me.Data = CType(e.Result, ICustomerCreditInfoData) Else Me.Data = Nothing
         Loading = False : Invalidate()
     End Sub
 #End Region
@@ -413,7 +421,7 @@ Public Class ICustomerCreditInfo
         If IDCustomer = -1 Then Exit Sub
 
         If Loading = True Then
-            Dim r2 As New Rectangle(rText.X, rText.Y + rText.Height, rText.Width, Me.Height - rText.Y + rText.Height - Padding.Bottom)
+            Dim r2 As New Rectangle(rText.X, rText.Y + rText.Height, rText.Width, Me.Height - rText.Y - rText.Height - Padding.Bottom)
             fs = FontStyle.Regular
             tf = TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.WordEllipsis
             Using f As New Drawing.Font("Calibri", 9.0F, fs, GraphicsUnit.Point)
