@@ -29,13 +29,13 @@ Public Class ICustomerOverview
         Translated = True
         If Not DesignMode And AutoTranslate Then
             If BasicLanguage = ActiveLanguage Then
-                Me.Text = OriginValueText
-                Me.TextCurrent = OriginValueTextCurrent
-                Me.TextMaximum = OriginValueTextMaximum
-                Me.TextAverage = OriginValueTextAverage
-                Me.TextMinimum = OriginValueTextMinimum
-                Me.TextTotal = OriginValueTextTotal
-                Me.TextBonusPoints = OriginValueTextBonusPoints
+                If OriginValueText.Length > 0 Then Me.Text = OriginValueText
+                If OriginValueTextCurrent.Length > 0 Then Me.TextCurrent = OriginValueTextCurrent
+                If OriginValueTextMaximum.Length > 0 Then Me.TextMaximum = OriginValueTextMaximum
+                If OriginValueTextAverage.Length > 0 Then Me.TextAverage = OriginValueTextAverage
+                If OriginValueTextMinimum.Length > 0 Then Me.TextMinimum = OriginValueTextMinimum
+                If OriginValueTextTotal.Length > 0 Then Me.TextTotal = OriginValueTextTotal
+                If OriginValueTextBonusPoints.Length > 0 Then Me.TextBonusPoints = OriginValueTextBonusPoints
             Else
                 Dim fo As Control
                 Select Case EnableTranslationMode
@@ -123,7 +123,7 @@ Public Class ICustomerOverview
                     End If
                 End If
             Else
-                If AutoTranslate And e.Button = Windows.Forms.MouseButtons.Left And ModifierKeys = Keys.Control Then
+                If e.Button = Windows.Forms.MouseButtons.Left And ModifierKeys = Keys.Control Then
                     MsgBox("Dynamic control. Can't be translated outside a code.")
                 End If
             End If
@@ -158,6 +158,7 @@ Public Class ICustomerOverview
     ''' </summary>
     Private IDCustomer As Integer = -1
     Private Loading As Boolean = False
+    Private LoadIDCustomer As Integer = -1
 
     Public Sub New()
         ' Painting happens only in the Paint handler, double-buffered. The base BackColor is
@@ -187,7 +188,7 @@ Public Class ICustomerOverview
 
     Private Sub BG_DoWork(sender As Object, e As DoWorkEventArgs) Handles BG.DoWork
         Dim Data As New ICustomerOverviewData
-        RaiseEvent GetData(IDCustomer, Data)
+        RaiseEvent GetData(CInt(e.Argument), Data)
         e.Result = Data
     End Sub
 
@@ -196,20 +197,28 @@ Public Class ICustomerOverview
     ''' thread when InitAsync is called from it.
     ''' </summary>
     Private Sub BG_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BG.RunWorkerCompleted
-        Data = e.Result
+        If LoadIDCustomer <> IDCustomer Then
+            LoadIDCustomer = IDCustomer
+            BG.RunWorkerAsync(IDCustomer)
+            Exit Sub
+        End If
+        If e.Error Is Nothing Then Data = e.Result Else Data = Nothing
         Loading = False
         Invalidate()
     End Sub
 
     ''' <summary>
-    ''' A call made while a load is running starts no new load. The running load ends the loading
-    ''' state and shows whatever it returns. It reads IDCustomer only when it raises GetData.
+    ''' A call made while a load is running starts no new load at once. When the running load
+    ''' completes, the newest IDCustomer is loaded in its place.
     ''' </summary>
     Public Sub InitAsync(ByVal IDCustomer As Integer)
         Loading = True
         Invalidate()
         Me.IDCustomer = IDCustomer
-        If Not BG.IsBusy Then BG.RunWorkerAsync()
+        If Not BG.IsBusy Then
+            LoadIDCustomer = IDCustomer
+            BG.RunWorkerAsync(IDCustomer)
+        End If
     End Sub
 
 #End Region
@@ -349,7 +358,7 @@ Public Class ICustomerOverview
             ' With the bonus row shown, the summary and every row above it move up by the bonus
             ' row's 24 px. In the example, the maximum row moves to 96 and the chart shrinks to 41
             ' px.
-            If Not Data.BonusProgramEnabled Then
+            If Data Is Nothing OrElse Not Data.BonusProgramEnabled Then
                 Return New Rectangle(Padding.Left, Height - Padding.Bottom - 20, Width - Padding.Left - Padding.Right, 20)
             Else
                 Return New Rectangle(Padding.Left, rValueBonusProgram.Y - 20, Width - Padding.Left - Padding.Right, 20)
@@ -389,7 +398,7 @@ Public Class ICustomerOverview
         If IDCustomer = -1 Then Exit Sub
 
         If Loading Then
-            Dim rNew As New Rectangle(rText.X, rText.Y + rText.Height, rText.Width, Height - rText.Y + rText.Height - Padding.Bottom)
+            Dim rNew As New Rectangle(rText.X, rText.Y + rText.Height, rText.Width, Height - rText.Y - rText.Height - Padding.Bottom)
             Style = FontStyle.Regular
             Format = TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.WordEllipsis
             Using fText As New Font("Calibri", 9, Style, GraphicsUnit.Point)
