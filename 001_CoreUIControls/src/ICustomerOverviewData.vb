@@ -9,7 +9,7 @@ Public Class ICustomerOverviewData
         Get
             If Turnover.Count = 0 Then Return 0
 
-            Dim h As Double = 0
+            Dim h As Double = Double.MinValue
             For Each o As Double In Turnover.Values
                 If o > h Then h = o
             Next
@@ -55,9 +55,9 @@ Public Class ICustomerOverviewData
         Get
             If Turnover.Count = 0 Then Return 0
 
-            ' The first key in the list's sort order is treated as current, so keys "2023-01" and
-            ' "2023-02" give the value stored under "2023-01".
-            Return Turnover.Item(Turnover.Keys(0))
+            ' The last key in the list's sort order is treated as current, so keys "2023-01" and
+            ' "2023-02" give the value stored under "2023-02".
+            Return Turnover.Item(Turnover.Keys(Turnover.Count - 1))
         End Get
     End Property
     Public Property Currency As String = ""
