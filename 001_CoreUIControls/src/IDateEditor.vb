@@ -158,7 +158,7 @@ Public Class IDateEditor
 
     Private Sub ILabel_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
         If TSaver.EnableTranslationMode <> TSaver.TranslatorMode._TranslateOnDemand Then Return
-        If AutoTranslate = True Then
+        If AutoTranslate = True And DynamicValue = False Then
             ' Needs Ctrl alone: Ctrl+Shift or Ctrl+Alt does not open the translator.
             If e.Button = MouseButtons.Left And ModifierKeys = Keys.Control Then
                 ' The dialog edits the entry stored under the source caption, and the result is
