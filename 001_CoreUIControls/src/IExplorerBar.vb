@@ -258,7 +258,7 @@ Public Class IExplorerBar
                     End If
                 Else
                     ' This message appears only for a Ctrl+left click while AutoTranslate is off.
-                    If AutoTranslate And e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Keys.Control Then
+                    If e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Keys.Control Then
                         MsgBox("Dynamic control. Can't be translated outside a code.")
                     End If
                 End If
@@ -286,7 +286,7 @@ Public Class IExplorerBar
                             Transl.Dispose()
                         End If
                     Else
-                        If AutoTranslate And e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Keys.Control Then
+                        If e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Keys.Control Then
                             MsgBox("Dynamic control. Can't be translated outside a code.")
                         End If
                     End If
