@@ -135,8 +135,11 @@ Public Class IFToolbar : Inherits IToolbar
 
                                 drawParams.AppearanceData.ImageBackground = My.Resources.bg_red
                                 drawParams.AppearanceData.BorderColor = Color.White
-                                drawParams.Graphics.DrawLine(New Pen(Color.DarkRed), drawParams.Element.Rect.X, drawParams.Element.Rect.Y,
-                                    drawParams.Element.Rect.X + drawParams.Element.Rect.Width, drawParams.Element.Rect.Y)
+                                drawParams.Graphics.DrawImage(drawParams.AppearanceData.ImageBackground, drawParams.Element.Rect)
+                                Using redPen As New Pen(Color.DarkRed)
+                                    drawParams.Graphics.DrawLine(redPen, drawParams.Element.Rect.X, drawParams.Element.Rect.Y,
+                                        drawParams.Element.Rect.X + drawParams.Element.Rect.Width, drawParams.Element.Rect.Y)
+                                End Using
                                 ' True marks this phase as handled, so the control skips its own
                                 ' image-background drawing for highlighted items.
                                 Return True
@@ -153,9 +156,9 @@ Public Class IFToolbar : Inherits IToolbar
 
             End Try
 
-            ' Phases not matched above, and caught exceptions, end here with True, which skips
+            ' Phases not matched above, and caught exceptions, end here with False, which keeps
             ' default drawing for that phase.
-            Return True
+            Return False
 
         End Function
     End Class
