@@ -87,7 +87,7 @@ Partial Public Class IForm
                     ' Win32 hit-test message. X is in the low 16 bits and Y in the high 16 bits of
                     ' LParam, both in screen coordinates, so the point is converted to client
                     ' coordinates before testing.
-                    Dim pt As Point = New Point(m.LParam.ToInt32() And 65535, m.LParam.ToInt32() >> 16)
+                    Dim pt As Point = New Point((m.LParam.ToInt32() << 16) >> 16, m.LParam.ToInt32() >> 16)
                     pt = PointToClient(pt)
                     Dim isTop As Boolean = pt.Y < Me.ClientRectangle.Y + 4
                     Dim isLeft As Boolean = pt.X < Me.ClientRectangle.X + 4
@@ -529,6 +529,7 @@ Partial Public Class IForm
                     TSaver.SaveObject(Me, "FormCaption", Text)
             End Select
         Catch ex As Exception
+            Suspended = False
             MsgBox("Translation in IForm control: " & ex.ToString)
         End Try
     End Sub
@@ -865,7 +866,9 @@ Partial Public Class IForm
                             ' with the current caption as the default.
                             Using s As New frmTranslator(Me, "FormCaption", Me.Text)
                                 If s.ShowDialog = Windows.Forms.DialogResult.OK Then
+                                    Suspended = True
                                     Me.Text = TSaver.LoadObjectOnDemand(Me, "FormCaption", Me.Text, TSaver.ActiveLanguage, True)
+                                    Suspended = False
                                 End If
                             End Using
                         End If
@@ -1172,14 +1175,14 @@ Partial Public Class IForm
             Dim dr As DialogResult = DirectCast(sender, IForm).DialogResult
         End Sub
         ''' <summary>
-        ''' The loop relies on each Close removing ChildForms(0) through ChildFormClosing.
+        ''' Each child is asked once to close; one that cancels its closing stays in ChildForms.
         ''' </summary>
         Private Sub iOwner_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles iOwner.FormClosing
             If iOwner.MdiParent IsNot Nothing Then
-                Do While ChildForms.Count > 0
-                    ChildForms(0).DialogResult = Windows.Forms.DialogResult.Cancel
-                    ChildForms(0).Close()
-                Loop
+                For Each cf As IForm In ChildForms.ToArray()
+                    cf.DialogResult = Windows.Forms.DialogResult.Cancel
+                    cf.Close()
+                Next
             End If
         End Sub
 
@@ -1219,8 +1222,8 @@ Partial Public Class IForm
 
 
         ' Change tracking runs only when the form closes with OK, for example after Enter confirm
-        ' or Ctrl+S. It runs even if a handler above set e.Cancel.
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        ' or Ctrl+S. It is skipped if a handler above set e.Cancel.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK And Not e.Cancel Then
             ICSCompareValues()
         End If
     End Sub
