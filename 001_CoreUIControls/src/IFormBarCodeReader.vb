@@ -190,6 +190,8 @@ Public Class IFormBarCodeReader
             Select Case P
                 Case BarCodeReadResults.BarCodefound
                     ShowCodeFound()
+                Case BarCodeReadResults.BarCodeNotFoundCreated
+                    ShowCodeNotFoundCreated()
                 Case BarCodeReadResults.BarCodeNotFound
                     ShowCodeNotFound()
                 Case BarCodeReadResults._noresult
