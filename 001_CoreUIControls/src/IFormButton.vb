@@ -82,7 +82,7 @@ Public Class IFormButton
 
     Private Sub ILabel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If TSaver.EnableTranslationMode = TSaver.TranslatorMode._TranslateOnDemand Then
-            If AutoTranslate Then
+            If AutoTranslate And Not DynamicValue Then
                 ' Comparing with = Keys.Control means only Ctrl on its own opens the editor;
                 ' Ctrl+Shift or Ctrl+Alt does not. The editor gets OriginValue, not the text on
                 ' screen.
@@ -502,6 +502,7 @@ Public Class IFormButton
 
     Private Sub SetImages(ByVal ForceSet As Boolean)
         If ImagesNotSet Or ForceSet Then
+            Dim OldImages As Bitmap() = GetImages()
             ' An undefined ColorModel value keeps the current images and still marks them as set.
             Select Case iColorModel
                 Case ColorModels.Silver
@@ -633,9 +634,19 @@ Public Class IFormButton
                     ForeColorDisabled = Color.FromArgb(180, 180, 180)
 
             End Select
+            Dim NewImages As Bitmap() = GetImages()
+            For Each Img As Bitmap In OldImages
+                If Img IsNot Nothing AndAlso Array.IndexOf(NewImages, Img) < 0 Then
+                    Img.Dispose()
+                End If
+            Next
             ImagesNotSet = False
         End If
     End Sub
+
+    Private Function GetImages() As Bitmap()
+        Return New Bitmap() {ImgBaseLeft, ImgBaseRight, ImgBaseMid, ImgHoverLeft, ImgHoverRight, ImgHoverMid, ImgPressedLeft, ImgPressedRight, ImgPressedMid, ImgFocusedLeft, ImgFocusedRight, ImgFocusedMid, ImgDisabledLeft, ImgDisabledRight, ImgDisabledMid}
+    End Function
 
     Private Sub IFormButtonBlue_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
         Invalidate(False)
