@@ -101,7 +101,7 @@ Public Class IFormButtonDropdown
         IsPressed = True
         ' The True argument also invalidates the child, which is where the skin is drawn.
         Me.Invalidate(True)
-        iTools.ShowPopup(iToolsKey, Me, Me.PointToScreen(New Point(MyButton.Location.X, Me.Location.Y + Me.Height)))
+        iTools.ShowPopup(iToolsKey, Me, Me.PointToScreen(New Point(MyButton.Location.X, Me.Height)))
     End Sub
 
     Private Sub CaptionButton_MouseUp(sender As Object, e As MouseEventArgs) Handles MyButton.MouseUp
