@@ -42,7 +42,7 @@ Public Class IFormButtonDropdownMini
         IsPressed = True
         ' A plain Invalidate is enough here because this control paints itself.
         Me.Invalidate()
-        iTools.ShowPopup(iToolsKey, Me, Me.PointToScreen(New Point(Me.Location.X, Me.Location.Y + Me.Height)))
+        iTools.ShowPopup(iToolsKey, Me, Me.PointToScreen(New Point(0, Me.Height)))
     End Sub
 
     Private Sub CaptionButton_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
