@@ -195,7 +195,7 @@ Public Class IFormButtonSpecial : Inherits Control
 
         If TSaver.EnableTranslationMode = TSaver.TranslatorMode._TranslateOnDemand Then 'When translation mode is TranslateOnDemand and the control is clicked while Ctrl and left mouse button are pressed
 
-            If AutoTranslate Then
+            If AutoTranslate And Not DynamicValue Then
 
                 ' ModifierKeys must equal Keys.Control exactly, so Ctrl+Shift+click does not open
                 ' the translator.
@@ -681,7 +681,10 @@ Public Class IFormButtonSpecial : Inherits Control
             .RightBorderRectangle = New Rectangle(controlRect.Width - 4, 0, 4, 27)
 
             'Calculated optimal width (minimal width)
-            Dim tWidth As Integer = TextRenderer.MeasureText(Text, TextFont).Width + 4 'Text size + 4 text padding
+            Dim tWidth As Integer
+            Using tf As Font = TextFont
+                tWidth = TextRenderer.MeasureText(Text, tf).Width + 4 'Text size + 4 text padding
+            End Using
 
             ' Example: text measuring 60 gives tWidth 64. With an image, an indicator and the add
             ' part this is 4 + 20 + 64 + 24 + 20 + 4 = 136, plus PaddingRight. PaddingRight is
