@@ -191,7 +191,7 @@ Public Class IFormButtonSwitch
 
                 ' Separator on the right edge of every switch but the last, inset one pixel
                 ' from the top and bottom.
-                Using br As New Pen(New SolidBrush(Color.FromArgb(205, 205, 205)))
+                Using br As New Pen(Color.FromArgb(205, 205, 205))
                     e.Graphics.DrawLine(br,
                                         s.RectInfo.Rectangle.Left + s.RectInfo.Rectangle.Width - 1,
                                         s.RectInfo.Rectangle.Top + 1,
@@ -544,7 +544,7 @@ Public Class IFormButtonSwitch
 
                 End If
             Else
-                If Me.AutoTranslate And Control.MouseButtons = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Keys.Control Then
+                If Control.ModifierKeys = Keys.Control Then
                     MsgBox("Dynamic control. Can't be translated outside a code.")
                 End If
             End If
