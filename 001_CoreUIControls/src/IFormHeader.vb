@@ -399,7 +399,7 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
                 ' disabled in every state.
                 Me.Toolbar.Tools("BtnSize").SharedProps.Enabled = False
                 Me.Toolbar.Tools("BtnMove").SharedProps.Enabled = False
-                If Not CType(Me.Parent, IForm).IsMdiChild Then
+                If Not ParentForm.IsMdiChild Then
                     If e.Button = Windows.Forms.MouseButtons.Right Then
                         Me.Toolbar.ShowPopup("WindowMenu", Me)
                     ElseIf e.Button = Windows.Forms.MouseButtons.Left Then
@@ -711,10 +711,16 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
         ' Shows the restore image while maximized and the maximize image in the normal state;
         ' a minimized form leaves the image unchanged.
         If ParentForm.WindowState = FormWindowState.Maximized Then
+            If ButtonRestore.Image IsNot Nothing Then ButtonRestore.Image.Dispose()
+            If ButtonRestore.ImageHover IsNot Nothing Then ButtonRestore.ImageHover.Dispose()
+            If ButtonRestore.ImagePressed IsNot Nothing Then ButtonRestore.ImagePressed.Dispose()
             ButtonRestore.Image = My.Resources.restore_16x16_a
             ButtonRestore.ImageHover = My.Resources.restore_16x16_a
             ButtonRestore.ImagePressed = My.Resources.restore_16x16_a
         ElseIf ParentForm.WindowState = FormWindowState.Normal Then
+            If ButtonRestore.Image IsNot Nothing Then ButtonRestore.Image.Dispose()
+            If ButtonRestore.ImageHover IsNot Nothing Then ButtonRestore.ImageHover.Dispose()
+            If ButtonRestore.ImagePressed IsNot Nothing Then ButtonRestore.ImagePressed.Dispose()
             ButtonRestore.Image = My.Resources.maximize_16x16_a
             ButtonRestore.ImageHover = My.Resources.maximize_16x16_a
             ButtonRestore.ImagePressed = My.Resources.maximize_16x16_a
@@ -904,8 +910,8 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
         Private Sub CaptionButton_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
             ' For a full 32 × 35 repaint: x = (32 − 16) \ 2 = 8 and y = (35 − 16) \ 2 + 1 =
             ' 10. Pressed images are drawn 1 px further right and down.
-            Dim mx As Single = (e.ClipRectangle.Width - Me.ImageSize.Width) \ 2
-            Dim my As Single = (e.ClipRectangle.Height - Me.ImageSize.Height) \ 2 + 1
+            Dim mx As Single = (Me.Width - Me.ImageSize.Width) \ 2
+            Dim my As Single = (Me.Height - Me.ImageSize.Height) \ 2 + 1
             Dim ImageLoc As New Point(mx, my)
             Dim ImageLocPressed As New Point(ImageLoc.X + 1, ImageLoc.Y + 1)
 
@@ -924,7 +930,7 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
                     If Not Me.IsPressed Then
                         ' The hover box is inset 2 px from the top and left and leaves 3 px at
                         ' the bottom, giving 28 × 30 on a 32 × 35 button.
-                        Dim BtnRect As New Rectangle(New Point(2, 2), New Size(e.ClipRectangle.Width - 4, e.ClipRectangle.Height - 5))
+                        Dim BtnRect As New Rectangle(New Point(2, 2), New Size(Me.Width - 4, Me.Height - 5))
                         Using sb As New SolidBrush(Color.FromArgb(200, 200, 200))
                             e.Graphics.FillRectangle(sb, BtnRect)
                         End Using
@@ -1011,7 +1017,7 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
             ' with FormController on.
             If e.Clicks = 2 Then
                 If Not (Me.Parent Is Nothing) Then
-                    If FormController = True And TypeOf Me.Parent Is IForm And Not ParentForm.IsMdiChild Then
+                    If FormController = True AndAlso TypeOf Me.Parent Is IForm AndAlso Not ParentForm.IsMdiChild Then
                         If TypeOf Me.Parent Is IForm Then
                             If CType(Me.Parent, IForm).WindowState = FormWindowState.Maximized Then
                                 CType(Me.Parent, IForm).WindowState = FormWindowState.Normal
@@ -1224,8 +1230,8 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
                     End If
                 End If
                 If Me.Description2.Length > 0 Then
-                    ' Starts after the first description. DescriptionOffsetX is then replaced
-                    ' with this description's own width.
+                    ' Starts after the first description. DescriptionOffsetX then grows by
+                    ' this description's own width.
                     Dim X As Integer = DescriptionOffsetX + TextOffsetX + TextMeasureSize + 3
                     Dim TextWidth As Integer = Me.Width - (X + Me.RightVisibleControlsWidth())
                     Dim DescriptionMeasureSize As Integer = TextRenderer.MeasureText(Me.Description2, f).Width + 6
@@ -1233,7 +1239,7 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
                         DescriptionMeasureSize = TextWidth
                     End If
                     Dim DescriptionRect As New Rectangle(X + 6, 0, DescriptionMeasureSize - 6, Me.HeightHeader - 3)
-                    DescriptionOffsetX = DescriptionMeasureSize + 3
+                    DescriptionOffsetX += DescriptionMeasureSize + 3
                     If DescriptionMeasureSize > 15 Then
                         TextRenderer.DrawText(e.Graphics, Me.Description2, f, DescriptionRect, IStyle.BaseForeColor, GetFlags)
                         Using p As New Pen(Color.FromArgb(180, 180, 180))
