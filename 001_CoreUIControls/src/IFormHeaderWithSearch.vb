@@ -38,6 +38,7 @@ Public Class IFormHeaderWithSearch
     Private WithEvents EditorsBoxPanel As New IFormMainBarPanel
     Private WithEvents SearchToolbox As New IFormMainBarToolbox
     Private WithEvents DropDownGrid As New IFormButtonDropdown
+    Private DropDownGridShown As Boolean = False
 
     'Internal Control Functions
     Private ControlsCreated As Boolean = False
@@ -302,10 +303,11 @@ Public Class IFormHeaderWithSearch
     Public Property ViewGridLayoutButton() As Boolean
         Set(ByVal value As Boolean)
             DropDownGrid.Visible = value
+            DropDownGridShown = value
             Me.SetSize()
         End Set
         Get
-            Return DropDownGrid.Visible
+            Return DropDownGridShown
         End Get
     End Property
 
@@ -408,7 +410,7 @@ Public Class IFormHeaderWithSearch
         Dim ParentTotalWidth As Integer = 0
 
         'Dropdown Grid.
-        If DropDownGrid.Visible Then ParentTotalWidth += DropDownGrid.Width
+        If DropDownGridShown Then ParentTotalWidth += DropDownGrid.Width
 
         'Search Toolbox.
         ParentTotalWidth += SearchToolbox.Width + 15
