@@ -174,8 +174,8 @@ Implements IKeyboardNavigationSupport
 
 
     Private Sub me_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        ' The history pop-up always matches the control's width.
-        Lst.Width = Me.Width
+        ' The history pop-up matches the control's width when AutoPopUpWidth is set.
+        If AutoPopUpWidth Then Lst.Width = Me.Width
         SetPadding()
     End Sub
     Private Function GetButtonRectangle() As Rectangle
