@@ -245,7 +245,7 @@ Public Class IFormSplitterDrawFilter
       ' borders.
       Return False
     Else
-      Return True
+      Return False
     End If
   End Function
 
