@@ -120,7 +120,7 @@ Public Class IGrid
                                     TranslF.Dispose()
                                 End If
                             Else
-                                If AutoTranslate And e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Keys.Control Then MsgBox("Dynamic control. Can't be translated outside a code.")
+                                If e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Keys.Control Then MsgBox("Dynamic control. Can't be translated outside a code.")
                             End If
                         End If
                     End If
@@ -332,13 +332,12 @@ Public Class IGrid
                 ' PageQry takes precedence over iQryLevel1 when it is non-empty. Level 2 is
                 ' appended, with both headers, only when it is non-empty. With PageQry "",
                 ' iQryLevel1 "Q1" and iQryLevel2 "", the clipboard gets just "Q1". If every
-                ' query is empty the text is empty, and Clipboard.SetText throws on an empty
-                ' string.
+                ' query is empty the text is empty and nothing is copied.
                 Dim xout As String = If(PageQry.Length > 0, PageQry, iQryLevel1)
                 If iQryLevel2.Length > 0 Then
                     xout = " ---------- Query Level 1 ---------- " + vbNewLine + xout + vbNewLine + vbNewLine + " ---------- Query Level 2 ---------- " + vbNewLine + iQryLevel2
                 End If
-                My.Computer.Clipboard.SetText(xout)
+                If xout.Length > 0 Then My.Computer.Clipboard.SetText(xout)
             End If
         End If
     End Sub
@@ -416,7 +415,11 @@ Public Class IGrid
             Try
                 If Me.Rows.Count = 0 Then
                     InfoPanel.ViewClearFiltersButton = False
-                    InfoPanel.Visible = True
+                    If ThreadSafe = False Then
+                        InfoPanel.Visible = True
+                    Else
+                        SetControlVisible(InfoPanel, True)
+                    End If
                 Else
                     If Me.Rows.FilteredInRowCount = 0 Then
                         InfoPanel.ViewClearFiltersButton = True
