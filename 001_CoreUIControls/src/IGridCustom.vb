@@ -76,6 +76,7 @@ SearchAgain:
         For Each item As IGridCustomItem In Content.Controls
             If Not ValidIDs.Contains(item.ID) Then
                 Content.Controls.Remove(item)
+                item.Dispose()
                 DeleteCount += 1
                 ' Removing from the collection invalidates the For Each enumerator, so the
                 ' scan restarts. With n items this can take about n squared checks.
