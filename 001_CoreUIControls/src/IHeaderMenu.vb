@@ -84,9 +84,10 @@ Public Class IHeaderMenu
     Friend ReadOnly Property Font() As Font
         Get
             ' Layout widths in RG are measured with this font, so changing it resizes every item.
-            Return New Font("Calibri", 14.5F, FontStyle.Regular, GraphicsUnit.Point)
+            Return HeaderFont
         End Get
     End Property
+    Private Shared ReadOnly HeaderFont As Font = New Font("Calibri", 14.5F, FontStyle.Regular, GraphicsUnit.Point)
     <Browsable(False), EditorBrowsable(EditorBrowsableState.Never), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Friend Property Region() As Rectangle = New Rectangle
 
