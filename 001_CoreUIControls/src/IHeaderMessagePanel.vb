@@ -203,7 +203,7 @@ Public Class IHeaderMessagePanel : Inherits Control
                     Dim RGC As New Rectangle
                     ' The caption gets a box only as wide as its bold measurement, and Text is
                     ' drawn directly after it on the same line.
-                    If Item.Text.Length > 0 Then
+                    If Item.Caption.Length > 0 OrElse Item.Text.Length > 0 Then
                         Dim WC As Integer = TextRenderer.MeasureText(Item.Caption, Font_Bold).Width
                         RGC = New Rectangle(RG_Text.X, RG_Text.Y, WC, RG_Text.Height)
                     End If
