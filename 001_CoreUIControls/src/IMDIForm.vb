@@ -4,6 +4,8 @@ Partial Public Class IMDIForm
   Inherits IForm
 
   Public Sub New()
+    InitializeComponent()
+
     ' Caps the size at the working area of the screen holding the form's location.
     MaximumSize = Screen.FromPoint(Location).WorkingArea.Size
 
