@@ -142,15 +142,16 @@ Partial Public Class IMDIFormCaption
       While iIsHighlighted
         If iHighliteLevel = 0 Then
           iHighliteLevel = 1
-          Invalidate()
+          InvalidateFromBlink(Me)
           Threading.Thread.Sleep(800)
         Else
           iHighliteLevel = 0
-          Invalidate()
+          InvalidateFromBlink(Me)
           Threading.Thread.Sleep(300)
         End If
+        Threading.Thread.MemoryBarrier()
       End While
-      Invalidate()
+      InvalidateFromBlink(Me)
     End Sub
     Public Sub New()
       SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint, True)
@@ -161,8 +162,8 @@ Partial Public Class IMDIFormCaption
     End Sub
 
     Private Sub CaptionButton_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
-      ' IsPressed is cleared by AfterToolCloseup, not by MouseUp, so the button stays drawn
-      ' pressed while its menu is open.
+      ' When a menu opens, IsPressed is cleared by AfterToolCloseup, not by MouseUp, so the button
+      ' stays drawn pressed while its menu is open.
       IsPressed = True
       Call Invalidate()
       ' Point(0, Height) converted to screen coordinates puts the menu's top-left corner at the
@@ -173,6 +174,7 @@ Partial Public Class IMDIFormCaption
       End If
     End Sub
     Private Sub CaptionButton_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
+      If iTools Is Nothing OrElse iToolsKey.Length = 0 Then IsPressed = False
       Call Invalidate()
     End Sub
     Private Sub CaptionButton_MouseEnter(sender As Object, e As EventArgs) Handles Me.MouseEnter
@@ -273,6 +275,7 @@ Partial Public Class IMDIFormCaption
               e.Graphics.FillRectangle(useBrush, tRect)
             End Using
           End Using
+          tc = Color.Black
         End If
       End If
       If SplitPipeLeft Then
@@ -381,15 +384,16 @@ Partial Public Class IMDIFormCaption
       While iIsHighlighted
         If iHighliteLevel = 0 Then
           iHighliteLevel = 1
-          Invalidate()
+          InvalidateFromBlink(Me)
           Threading.Thread.Sleep(800)
         Else
           iHighliteLevel = 0
-          Invalidate()
+          InvalidateFromBlink(Me)
           Threading.Thread.Sleep(300)
         End If
+        Threading.Thread.MemoryBarrier()
       End While
-      Invalidate()
+      InvalidateFromBlink(Me)
     End Sub
     Public Sub New()
       SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint, True)
@@ -614,15 +618,16 @@ Partial Public Class IMDIFormCaption
       While iIsHighlighted
         If iHighliteLevel = 0 Then
           iHighliteLevel = 1
-          Invalidate()
+          InvalidateFromBlink(Me)
           Threading.Thread.Sleep(800)
         Else
           iHighliteLevel = 0
-          Invalidate()
+          InvalidateFromBlink(Me)
           Threading.Thread.Sleep(300)
         End If
+        Threading.Thread.MemoryBarrier()
       End While
-      Invalidate()
+      InvalidateFromBlink(Me)
     End Sub
     Public Sub New()
       SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer, True)
@@ -824,5 +829,15 @@ Partial Public Class IMDIFormCaption
       pressed = 3
     End Enum
   End Class
+
+  ' The blink threads repaint through the thread that owns the button's handle.
+  Private Shared Sub InvalidateFromBlink(c As Control)
+    Try
+      If c.IsHandleCreated AndAlso Not c.IsDisposed Then
+        c.BeginInvoke(New MethodInvoker(AddressOf c.Invalidate))
+      End If
+    Catch ex As InvalidOperationException
+    End Try
+  End Sub
 
 End Class
