@@ -55,6 +55,8 @@ Partial Public Class IMDIFormCaption
     ' Double buffering keeps the logo and caption from flickering when the strip is repainted
     ' during window resizes.
     SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint, True)
+    ' Double-clicks are handled in MouseDown only, so the DoubleClick event is not raised.
+    SetStyle(ControlStyles.StandardDoubleClick, False)
     ' The toolbar manager is attached to this control before CreateBaseMenu adds the language
     ' popup to it.
     ITools.DockWithinContainer = Me
@@ -335,8 +337,8 @@ Partial Public Class IMDIFormCaption
 
   ''' <summary>
   ''' Area between the visible left selectors and the visible caption buttons. Example: width 1280,
-  ''' three 150 px selectors and six 32 px buttons. Left is 100 + 450 = 550 and right is 1 + 192 =
-  ''' 193, so the rectangle starts at x 550, 537 px wide and 30 px high.
+  ''' three 150 px selectors, six 32 px buttons and the 78 px language button. Left is 100 + 450 =
+  ''' 550 and right is 1 + 192 + 78 = 271, so the rectangle starts at x 550, 459 px wide and 30 px high.
   ''' </summary>
   Private ReadOnly Property RGCaption As Rectangle
     Get
@@ -351,6 +353,7 @@ Partial Public Class IMDIFormCaption
       If BtnFullscreen.Visible Then RightOffset += BtnFullscreen.Width
       If BtnTools.Visible Then RightOffset += BtnTools.Width
       If BtnSettings.Visible Then RightOffset += BtnSettings.Width
+      If BtnLangSelect.Visible Then RightOffset += BtnLangSelect.Width
       Return New Rectangle(LeftOffset, 1, Width - LeftOffset - RightOffset, Height - 2)
     End Get
   End Property
