@@ -35,6 +35,8 @@ Public Class IMDIFormCaption_Blue
         Me.DoubleBuffered = True
 
         Me.SetStyle(ControlStyles.ContainerControl, True)
+        ' Double-clicks are handled in MouseDown only, so the DoubleClick event is not raised.
+        Me.SetStyle(ControlStyles.StandardDoubleClick, False)
 
         ITools.DockWithinContainer = Me
 
@@ -163,10 +165,10 @@ Public Class IMDIFormCaption_Blue
 
     Private Sub IMDIFormCaption_Layout(sender As Object, e As LayoutEventArgs) Handles Me.Layout
         ' Height is forced to 30 on every layout pass, so a height set from outside does not last.
-        ' The background is reassigned here as well, which is why BackgroundImage is hidden from
-        ' the designer.
+        ' The background is set here as well while it is empty, which is why BackgroundImage is
+        ' hidden from the designer.
         Me.Height = 30
-        BackgroundImage = My.Resources.bg_blue_2
+        If BackgroundImage Is Nothing Then BackgroundImage = My.Resources.bg_blue_2
 
         ' The 120-pixel left padding keeps docked content clear of the logo, which is painted at x
         ' 15 and is 72 wide.
@@ -506,15 +508,16 @@ Public Class IMDIFormCaption_Blue
             While iIsHighlighted
                 If iHighliteLevel = 0 Then
                     iHighliteLevel = 1
-                    Me.Invalidate()
+                    InvalidateFromBlink(Me)
                     Thread.Sleep(800)
                 Else
                     iHighliteLevel = 0
-                    Me.Invalidate()
+                    InvalidateFromBlink(Me)
                     Thread.Sleep(300)
                 End If
+                Thread.MemoryBarrier()
             End While
-            Me.Invalidate()
+            InvalidateFromBlink(Me)
         End Sub
 
         Public Sub New()
@@ -780,15 +783,16 @@ Public Class IMDIFormCaption_Blue
             While iIsHighlighted
                 If iHighliteLevel = 0 Then
                     iHighliteLevel = 1
-                    Me.Invalidate()
+                    InvalidateFromBlink(Me)
                     Thread.Sleep(800)
                 Else
                     iHighliteLevel = 0
-                    Me.Invalidate()
+                    InvalidateFromBlink(Me)
                     Thread.Sleep(300)
                 End If
+                Thread.MemoryBarrier()
             End While
-            Me.Invalidate()
+            InvalidateFromBlink(Me)
         End Sub
 
 
@@ -1045,15 +1049,16 @@ Public Class IMDIFormCaption_Blue
             While iIsHighlighted
                 If iHighliteLevel = 0 Then
                     iHighliteLevel = 1
-                    Me.Invalidate()
+                    InvalidateFromBlink(Me)
                     Thread.Sleep(800)
                 Else
                     iHighliteLevel = 0
-                    Me.Invalidate()
+                    InvalidateFromBlink(Me)
                     Thread.Sleep(300)
                 End If
+                Thread.MemoryBarrier()
             End While
-            Me.Invalidate()
+            InvalidateFromBlink(Me)
         End Sub
 
 
@@ -1311,8 +1316,8 @@ Public Class IMDIFormCaption_Blue
     End Sub
 
     ''' <summary>
-    ''' Shadowed and hidden from the designer and serialization, because Layout overwrites it on
-    ''' every pass. The selector buttons copy it in their own Layout to blend in.
+    ''' Shadowed and hidden from the designer and serialization, because Layout sets it on any
+    ''' pass while it is empty. The selector buttons copy it in their own Layout to blend in.
     ''' </summary>
     <EditorBrowsable(EditorBrowsableState.Never), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Shadows Property BackgroundImage() As Image
@@ -1323,5 +1328,15 @@ Public Class IMDIFormCaption_Blue
             MyBase.BackgroundImage = Value
         End Set
     End Property
+
+    ' The blink threads repaint through the thread that owns the button's handle.
+    Private Shared Sub InvalidateFromBlink(c As Control)
+        Try
+            If c.IsHandleCreated AndAlso Not c.IsDisposed Then
+                c.BeginInvoke(New MethodInvoker(AddressOf c.Invalidate))
+            End If
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
 
 End Class
