@@ -390,6 +390,13 @@ Public Class IMDIFormMainPanelButton
     <Browsable(False)>
     <DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Shadows Property TabIndex As Integer
+        Get
+            Return MyBase.TabIndex
+        End Get
+        Set(value As Integer)
+            MyBase.TabIndex = value
+        End Set
+    End Property
 
 
     <Browsable(False)>
@@ -690,10 +697,10 @@ Public Class IMDIFormMainPanelButton
     <DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Shadows Property RightToLeft As Boolean
         Get
-            Return MyBase.RightToLeft
+            Return MyBase.RightToLeft = System.Windows.Forms.RightToLeft.Yes
         End Get
         Set(value As Boolean)
-            MyBase.RightToLeft = value
+            MyBase.RightToLeft = If(value, System.Windows.Forms.RightToLeft.Yes, System.Windows.Forms.RightToLeft.No)
         End Set
     End Property
 
