@@ -556,7 +556,6 @@ Public Class IMDIFormMainPanelButtonList
             BtnCatalogs.Dispose()
             RemoveHandler BtnMessageCenter.ClickButton, AddressOf RaiseClickButton
             BtnMessageCenter.Dispose()
-            RenderImages()
 
 
         End If
