@@ -249,7 +249,8 @@ Partial Public Class IMDIFormMenu : Inherits IExplorerBar
                     End With
                 End With
             End With
-        Catch
+        Catch ex As Exception
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
     End Sub
     Private Sub CollapseAll()
@@ -380,7 +381,7 @@ Partial Public Class IMDIFormMenu : Inherits IExplorerBar
                             ' A collapsed, idle header is filled with the tiled header texture. An
                             ' expanded, idle header gets nothing here, and the True below
                             ' suppresses its default image.
-                            Using bkTxt As New TextureBrush(Core.UI.Controls.Graphic.ImageResources.IMDIMainFormMenuHeaderBackgroundImage)
+                            Using bkImg As Bitmap = Core.UI.Controls.Graphic.ImageResources.IMDIMainFormMenuHeaderBackgroundImage, bkTxt As New TextureBrush(bkImg)
                                 Dim hRect As Rectangle = .Element.Rect
                                 ' The fill is one pixel taller than the element. The line drawn 2
                                 ' pixels above the enlarged bottom lands on the element's own last
@@ -514,7 +515,7 @@ Partial Public Class IMDIFormMenu : Inherits IExplorerBar
                 ElseIf TypeOf drawParams.Element Is ItemAreaOuterUIElement Then
                     ' Only the leftmost 4 pixels of the outer item area are painted, with the
                     ' tiled IMDIStyle background. True suppresses the default image for the rest.
-                    Using texBkg As New TextureBrush(IMDIStyle.ImageBackground)
+                    Using bkImg As Bitmap = IMDIStyle.ImageBackground, texBkg As New TextureBrush(bkImg)
                         drawParams.Graphics.FillRectangle(texBkg, New Rectangle(drawParams.Element.Rect.Location, New Size(4, drawParams.Element.Rect.Height)))
                     End Using
                     Return True
