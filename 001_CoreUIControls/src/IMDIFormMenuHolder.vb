@@ -91,7 +91,7 @@ Public Class IMDIFormMenuHolder : Inherits Panel : Implements ITranslatable
             e.Graphics.DrawImageUnscaled(x, 0, 0)
         End Using
 
-        Using z As New TextureBrush(My.Resources.S_menu_search_middle, Drawing2D.WrapMode.TileFlipX)
+        Using m As Bitmap = My.Resources.S_menu_search_middle, z As New TextureBrush(m, Drawing2D.WrapMode.TileFlipX)
             e.Graphics.FillRectangle(z, New Rectangle(New Point(30, 0), New Size(Width - 30, 72)))
         End Using
         Using x As Bitmap = My.Resources.S_menu_search_right
