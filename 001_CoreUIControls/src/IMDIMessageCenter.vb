@@ -221,7 +221,9 @@ Public Class IMDIMessageCenter
         pe.Graphics.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
         pe.Graphics.CompositingQuality = CompositingQuality.HighQuality
         ' The badge image starts 1 pixel left of the count box.
-        pe.Graphics.DrawImageUnscaled(My.Resources.zpravy_pocet, RegionIndicatorPublic.Left - 1, RegionIndicatorPublic.Top)
+        Using badge As Bitmap = My.Resources.zpravy_pocet
+            pe.Graphics.DrawImageUnscaled(badge, RegionIndicatorPublic.Left - 1, RegionIndicatorPublic.Top)
+        End Using
 
         ' A new font is created on each paint and disposed by the Using block.
         Using ft As Font = GetFont()
@@ -253,7 +255,9 @@ Public Class IMDIMessageCenter
         pe.Graphics.SmoothingMode = SmoothingMode.HighQuality
         pe.Graphics.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
         pe.Graphics.CompositingQuality = CompositingQuality.HighQuality
-        pe.Graphics.DrawImageUnscaled(My.Resources.zpravy_pocet, RegionIndicatorPrivate.Left - 1, RegionIndicatorPrivate.Top)
+        Using badge As Bitmap = My.Resources.zpravy_pocet
+            pe.Graphics.DrawImageUnscaled(badge, RegionIndicatorPrivate.Left - 1, RegionIndicatorPrivate.Top)
+        End Using
 
         Using ft As Font = GetFont()
             Dim trf As TextFormatFlags = GetFlags()
@@ -268,7 +272,9 @@ Public Class IMDIMessageCenter
         End Using
     End Sub
     Private Sub PaintGroupSystem(pe As System.Windows.Forms.PaintEventArgs)
-        pe.Graphics.DrawImageUnscaled(My.Resources.zpravy_pocet, RegionIndicatorSystem.Left - 1, RegionIndicatorSystem.Top)
+        Using badge As Bitmap = My.Resources.zpravy_pocet
+            pe.Graphics.DrawImageUnscaled(badge, RegionIndicatorSystem.Left - 1, RegionIndicatorSystem.Top)
+        End Using
         pe.Graphics.SmoothingMode = SmoothingMode.HighQuality
         pe.Graphics.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
         pe.Graphics.CompositingQuality = CompositingQuality.HighQuality
@@ -287,7 +293,9 @@ Public Class IMDIMessageCenter
     End Sub
 
     Private Sub PaintGroupImportatnt(pe As System.Windows.Forms.PaintEventArgs)
-        pe.Graphics.DrawImageUnscaled(My.Resources.zpravy_pocet, RegionIndicatorImportatnt.Left - 1, RegionIndicatorImportatnt.Top)
+        Using badge As Bitmap = My.Resources.zpravy_pocet
+            pe.Graphics.DrawImageUnscaled(badge, RegionIndicatorImportatnt.Left - 1, RegionIndicatorImportatnt.Top)
+        End Using
         pe.Graphics.SmoothingMode = SmoothingMode.HighQuality
         pe.Graphics.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
         pe.Graphics.CompositingQuality = CompositingQuality.HighQuality
@@ -515,10 +523,12 @@ Public Class IMDIMessageCenter
             Select Case iSelectionState
                 Case ButtonSelectionStates.selected
                     Using tmp As Bitmap = IMDIStyle.ImageMainButtonActiveStrip
-                        e.Graphics.DrawImageUnscaled(tmp, 0, Height - My.Resources.strip_selected.Height, Width, My.Resources.strip_selected.Height)
+                        e.Graphics.DrawImageUnscaled(tmp, 0, Height - tmp.Height, Width, tmp.Height)
                     End Using
                 Case ButtonSelectionStates.selecting
-                    e.Graphics.DrawImageUnscaled(My.Resources.strip_selected_gray, 0, Height - My.Resources.strip_selected_gray.Height, Width, My.Resources.strip_selected_gray.Height)
+                    Using tmp As Bitmap = My.Resources.strip_selected_gray
+                        e.Graphics.DrawImageUnscaled(tmp, 0, Height - tmp.Height, Width, tmp.Height)
+                    End Using
             End Select
 
 
