@@ -109,10 +109,11 @@ Public Class IMDIResourceProgress
     End Sub
 
     Public Sub New(Proc As Process)
+      Proc.Refresh()
       _GDIObjects = GetGuiResourcesGDICount(Proc)
       _UserObjects = GetGuiResourcesUserCount(Proc)
-      _HandleCount = Process.GetCurrentProcess.HandleCount
-      _MemorySizeMB = Process.GetCurrentProcess.PagedMemorySize64 / 1024 / 1024
+      _HandleCount = Proc.HandleCount
+      _MemorySizeMB = Proc.PagedMemorySize64 / 1024 / 1024
     End Sub
 
   End Class
@@ -173,6 +174,7 @@ Public Class IMDIResourceProgress
         BGWorker.ReportProgress(0, _Progress)
         Threading.Thread.Sleep(500)
       Loop
+      e.Cancel = True
     Catch
     End Try
   End Sub
@@ -193,11 +195,15 @@ Public Class IMDIResourceProgress
   End Sub
 
   Private Sub BGWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BGWorker.RunWorkerCompleted
+    ' A cancelled run that ends after Started was called again is restarted here.
+    If iStarted AndAlso e.Cancelled Then
+      BGWorker.RunWorkerAsync()
+    End If
   End Sub
 
   Sub Started()
     ' If the worker is still busy, including one cancelled but not yet finished, no new run
-    ' starts.
+    ' starts here; a cancelled run is restarted when it completes.
     If BGWorker.IsBusy = False Then
       BGWorker.WorkerReportsProgress = True
       BGWorker.WorkerSupportsCancellation = True
