@@ -61,10 +61,10 @@ Public Class IMDISplitterVertical
 
   Private Sub IMDISplitterVertical_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
     Using _Bitmap As Bitmap = My.Resources.tecky_svisle
-      ' Centres on the clip rectangle, which matches the client area only on full repaints such as
-      ' those Resize requests.
-      Dim XPosition As Integer = CInt(((e.ClipRectangle.Width - _Bitmap.Width) / 2))
-      Dim YPosition As Integer = CInt(((e.ClipRectangle.Height - _Bitmap.Height) / 2))
+      ' Centres on the client area, so partial repaints draw the grip in the same place as full
+      ' repaints such as those Resize requests.
+      Dim XPosition As Integer = CInt(((ClientRectangle.Width - _Bitmap.Width) / 2))
+      Dim YPosition As Integer = CInt(((ClientRectangle.Height - _Bitmap.Height) / 2))
       e.Graphics.DrawImageUnscaled(_Bitmap, XPosition, YPosition)
     End Using
 
@@ -79,7 +79,7 @@ Public Class IMDISplitterVertical
           End Using
           e.Graphics.DrawImageUnscaled(_Bitmap, 0, 0)
         Case CornerTypes.MainMenuBG
-          Using TB As New TextureBrush(ImageResources.IMDIStatusBarBackgroundImage)
+          Using BG As Bitmap = ImageResources.IMDIStatusBarBackgroundImage, TB As New TextureBrush(BG)
             e.Graphics.FillRectangle(TB, New Rectangle(0, 0, _Bitmap.Width, _Bitmap.Height))
           End Using
           e.Graphics.DrawImageUnscaled(_Bitmap, 0, 0)
