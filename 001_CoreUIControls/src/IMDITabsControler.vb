@@ -150,6 +150,7 @@ Public Class IMDITabsControler
                 ' sizes are not refreshed because the count is unchanged.
                 If c1.FormType = e.Tab.Form.GetType.ToString Then
                     c1.AddForm(e.Tab.Form)
+                    Painting.ResumeDrawing(Me)
                     Return
                 Else
                     c1.SetInactive()
@@ -163,6 +164,7 @@ Public Class IMDITabsControler
         ic.Dock = DockStyle.Top
         AutoSizeRefresh()
         AutoScrollRefresh(False)
+        Painting.ResumeDrawing(Me)
     End Sub
 
     Public Event OnSlectedItemChanged(ByVal e As IMDITabsControlerItem)
@@ -178,10 +180,9 @@ Public Class IMDITabsControler
 
     Private Sub iMDIController_TabSelecting(ByVal sender As Object, ByVal e As CancelableMdiTabEventArgs) Handles iMDIController.TabSelecting
 
-        ' Selection is refused while the active child is exclusive within its form. The active
-        ' child must be an IForm, since CType throws otherwise.
+        ' Selection is refused while the active child is an IForm exclusive within its form.
         If Me.iMDIController.MdiParent.ActiveMdiChild IsNot Nothing Then
-            If CType(Me.iMDIController.MdiParent.ActiveMdiChild, IForm).Exclusive = IForm.ExclusivityLevel._exclusivewithinform Then
+            If TypeOf Me.iMDIController.MdiParent.ActiveMdiChild Is IForm AndAlso CType(Me.iMDIController.MdiParent.ActiveMdiChild, IForm).Exclusive = IForm.ExclusivityLevel._exclusivewithinform Then
                 e.Cancel = True
             Else
                 ' Drawing is resumed in the TabSelected handler.
@@ -198,7 +199,7 @@ Public Class IMDITabsControler
 
         ' Exclusive-within-form forms never mark an entry active and never raise TabSelected.
         ' The exclusivity check below still runs for them.
-        If Not CType(e.Tab.Form, IForm).Exclusive = IForm.ExclusivityLevel._exclusivewithinform Then
+        If Not (TypeOf e.Tab.Form Is IForm AndAlso CType(e.Tab.Form, IForm).Exclusive = IForm.ExclusivityLevel._exclusivewithinform) Then
             For Each c As Object In Me.TabContainer.Controls
                 If TypeOf c Is IMDITabsControlerItem Then
                     Dim c1 As IMDITabsControlerItem = DirectCast(c, IMDITabsControlerItem)
