@@ -194,9 +194,12 @@ Public Class IMDITabsControlerItem
 	End Sub
 
 	Private Sub CloseForms()
+		Dim previousState As ItemState = State
+		Dim drawingSuspended As Boolean = False
 		Try
 			If Forms.Count > 0 Then
 				Painting.SuspendDrawing(Me)
+				drawingSuspended = True
 				Dim counter As Integer
 				' Before an active tab closes its windows, the first MDI child of a different form
 				' type is brought forward, so focus moves to another group.
@@ -217,11 +220,11 @@ Public Class IMDITabsControlerItem
 				PGClosing.Maximum = Forms.Count
 				PGClosing.Visible = True
 				Painting.ResumeDrawing(Me)
+				drawingSuspended = False
 				counter = 1
-				' This loop ends only when something takes closed forms out of Forms, as
-				' RemoveForm does. Close alone does not shrink the list, so Forms(0) is always the
-				' next form still open.
-				Do While Forms.Count <> 0
+				' Each form is closed once, taken from a copy of the list. Forms that refuse to
+				' close stay in Forms, and the tab then leaves its closing state.
+				For Each f As Form In Forms.ToArray()
 					PGClosing.Value = counter
 					counter += 1
 					' Update and DoEvents let the bar and tab repaint between closes, since the
@@ -230,12 +233,38 @@ Public Class IMDITabsControlerItem
 					Application.DoEvents()
 					' The handler is removed here because RemoveForm skips its cleanup once
 					' IsClosing is set.
-					RemoveHandler Forms(0).TextChanged, AddressOf TextChanged
-					Forms(0).Close()
-				Loop
+					RemoveHandler f.TextChanged, AddressOf TextChanged
+					f.Close()
+				Next
+				If Forms.Count > 0 Then
+					CancelClosing(previousState)
+				End If
 			End If
 		Catch ex As Exception
+			Diagnostics.Trace.WriteLine(ex.ToString())
+			If drawingSuspended Then
+				Painting.ResumeDrawing(Me)
+			End If
+			If Forms.Count > 0 Then
+				CancelClosing(previousState)
+			End If
 		End Try
+	End Sub
+
+	Private Sub CancelClosing(previousState As ItemState)
+		IsClosing = False
+		PGClosing.Value = PGClosing.Minimum
+		PGClosing.Visible = False
+		For Each f As Form In Forms
+			RemoveHandler f.TextChanged, AddressOf TextChanged
+			AddHandler f.TextChanged, AddressOf TextChanged
+		Next
+		If ActiveForm IsNot Nothing AndAlso Not Forms.Contains(ActiveForm) Then
+			ActiveForm = Forms(0)
+		End If
+		State = previousState
+		RefreshText()
+		Invalidate()
 	End Sub
 
 	Private Sub IMDITabsControlerItem_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
@@ -496,12 +525,14 @@ Public Class IMDITabsScrollBarThumb
 			e.Graphics.DrawImage(img, 0, Height - 2)
 		End Using
 
-		Using tBrush As New TextureBrush(My.Resources.scroller_drag1px_bg)
-			e.Graphics.FillRectangle(tBrush, 0, 2, Width, Height - 4)
+		Using bgImg As Image = My.Resources.scroller_drag1px_bg
+			Using tBrush As New TextureBrush(bgImg)
+				e.Graphics.FillRectangle(tBrush, 0, 2, Width, Height - 4)
+			End Using
 		End Using
 
-		Dim img_y As Integer = CInt((e.ClipRectangle.Height - My.Resources.scroller_drag.Height) / 2)
 		Using img As Image = My.Resources.scroller_drag
+			Dim img_y As Integer = CInt((Height - img.Height) / 2)
 			e.Graphics.DrawImage(img, 0, img_y)
 		End Using
 
