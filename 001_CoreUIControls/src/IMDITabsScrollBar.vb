@@ -64,7 +64,7 @@ Public Class IMDITabsScrollBar
         Thumb.Width = Track.Width
         ' With Maximum 100 and LargeChange 10 the thumb takes 10% of the track, so a 200 px track
         ' gives a 20 px thumb.
-        Dim ThumbPercent = 100 / Maximum * LargeChange
+        Dim ThumbPercent = If(Maximum = 0, 100.0, 100 / Maximum * LargeChange)
         Thumb.Height = CInt(Track.Height * (ThumbPercent / 100))
     End Sub
 
@@ -137,7 +137,7 @@ Public Class IMDITabsScrollBar
         Set(ByVal ScrollValue As Integer)
             ' The value is turned into pixels and then read back from the thumb position, so after
             ' rounding it can differ from what was assigned.
-            Dim nTop As Integer = CInt(ScrollValue / ValuePerPixel)
+            Dim nTop As Integer = If(Maximum = LargeChange, 0, CInt(ScrollValue / ValuePerPixel))
             If nTop <= 0 Then
                 Thumb.Top = 0
             ElseIf nTop >= Track.Height - Thumb.Height Then
@@ -150,8 +150,9 @@ Public Class IMDITabsScrollBar
     End Property
 
     Private Sub IMDITabsSrollBar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        Dim myPen As New Pen(Color.FromArgb(120, 120, 120))
-        e.Graphics.DrawRectangle(myPen, New Rectangle(0, 0, Width - 1, Height - 1))
+        Using myPen As New Pen(Color.FromArgb(120, 120, 120))
+            e.Graphics.DrawRectangle(myPen, New Rectangle(0, 0, Width - 1, Height - 1))
+        End Using
 
     End Sub
 
