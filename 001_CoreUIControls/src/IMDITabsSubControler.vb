@@ -195,6 +195,7 @@ Restart:
             Throw ex
         Finally
             SetLayout()
+            Core.UI.Controls.Painting.ResumeDrawing(Me)
         End Try
     End Sub
 
