@@ -198,7 +198,7 @@ Public Class IMDITabsSubControlerItem
       pe.Graphics.DrawImage(Righte, Me.Width - 3 - Me.Padding.Right, 0, 3, 33)
     End Using
 
-    Using brush As New TextureBrush(My.Resources.S_zalozka_gray_background)
+    Using bg = My.Resources.S_zalozka_gray_background, brush As New TextureBrush(bg)
       pe.Graphics.FillRectangle(brush, New Rectangle(New Point(3, 0), New Size(Me.Width - 6 - Me.Padding.Right, Me.Height)))
     End Using
 
@@ -216,7 +216,7 @@ Public Class IMDITabsSubControlerItem
       pe.Graphics.DrawImage(Right, Me.Width - 3 - Me.Padding.Right, 0, 3, 33)
     End Using
 
-    Using brush As New TextureBrush(My.Resources.S_zalozka_background)
+    Using bg = My.Resources.S_zalozka_background, brush As New TextureBrush(bg)
       pe.Graphics.FillRectangle(brush, New Rectangle(New Point(3, 0), New Size(Me.Width - 6 - Me.Padding.Right, Me.Height)))
     End Using
 
@@ -236,7 +236,7 @@ Public Class IMDITabsSubControlerItem
       pe.Graphics.DrawImage(Right, Me.Width - 3 - Me.Padding.Right, 0, 3, 33)
     End Using
 
-    Using brush As New TextureBrush(My.Resources.S_zalozka_hover_background)
+    Using bg = My.Resources.S_zalozka_hover_background, brush As New TextureBrush(bg)
       pe.Graphics.FillRectangle(brush, New Rectangle(New Point(3, 0), New Size(Me.Width - 6 - Me.Padding.Right, Me.Height)))
     End Using
 
