@@ -104,7 +104,7 @@ Public Class INumericEditor
 
     Private Sub ILabel_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If Not TSaver.EnableTranslationMode = TSaver.TranslatorMode._TranslateOnDemand Then Exit Sub
-        If AutoTranslate Then
+        If AutoTranslate And Not DynamicValue Then
             If e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Windows.Forms.Keys.Control Then
                 Dim frmT As New frmTranslator(Me, "nulltext", OriginValue)
                 If frmT.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -313,7 +313,7 @@ Public Class INumericEditor
         End Get
         Set(value As Object)
             ' Math.Round rounds midpoints to even, e.g. 0.125 becomes 0.12 with 2 digits.
-            If AutoRound Then
+            If AutoRound AndAlso value IsNot Nothing AndAlso Not IsDBNull(value) Then
                 MyBase.Value = Math.Round(value, UI.CurrencyDigits)
             Else
                 MyBase.Value = value
