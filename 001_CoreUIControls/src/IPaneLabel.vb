@@ -222,6 +222,7 @@ Public Class IPaneLabel
         If TextRenderer.MeasureText(Text, fnt).Width >= targetWidth Then Return fnt
         While TextRenderer.MeasureText(Text, fnt).Width <= targetWidth And emSize <= MaxSize
             emSize += 1
+            fnt.Dispose()
             fnt = New Font("Calibri", emSize, style, GraphicsUnit.Point)
         End While
 
