@@ -44,7 +44,9 @@ Public Class IPropertyGrid
             Return l
         End Get
     End Property
+    Private ReadOnly Visiting As New HashSet(Of Type)
     Private Sub GetProperties(ByRef Obj As Type, ByRef List As List(Of PropertyInfo))
+        If Not Visiting.Add(Obj) Then Return
         Try
             ' DeclaredOnly leaves out inherited properties.
             For Each p As Reflection.PropertyInfo In Obj.GetProperties(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.DeclaredOnly)
@@ -60,6 +62,8 @@ Public Class IPropertyGrid
             Next
         Catch ex As Exception
             Throw ex
+        Finally
+            Visiting.Remove(Obj)
         End Try
     End Sub
     Public Class PropertyInfo
