@@ -86,7 +86,7 @@ Public Class IStandardButton : Inherits UltraButton : Implements ITranslatable,I
     ''' </summary>
     Private Sub ILabel_MouseDown(sender As Object, e As Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If TSaver.EnableTranslationMode = TSaver.TranslatorMode._TranslateOnDemand Then
-            If Me.AutoTranslate Then
+            If Me.AutoTranslate And Not Me.DynamicValue Then
                 If e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Keys.Control Then
                     Dim _transframe As New frmTranslator(CType(Me, ITranslatable), "text", Me.OriginValue)
                     If _transframe.ShowDialog = DialogResult.OK Then
