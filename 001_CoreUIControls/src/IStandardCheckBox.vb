@@ -72,7 +72,7 @@ Public Class IStandardCheckBox
 
 	Private Sub ILabel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
 		If EnableTranslationMode = TSaver.TranslatorMode._TranslateOnDemand Then
-			If Me.AutoTranslate Then
+			If Me.AutoTranslate And Not Me.DynamicValue Then
 				' Ctrl+left click opens the translator keyed by the original caption, not the
 				' current text.
 				If e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Keys.Control Then
