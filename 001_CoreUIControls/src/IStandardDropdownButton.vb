@@ -59,7 +59,7 @@ Public Class IStandardDropdownButton
     End Sub
     Private Sub ILabel_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
         If TSaver.EnableTranslationMode <> TSaver.TranslatorMode._TranslateOnDemand Then Return
-        If AutoTranslate = True Then
+        If AutoTranslate = True And DynamicValue = False Then
             If e.Button = MouseButtons.Left And ModifierKeys = Keys.Control Then
                 Dim frmTranslator As New frmTranslator(Me, "text", OriginValue)
                 If frmTranslator.ShowDialog = DialogResult.OK Then
