@@ -65,7 +65,7 @@ Public Class IStandardOption
     End Sub
     Private Sub ILabel_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If TSaver.EnableTranslationMode = TSaver.TranslatorMode._TranslateOnDemand Then
-            If AutoTranslate Then
+            If AutoTranslate And Not DynamicValue Then
 
                 ' Keys.Control must be the only modifier, so Ctrl+Shift+click does nothing. The
                 ' translator gets the original caption, not the translated one shown.
