@@ -70,8 +70,8 @@ Public Class ITabControl
         End If
     End Sub
     ''' <summary>
-    ''' Ctrl+left-click on a tab opens the translator for that tab's source caption. OriginValues
-    ''' holds the key only after Translate has run for that tab.
+    ''' Ctrl+left-click on a tab opens the translator for that tab's source caption. A tab that
+    ''' Translate has not yet seen is added to OriginValues with its current caption.
     ''' </summary>
     Private Sub IListView_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If TSaver.EnableTranslationMode = TSaver.TranslatorMode._TranslateOnDemand Then
@@ -82,6 +82,7 @@ Public Class ITabControl
                         Dim tab As Infragistics.Win.UltraWinTabControl.UltraTab = TabFromPoint(e.Location)
                         If tab.Key.Length = 0 Then
                             Dim VerticalTabUniqueKey As String = "Tab_index" & tab.Index
+                            If Not OriginValues.ContainsKey(VerticalTabUniqueKey) Then OriginValues.Add(VerticalTabUniqueKey, tab.Text)
                             Dim t As New frmTranslator(Me, VerticalTabUniqueKey, OriginValues.Item(VerticalTabUniqueKey))
                             If t.ShowDialog = Windows.Forms.DialogResult.OK Then
                                 tab.Text = TSaver.LoadObjectOnDemand(Me, VerticalTabUniqueKey, OriginValues.Item(VerticalTabUniqueKey), TSaver.ActiveLanguage, True)
@@ -92,6 +93,7 @@ Public Class ITabControl
                             t.Dispose()
                         Else
                             Dim VerticalTabUniqueKey As String = "Tab_" & tab.Key
+                            If Not OriginValues.ContainsKey(VerticalTabUniqueKey) Then OriginValues.Add(VerticalTabUniqueKey, tab.Text)
                             Dim t As New frmTranslator(Me, VerticalTabUniqueKey, OriginValues.Item(VerticalTabUniqueKey))
                             If t.ShowDialog = Windows.Forms.DialogResult.OK Then
                                 tab.Text = TSaver.LoadObjectOnDemand(Me, VerticalTabUniqueKey, OriginValues.Item(VerticalTabUniqueKey), TSaver.ActiveLanguage, True)
