@@ -86,15 +86,17 @@ Public Class ITilePanelLabel
 			Dim size As Integer = 50
 
 			' Steps down by 2 from 50 until a fixed sample string fits the height, so the size
-			' depends only on the region height, not on MainText. The region must fit some
-			' positive size, or the Font constructor throws once size reaches zero.
+			' depends only on the region height, not on MainText. A region that fits no size
+			' down to 2 keeps the smallest size 2.
 			While True
 				Dim region As Integer = MainTextRegion.Height
-				If TextRenderer.MeasureText("1000000", New Font("Calibri", size, FontStyle.Regular)).Height <= region Then
-					Exit While
-				Else
-					size -= 2
-				End If
+				Using fnt As New Font("Calibri", size, FontStyle.Regular)
+					If size <= 2 OrElse TextRenderer.MeasureText("1000000", fnt).Height <= region Then
+						Exit While
+					Else
+						size -= 2
+					End If
+				End Using
 			End While
 
 			Return size
@@ -128,13 +130,15 @@ Public Class ITilePanelLabel
 
 			While True
 				Dim region As Size = MainValueRegion.Size
-				' Both width and height must fit. An empty MainValue measures as Size.Empty,
-				' so it keeps size 80.
-				If TextRenderer.MeasureText(iMainValue, New Font("Calibri", size, FontStyle.Regular)).Height <= region.Height And TextRenderer.MeasureText(iMainValue, New Font("Calibri", size, FontStyle.Regular)).Width <= region.Width Then
-					Exit While
-				Else
-					size -= 2
-				End If
+				' Both width and height must fit, or the smallest size 2 is kept. An empty
+				' MainValue measures as Size.Empty, so it keeps size 80.
+				Using fnt As New Font("Calibri", size, FontStyle.Regular)
+					If size <= 2 OrElse (TextRenderer.MeasureText(iMainValue, fnt).Height <= region.Height And TextRenderer.MeasureText(iMainValue, fnt).Width <= region.Width) Then
+						Exit While
+					Else
+						size -= 2
+					End If
+				End Using
 			End While
 
 			Return size
@@ -191,7 +195,7 @@ Public Class ITilePanelLabel
 			Dim style As FontStyle = Drawing.FontStyle.Regular
 
 			Using fnt As New Font("Calibri", 16, FontStyle.Bold)
-				width = TextRenderer.MeasureText(AdditionalValue, Font).Width + 30
+				width = TextRenderer.MeasureText(AdditionalValue, fnt).Width + 30
 			End Using
 
 			With AdditionalInfoRectangle
