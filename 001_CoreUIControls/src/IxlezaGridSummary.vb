@@ -54,6 +54,7 @@ Public Class IxlezaGridSummary
             ufinalItem.SubItems("Hodnota").Value = Format(grd.Selected.Rows.Count, "")
             ufinalItem.Appearance.ForeColor = Color.Gray
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
