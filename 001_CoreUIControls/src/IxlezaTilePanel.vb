@@ -384,6 +384,25 @@ Public Class IxlezaTilePanel
     Private Class TileCreationFilter
         Implements Infragistics.Win.IUIElementCreationFilter
 
+        ' Each My.Resources access returns a new Bitmap, so the images are loaded once and
+        ' shared by every header rebuild.
+        Private Shared ReadOnly ImgClose As Drawing.Image = My.Resources.S_cross
+        Private Shared ReadOnly ImgCloseHot As Drawing.Image = My.Resources.S_cross_red
+        Private Shared ReadOnly ImgMin As Drawing.Image = My.Resources.Toolbar_Minimize_16_grey_A
+        Private Shared ReadOnly ImgMinHot As Drawing.Image = My.Resources.Toolbar_Minimize_16_blue2_A
+        Private Shared ReadOnly ImgMax As Drawing.Image = My.Resources.Toolbar_Maximize_16_grey_A
+        Private Shared ReadOnly ImgMaxHot As Drawing.Image = My.Resources.Toolbar_Maximize_16_blue2_A
+        Private Shared ReadOnly ImgConfigure As Drawing.Image = My.Resources.Toolbar_Configure_16_grey
+        Private Shared ReadOnly ImgConfigureHot As Drawing.Image = My.Resources.Toolbar_Configure_16_blue2
+        Private Shared ReadOnly ImgRefresh As Drawing.Image = My.Resources.Toolbar_Refresh_16_grey_C
+        Private Shared ReadOnly ImgRefreshHot As Drawing.Image = My.Resources.Toolbar_Refresh_16_blue2_C
+        Private Shared ReadOnly ImgExport As Drawing.Image = My.Resources.Toolbar_Save_16_grey
+        Private Shared ReadOnly ImgExportHot As Drawing.Image = My.Resources.Toolbar_Save_16_blue2
+        Private Shared ReadOnly ImgPrint As Drawing.Image = My.Resources.Toolbar_Print_16_grey
+        Private Shared ReadOnly ImgPrintHot As Drawing.Image = My.Resources.Toolbar_Print_16_blue2
+        Private Shared ReadOnly ImgMenu As Drawing.Image = My.Resources.iko_hlavni_menu
+        Private Shared ReadOnly ImgMenuHot As Drawing.Image = My.Resources.iko_hlavni_menu_blue2
+
 
         Public Sub AfterCreateChildElements(parent As Infragistics.Win.UIElement) Implements Infragistics.Win.IUIElementCreationFilter.AfterCreateChildElements
 
@@ -403,7 +422,7 @@ Public Class IxlezaTilePanel
                 ' is Large. When some tile is maximized, the other tiles keep just their
                 ' Maximize button.
                 If Tile.ShowCloseButton And (Tile.State = TileState.Large Or tilePanel.LargeTiles.Count = 0) Then
-                    cb = New CaptionButtonUIElement(parent, My.Resources.S_cross, My.Resources.S_cross_red, "Close")
+                    cb = New CaptionButtonUIElement(parent, ImgClose, ImgCloseHot, "Close")
                     cb.HotTracking = True
                     R = parent.RectInsideBorders
                     R.Width = 26
@@ -423,9 +442,9 @@ Public Class IxlezaTilePanel
                 ' Large tile gets the minimize icon, but the key stays "Maximize" either way.
                 If Tile.ShowMaxButton Then
                     If Tile.State = TileState.Large Then
-                        cb = New CaptionButtonUIElement(parent, My.Resources.Toolbar_Minimize_16_grey_A, My.Resources.Toolbar_Minimize_16_blue2_A, "Maximize")
+                        cb = New CaptionButtonUIElement(parent, ImgMin, ImgMinHot, "Maximize")
                     Else
-                        cb = New CaptionButtonUIElement(parent, My.Resources.Toolbar_Maximize_16_grey_A, My.Resources.Toolbar_Maximize_16_blue2_A, "Maximize")
+                        cb = New CaptionButtonUIElement(parent, ImgMax, ImgMaxHot, "Maximize")
                     End If
                     R = parent.RectInsideBorders
                     R.Width = 26
@@ -437,7 +456,7 @@ Public Class IxlezaTilePanel
                 End If
 
                 If Tile.ShowConfigureButton And (Tile.State = TileState.Large Or tilePanel.LargeTiles.Count = 0) Then
-                    cb = New CaptionButtonUIElement(parent, My.Resources.Toolbar_Configure_16_grey, My.Resources.Toolbar_Configure_16_blue2, "Configure")
+                    cb = New CaptionButtonUIElement(parent, ImgConfigure, ImgConfigureHot, "Configure")
                     R = parent.RectInsideBorders
                     R.Width = 26
                     R.Height = 26
@@ -449,7 +468,7 @@ Public Class IxlezaTilePanel
 
 
                 If Tile.ShowRefreshButton And (Tile.State = TileState.Large Or tilePanel.LargeTiles.Count = 0) Then
-                    cb = New CaptionButtonUIElement(parent, My.Resources.Toolbar_Refresh_16_grey_C, My.Resources.Toolbar_Refresh_16_blue2_C, "Refresh")
+                    cb = New CaptionButtonUIElement(parent, ImgRefresh, ImgRefreshHot, "Refresh")
                     R = parent.RectInsideBorders
                     R.Width = 26
                     R.Height = 26
@@ -460,7 +479,7 @@ Public Class IxlezaTilePanel
                 End If
 
                 If Tile.ShowExportButton And (Tile.State = TileState.Large Or tilePanel.LargeTiles.Count = 0) Then
-                    cb = New CaptionButtonUIElement(parent, My.Resources.Toolbar_Save_16_grey, My.Resources.Toolbar_Save_16_blue2, "Export")
+                    cb = New CaptionButtonUIElement(parent, ImgExport, ImgExportHot, "Export")
                     R = parent.RectInsideBorders
                     R.Width = 26
                     R.Height = 26
@@ -471,7 +490,7 @@ Public Class IxlezaTilePanel
                 End If
 
                 If Tile.ShowPrintButton And (Tile.State = TileState.Large Or tilePanel.LargeTiles.Count = 0) Then
-                    cb = New CaptionButtonUIElement(parent, My.Resources.Toolbar_Print_16_grey, My.Resources.Toolbar_Print_16_blue2, "Print")
+                    cb = New CaptionButtonUIElement(parent, ImgPrint, ImgPrintHot, "Print")
                     R = parent.RectInsideBorders
                     R.Width = 26
                     R.Height = 26
@@ -482,7 +501,7 @@ Public Class IxlezaTilePanel
                 End If
 
                 If Tile.ShowMenuButton And (Tile.State = TileState.Large Or tilePanel.LargeTiles.Count = 0) Then
-                    cb = New CaptionButtonUIElement(parent, My.Resources.iko_hlavni_menu, My.Resources.iko_hlavni_menu_blue2, "Menu")
+                    cb = New CaptionButtonUIElement(parent, ImgMenu, ImgMenuHot, "Menu")
                     R = parent.RectInsideBorders
                     R.Width = 26
                     R.Height = 26
