@@ -62,7 +62,7 @@ Namespace PropertyTranslate.LocalizedPropertyGrid
                         descriptionKey = CType(attr, LocalizedPropertyAttribute).Description
                     End If
                 Next
-                If descriptionKey.Length = 0 Then descriptionKey = basePropertyDescriptor.Description
+                If String.IsNullOrEmpty(descriptionKey) Then descriptionKey = basePropertyDescriptor.Description
                 translated = TSaver.TranslateObject(descriptionKey)
                 ' Unlike DisplayName, an untranslated description becomes an empty string rather
                 ' than the key.
