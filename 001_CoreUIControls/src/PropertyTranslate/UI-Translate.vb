@@ -202,7 +202,7 @@ Namespace PropertyTranslate
                     lvi.Key = xList.ToString
                     lvi.Value = GetEnumDescription(xList).ToString
                     lv.Items.Add(lvi)
-                    If Val(lvi.Key & "") = DefaultIndex Then
+                    If CInt(xList) = DefaultIndex Then
                         lvi.Activate()
                         lv.SelectedItems.Add(lvi)
                     End If
