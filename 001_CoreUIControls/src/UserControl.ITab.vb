@@ -615,9 +615,9 @@ Public Class ITab
                                                                                drawParams.Element.Rect.Width, drawParams.Element.Rect.Height - 3)
 
                                                 ' TileFlipXY tiles the shared background image with
-                                                ' mirroring. The brush is disposed right after the
-                                                ' fill.
-                                                Using theBackgroundBrush As New TextureBrush(IMDIStyle.ImageBackground, Drawing2D.WrapMode.TileFlipXY)
+                                                ' mirroring. The brush and its image are disposed right
+                                                ' after the fill.
+                                                Using theBackgroundImage As Bitmap = IMDIStyle.ImageBackground, theBackgroundBrush As New TextureBrush(theBackgroundImage, Drawing2D.WrapMode.TileFlipXY)
                                                     drawParams.Graphics.FillRectangle(theBackgroundBrush, theBackgroundRectangle)
                                                 End Using
 
@@ -788,7 +788,7 @@ Public Class ITab
                                 Dim theRectangle = New RectangleF(thePoint, New SizeF(34, uiButtonElement.Rect.Height + 2))
                                 Using theFont As Font = GetFont()
                                     ' The Integer is converted implicitly to its string form.
-                                    drawParams.Graphics.DrawString(theIndicatorValue, theFont, New SolidBrush(Color.Black), theRectangle, format)
+                                    drawParams.Graphics.DrawString(theIndicatorValue, theFont, Brushes.Black, theRectangle, format)
                                 End Using
                             End Using
                         End If
@@ -1038,15 +1038,24 @@ Public Class ITab
                     theCustomButton.Rect = theButtonRectangle
                     theCustomButton.HotTracking = True
 
+                    ' Remove the button from an earlier rebuild ...
+                    For Each theOldChild As Infragistics.Win.UIElement In parent.Parent.ChildElements
+                        If TypeOf (theOldChild) Is ITabCustomButton Then
+                            parent.Parent.ChildElements.Remove(theOldChild)
+                            theOldChild.Dispose()
+                            Exit For
+                        End If
+                    Next
+
                     ' Add the son ...
                     parent.Parent.ChildElements.Add(theCustomButton)
                 Else
 
                     ' Remove any buttons ...
-                    For Each theChild As Infragistics.Win.UIElement In parent.ChildElements
+                    For Each theChild As Infragistics.Win.UIElement In parent.Parent.ChildElements
                         ' If the element is a button ...
                         If TypeOf (theChild) Is ITabCustomButton Then
-                            parent.ChildElements.Remove(theChild)
+                            parent.Parent.ChildElements.Remove(theChild)
                             theChild.Dispose()
                             Return
                         End If
