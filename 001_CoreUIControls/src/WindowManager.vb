@@ -8,7 +8,12 @@ Public Class WindowManager
     End Sub
     Public Sub RefreshForms()
         ' Drops the previous entries so that each refresh shows only the forms open now.
+        Dim oldEntries(Controls.Count - 1) As Control
+        Controls.CopyTo(oldEntries, 0)
         Controls.Clear()
+        For Each oldEntry As Control In oldEntries
+            oldEntry.Dispose()
+        Next
         For Each frm As Form In Application.OpenForms
             ' Lists only non-modal top-level forms; dialogs and MDI children are skipped.
             If Not frm.Modal And Not frm.IsMdiChild Then
