@@ -69,6 +69,10 @@ Public Class frmEditImage
 
             InitializeComponent()
 
+            txtAlt.Text = Alt
+            txtTitle.Text = Title
+            txtURL.Text = Src
+
             cmbAlign.Items.Add(0, TSaver.TranslateObject("Bez zarovnání"))
             cmbAlign.Items.Add(1, TSaver.TranslateObject("Vlevo"))
             cmbAlign.Items.Add(2, TSaver.TranslateObject("Vpravo"))
@@ -117,7 +121,10 @@ Public Class frmEditImage
 
                     'vybrani pomoci memory stream
                     Dim memoryStream As New IO.MemoryStream(Convert.FromBase64String(s(1)))
-                    Dim img As New Bitmap(memoryStream)
+                    Dim img As Bitmap
+                    Using srcImg As New Bitmap(memoryStream)
+                        img = New Bitmap(srcImg)
+                    End Using
                     memoryStream.Close()
 
                     UltraPictureBox1.Image = img
@@ -177,7 +184,10 @@ Public Class frmEditImage
 
                         'vybrani pomoci memory stream
                         Dim memoryStream As New IO.MemoryStream(res)
-                        Dim img As New Bitmap(memoryStream)
+                        Dim img As Bitmap
+                        Using srcImg As New Bitmap(memoryStream)
+                            img = New Bitmap(srcImg)
+                        End Using
                         memoryStream.Close()
 
                         UltraPictureBox1.Image = img
@@ -358,7 +368,10 @@ Public Class frmEditImage
 
                     'Podle stahovací metody
                     Dim memoryStream As New IO.MemoryStream(res)
-                    Dim img As New Bitmap(memoryStream)
+                    Dim img As Bitmap
+                    Using srcImg As New Bitmap(memoryStream)
+                        img = New Bitmap(srcImg)
+                    End Using
                     memoryStream.Close()
 
                     UltraPictureBox1.Image = img
@@ -421,7 +434,9 @@ Public Class frmEditImage
 
                 Dim newImg As Image = Nothing
                 Try
-                    newImg = Image.FromFile(ofd.FileName)
+                    Using fileImg As Image = Image.FromFile(ofd.FileName)
+                        newImg = New Bitmap(fileImg)
+                    End Using
                 Catch ex As Exception
                     newImg = Nothing
                 End Try
@@ -429,10 +444,10 @@ Public Class frmEditImage
 
                 If Not IsNothing(newImg) Then
 
+                    iHeight = newImg.Height
+                    iWidth = newImg.Width
                     nmHeight.Value = newImg.Height
-                    iHeight = nmHeight.Value
                     nmWidth.Value = newImg.Width
-                    iWidth = nmWidth.Value
 
                     nmVSpace.Value = 0
                     nmHSpace.Value = 0
