@@ -71,6 +71,7 @@ Public Class frmTranslator
             End While
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Me.DialogResult = DialogResult.None
         End Try
     End Sub
 
@@ -166,6 +167,9 @@ Public Class frmTranslator
         ' Any close other than Save discards the edits.
         If Me.DialogResult = DialogResult.OK Then
             Ulozit()
+            If Me.DialogResult = DialogResult.None Then
+                e.Cancel = True
+            End If
         End If
 
     End Sub
