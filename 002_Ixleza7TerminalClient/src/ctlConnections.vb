@@ -14,6 +14,7 @@ Public Class ctlConnections
     ''' forms are not MDI children, so every MdiChildren search is followed by a lookup here.
     ''' </summary>
     Private FullScreenFormsCollection As Collection = Nothing
+    Private ConnectionListLoadFailed As Boolean = False
 
     Public Sub New()
         InitializeComponent()
@@ -275,8 +276,10 @@ Public Class ctlConnections
                     fdl.Filter &= "XML file (*.xml)|*.xml"
                     ' Loading replaces the whole list. Saving with no argument then writes it to
                     ' the default file, which is how import overwrites the current settings.
-                    If fdl.ShowDialog = Windows.Forms.DialogResult.OK Then LoadConnectionList(fdl.FileName)
-                    SaveConnectionList()
+                    If fdl.ShowDialog = Windows.Forms.DialogResult.OK Then
+                        LoadConnectionList(fdl.FileName)
+                        If ConnectionListLoadFailed = False Then SaveConnectionList() Else LoadConnectionList()
+                    End If
                 End If
 
             Case "About"
@@ -312,6 +315,7 @@ Public Class ctlConnections
         Try
             ' Clearing happens before BeginUpdate. Because Exit Sub on a missing file still runs
             ' Finally, the EndUpdate there always pairs with BeginUpdate.
+            ConnectionListLoadFailed = False
             lstConnections.Items.Clear()
             lstConnections.Groups.Clear()
             lstConnections.BeginUpdate()
@@ -392,9 +396,13 @@ Public Class ctlConnections
                 Catch
                     s.ConnectionMultiMon = False
                 End Try
+                Try
+                    s.ConnectionUserLogOut = x.Attributes("UserLogOut").Value
+                Catch
+                End Try
                 AddConnectionToList(s)
             Next
-        Catch ex As Exception : MsgBox("Chyba v: " & System.Reflection.MethodBase.GetCurrentMethod.ToString & vbNewLine & ex.Message.ToString)
+        Catch ex As Exception : ConnectionListLoadFailed = True : MsgBox("Chyba v: " & System.Reflection.MethodBase.GetCurrentMethod.ToString & vbNewLine & ex.Message.ToString)
         Finally
             ' Runs in Finally, so the buttons match the list even after a failed load.
             SetButtonLayout()
@@ -496,6 +504,7 @@ Public Class ctlConnections
               at = xmlDoc.CreateAttribute("CertFile") : at.Value = .ConnectionCertFileName : xa.Attributes.Append(at)
               at = xmlDoc.CreateAttribute("FullScreen") : at.Value = .ConnectionFullScreen : xa.Attributes.Append(at)
               at = xmlDoc.CreateAttribute("MultiMon") : at.Value = .ConnectionMultiMon : xa.Attributes.Append(at)
+              at = xmlDoc.CreateAttribute("UserLogOut") : at.Value = .ConnectionUserLogOut : xa.Attributes.Append(at)
             End With
           End If
         End With
