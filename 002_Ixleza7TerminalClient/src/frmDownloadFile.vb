@@ -20,7 +20,13 @@ Public Class frmDownloadFile
     Private Sub Start()
         Try
             _wc.DownloadFileAsync(New Uri(_FileURL), _FileDestination)
-        Catch
+        Catch ex As Exception
+            ' The form is not shown yet, so the error is reported and the form closed once it is.
+            AddHandler Me.Shown, Sub()
+                                     MsgBox(ex.Message)
+                                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
+                                     Me.Close()
+                                 End Sub
         End Try
     End Sub
 
