@@ -147,7 +147,7 @@ Public Class ITimeEditor
 
   Private Sub ILabel_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
     If TSaver.EnableTranslationMode = TSaver.TranslatorMode._TranslateOnDemand Then
-      If AutoTranslate Then
+      If AutoTranslate And Not DynamicValue Then
         ' ModifierKeys must equal Control exactly, so Ctrl+Shift+click does not open the dialog.
         If e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Windows.Forms.Keys.Control Then
           Dim frm As New frmTranslator(Me, "nulltext", OriginValue)
