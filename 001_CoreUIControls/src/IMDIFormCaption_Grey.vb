@@ -31,6 +31,8 @@ Public Class IMDIFormCaption_Grey
     Public Sub New()
         Me.DoubleBuffered = True
         Me.SetStyle(ControlStyles.ContainerControl, True)
+        ' Double-clicks are handled in MouseDown only, so the DoubleClick event is not raised.
+        Me.SetStyle(ControlStyles.StandardDoubleClick, False)
 
         ' Binds the toolbar to this panel before CreateBaseMenu adds tools to it.
         ITools.DockWithinContainer = Me
@@ -158,11 +160,11 @@ Public Class IMDIFormCaption_Grey
     End Sub
 
     Private Sub IMDIFormCaption_Layout(sender As Object, e As LayoutEventArgs) Handles Me.Layout
-        ' Re-applied on every layout pass, so any outside change to the height, background or
-        ' padding is undone at the next layout. The 120 px left padding keeps docked children
-        ' clear of the logo that Paint draws at x 15..87.
+        ' Re-applied on every layout pass, so any outside change to the height or padding is
+        ' undone at the next layout; the background is set while it is empty. The 120 px left
+        ' padding keeps docked children clear of the logo that Paint draws at x 15..87.
         Me.Height = 32
-        Me.BackgroundImage = My.Resources.gray_bg
+        If Me.BackgroundImage Is Nothing Then Me.BackgroundImage = My.Resources.gray_bg
         Me.Padding = New Padding(120, 0, 0, 0)
     End Sub
 
@@ -386,8 +388,9 @@ Public Class IMDIFormCaption_Grey
 #End Region
 
     ''' <summary>
-    ''' Hidden from the designer and kept out of serialization because the Layout handler overwrites
-    ''' the background on every pass. CaptionButton copies this image as its own background.
+    ''' Hidden from the designer and kept out of serialization because the Layout handler sets the
+    ''' background on any pass while it is empty. CaptionButton copies this image as its own
+    ''' background.
     ''' </summary>
     <EditorBrowsable(EditorBrowsableState.Never), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Shadows Property BackgroundImage As Image
@@ -548,15 +551,16 @@ Public Class IMDIFormCaption_Grey
             Do While iIsHighlighted
                 If iHighliteLevel = 0 Then
                     iHighliteLevel = 1
-                    Invalidate()
+                    InvalidateFromBlink(Me)
                     Threading.Thread.Sleep(800)
                 Else
                     iHighliteLevel = 0
-                    Invalidate()
+                    InvalidateFromBlink(Me)
                     Threading.Thread.Sleep(300)
                 End If
+                Threading.Thread.MemoryBarrier()
             Loop
-            Invalidate()
+            InvalidateFromBlink(Me)
         End Sub
 
         Sub New()
@@ -817,15 +821,16 @@ Public Class IMDIFormCaption_Grey
             Do While iIsHighlighted
                 If iHighliteLevel = 0 Then
                     iHighliteLevel = 1
-                    Invalidate()
+                    InvalidateFromBlink(Me)
                     Threading.Thread.Sleep(800)
                 Else
                     iHighliteLevel = 0
-                    Invalidate()
+                    InvalidateFromBlink(Me)
                     Threading.Thread.Sleep(300)
                 End If
+                Threading.Thread.MemoryBarrier()
             Loop
-            Invalidate()
+            InvalidateFromBlink(Me)
         End Sub
 
         Sub New()
@@ -1080,15 +1085,16 @@ Public Class IMDIFormCaption_Grey
             Do While iIsHighlighted
                 If iHighliteLevel = 0 Then
                     iHighliteLevel = 1
-                    Invalidate()
+                    InvalidateFromBlink(Me)
                     Threading.Thread.Sleep(800)
                 Else
                     iHighliteLevel = 0
-                    Invalidate()
+                    InvalidateFromBlink(Me)
                     Threading.Thread.Sleep(300)
                 End If
+                Threading.Thread.MemoryBarrier()
             Loop
-            Invalidate()
+            InvalidateFromBlink(Me)
         End Sub
 
         Sub New()
@@ -1314,5 +1320,15 @@ Public Class IMDIFormCaption_Grey
     End Class
 
 #End Region
+
+    ' The blink threads repaint through the thread that owns the button's handle.
+    Private Shared Sub InvalidateFromBlink(c As Control)
+        Try
+            If c.IsHandleCreated AndAlso Not c.IsDisposed Then
+                c.BeginInvoke(New MethodInvoker(AddressOf c.Invalidate))
+            End If
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
 
 End Class
