@@ -11,6 +11,7 @@ Public Class frmWelcome
 
     'uchová referenci na hlavní toolbar main toolbaru v MDI form
     Private MDITools As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = Nothing
+    Private ConnectionListLoadFailed As Boolean = False
 
     ''' <summary>
     ''' The list is loaded from the default file during construction, before the form is shown. A
@@ -174,16 +175,16 @@ Public Class frmWelcome
                     SaveConnectionList(Dlg.FileName)
                 End If
             Case "Import"
-                ' Confirmation comes before the file choice. The save at the end runs even if the
-                ' file dialog is cancelled.
+                ' Confirmation comes before the file choice. A file that fails to load is not
+                ' saved: the saved list is loaded back instead.
                 If MsgBox("Přepsat všechny aktuální nastavení připojení?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     Dim Dlg As New OpenFileDialog
                     Dlg.Multiselect = False
                     Dlg.Filter += "XML file (*.xml)|*.xml"
                     If Dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                         LoadConnectionList(Dlg.FileName)
+                        If ConnectionListLoadFailed Then LoadConnectionList() Else SaveConnectionList()
                     End If
-                    SaveConnectionList()
                 End If
             Case "About"
 
@@ -200,7 +201,7 @@ Public Class frmWelcome
         Try
             ' Items and groups are cleared before the file is checked or read. A missing file
             ' leaves the list empty, and a failure partway leaves only the sessions read so far.
-            ' An import then saves that state to the default file.
+            ConnectionListLoadFailed = False
             Me.lstConnections.Items.Clear()
             Me.lstConnections.Groups.Clear()
             lstConnections.BeginUpdate()
@@ -279,9 +280,15 @@ Public Class frmWelcome
                 Catch
                     setting.ConnectionCertFileName = ""
                 End Try
+                Try
+                    setting.ConnectionUserLogOut = CBool(node.Attributes("UserLogOut").Value)
+                Catch
+                    setting.ConnectionUserLogOut = False
+                End Try
                 AddConnectionToList(setting)
             Next
         Catch ex As Exception
+            ConnectionListLoadFailed = True
             MsgBox("Chyba v: " & System.Reflection.MethodBase.GetCurrentMethod.ToString() & vbCrLf & ex.Message.ToString())
         Finally
             SetButtonLayout()
@@ -419,6 +426,10 @@ Public Class frmWelcome
 
                         xmlNewAttr = xmlDocument.CreateAttribute("CertFile")
                         xmlNewAttr.Value = CStr(.ConnectionCertFileName)
+                        xmlNewNode.Attributes.Append(xmlNewAttr)
+
+                        xmlNewAttr = xmlDocument.CreateAttribute("UserLogOut")
+                        xmlNewAttr.Value = CStr(.ConnectionUserLogOut)
                         xmlNewNode.Attributes.Append(xmlNewAttr)
                     End With
 
