@@ -69,6 +69,18 @@ Public Class ControlsRulesTests
     End Sub
 #End Region
 
+#Region "Editors"
+    <Fact>
+    Public Sub RoundingNumericEditorCanBeCleared()
+        Dim price As New INumericEditor With {.Name = "numPrice", .AutoRound = True, .Value = 10}
+        Using f As New ControlsTestForm(price)
+            f.Open()
+            Assert.Null(Record.Exception(Sub() price.Value = DBNull.Value))
+            Assert.Null(Record.Exception(Sub() price.Value = Nothing))
+        End Using
+    End Sub
+#End Region
+
 #Region "Search bar"
     <Fact>
     Public Sub TextConditionFollowsTheSearchOptionAndActiveColumns()
