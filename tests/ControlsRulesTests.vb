@@ -126,6 +126,23 @@ Public Class ControlsRulesTests
     End Sub
 
     <Fact>
+    Public Sub SearchHeaderMakesRoomForTheGridLayoutButtonSetBeforeShowing()
+        Dim header As New IFormHeaderWithSearch
+        Using f As New ControlsTestForm(header)
+            header.ViewToolBox = True : header.ViewGridLayoutButton = True
+            f.Open()
+            Dim grid = Descendants(header).OfType(Of IFormButtonDropdown).Single()
+            Dim box = grid.Parent
+            Dim toolbox = box.Controls.OfType(Of IFormMainBarToolbox).Single()
+            Assert.Equal(grid.Width + toolbox.Width + 15, box.Width)
+        End Using
+    End Sub
+
+    Private Shared Function Descendants(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(child) {child}.Concat(Descendants(child)))
+    End Function
+
+    <Fact>
     Public Sub PresetPeriodsSetTheDateFields()
         Dim today = Date.Today
         Dim monday = today.AddDays(-((today.DayOfWeek + 6) Mod 7))
@@ -211,6 +228,21 @@ Public Class ControlsRulesTests
                               f.ICSCompareValues()
                           End Sub)
         Assert.Equal({"3/3/True", "5/5/True"}, perId.Select(Function(t) t.Item1))
+    End Sub
+
+    <Fact>
+    Public Sub AConfirmCancelledByAClosingHandlerIsReportedOnlyWhenTheFormCloses()
+        Dim price As New INumericEditor With {.Name = "numPrice", .Value = 10, .ICSEnabled = True, .ICSFieldDescription = "Cena"}
+        Dim tracked = Track(Sub(f)
+                                Dim keep = True
+                                AddHandler f.FormClosing, Sub(s, e)
+                                                              e.Cancel = keep : keep = False
+                                                          End Sub
+                                price.Value = 12.0
+                                f.Press(Keys.Control Or Keys.S)
+                                f.Press(Keys.Control Or Keys.S)
+                            End Sub, price)
+        Assert.Equal("Cena", Assert.Single(Assert.Single(tracked).Item2).FieldName)
     End Sub
 
     ' Shows a tracked form (ID 7, parent 1) holding the controls, runs the action and returns what
