@@ -127,6 +127,44 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
+    Public Sub L2_DoubleClickOnTheCaptionMaximisesTheWindow()
+        Using mdi As New IMDIForm
+            Dim caption As New IMDIFormCaption_Blue With {.Dock = DockStyle.Top}
+            mdi.Controls.Add(caption)
+            Dim window = mdi.Handle
+            ' A double-click as the mouse gives it to the caption: down, up, double-click, up.
+            Dim wndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            For Each m In {&H201, &H202, &H203, &H202}
+                wndProc.Invoke(caption, {Message.Create(caption.Handle, m, New IntPtr(1), New IntPtr(10 << 16 Or 400))})
+            Next
+            Assert.Equal(FormWindowState.Maximized, mdi.WindowState)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub L2_ResourceGaugeSamplesAgainWhenStartedRightAfterStopped()
+        Using gauge As New IMDIResourceProgress
+            Dim sampled = Function(seconds As Double)
+                              Dim until = Date.Now.AddSeconds(seconds)
+                              Do Until IMDIResourceProgress.Info IsNot Nothing OrElse Date.Now > until
+                                  Application.DoEvents() : Threading.Thread.Sleep(10)
+                              Loop
+                              Return IMDIResourceProgress.Info IsNot Nothing
+                          End Function
+            IMDIResourceProgress.Info = Nothing
+            gauge.Started()
+            Assert.True(sampled(5))
+            gauge.Stopped()
+            gauge.Started()
+            ' The stopped run ends within its 500 ms cycle; the gauge, started again, goes on sampling.
+            Threading.Thread.Sleep(1000) : Application.DoEvents()
+            IMDIResourceProgress.Info = Nothing
+            Assert.True(sampled(3))
+            gauge.Stopped()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub L4_F1ShowsTheShortcutsOfTheFormAndEscClosesThem()
         Using f As New ControlsTestForm(New IFormHeader)
             f.Open()
