@@ -127,6 +127,48 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
+    Public Sub L2_TabControllerKeepsAGroupWhoseFormRefusedToCloseAndClosesItNextTime()
+        Using mdi As New IMDIForm With {.IsMdiContainer = True}
+            Dim tabs As New Infragistics.Win.UltraWinTabbedMdi.UltraTabbedMdiManager With {.MdiParent = mdi}
+            Dim controler As New IMDITabsControler With {.Dock = DockStyle.Left, .Width = 250, .MDIController = tabs}
+            mdi.Controls.Add(controler)
+            mdi.Show()
+            Dim first As New ControlsTestForm With {.MdiParent = mdi}, second As New ControlsTestForm With {.MdiParent = mdi}
+            Dim asked = 0
+            ' Refuses the first close only, so a tab that asks again does not wait for ever.
+            AddHandler second.FormClosing, Sub(s, e)
+                                               asked += 1
+                                               e.Cancel = asked = 1
+                                           End Sub
+            first.Show() : second.Show() : Application.DoEvents()
+            Dim group = controler.Controls.OfType(Of Panel).SelectMany(Function(p) p.Controls.OfType(Of Panel)).SelectMany(Function(p) p.Controls.OfType(Of IMDITabsControlerItem)).Single()
+            Dim closeGroup = Sub()
+                                 Raise(group, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, group.Width - 15, 18, 0))
+                                 Raise(group, "OnClick", EventArgs.Empty)
+                             End Sub
+            closeGroup()
+            Assert.Equal({True, False, 1}, {first.IsDisposed, second.IsDisposed, asked})
+            Assert.Equal({second}, group.Forms)
+            closeGroup()
+            Assert.Equal({True, True, 2}, {second.IsDisposed, group.IsDisposed, asked})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub L2_TabControllerListsPlainFormsBesideIFormsAndSwitchesBetweenThem()
+        Using mdi As New IMDIForm With {.IsMdiContainer = True}
+            Dim tabs As New Infragistics.Win.UltraWinTabbedMdi.UltraTabbedMdiManager With {.MdiParent = mdi}
+            Dim controler As New IMDITabsControler With {.Dock = DockStyle.Left, .Width = 250, .MDIController = tabs}
+            mdi.Controls.Add(controler)
+            mdi.Show()
+            Dim plain As New Form With {.MdiParent = mdi, .Text = "Poznámky"}, own As New ControlsTestForm With {.MdiParent = mdi}
+            plain.Show() : own.Show() : plain.Activate() : Application.DoEvents()
+            Assert.Equal(2, controler.TabsCount)
+            Assert.Same(plain, mdi.ActiveMdiChild)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub L2_DoubleClickOnTheCaptionMaximisesTheWindow()
         Using mdi As New IMDIForm
             Dim caption As New IMDIFormCaption_Blue With {.Dock = DockStyle.Top}
