@@ -308,6 +308,53 @@ Public Class ControlsRulesTests
         Assert.Equal(0, panel.AddContainer(3, 1, c))
         Assert.Equal(4, c.StartTileIndex)
     End Sub
+    <Fact>
+    Public Sub CreditInfoLoadsTheCustomerAskedForLast()
+        Dim info As New ICustomerCreditInfo, asked As New Collections.Concurrent.ConcurrentQueue(Of Integer), gate As New Threading.ManualResetEventSlim
+        AddHandler info.GetData, Sub(id, ByRef d)
+                                     asked.Enqueue(id)
+                                     If id = 1 Then gate.Wait(10000)
+                                 End Sub
+        Using f As New ControlsTestForm(info)
+            f.Open()
+            info.InitAsync(1)
+            Pump(Function() asked.Count = 1)
+            info.InitAsync(2) ' while customer 1 is still loading
+            gate.Set()
+            Pump(Function() asked.Count = 2)
+        End Using
+        Assert.Equal({1, 2}, asked)
+    End Sub
+
+    <Fact>
+    Public Sub CustomerOverviewEndsLoadingWhenItsDataFails()
+        Dim failed As New ICustomerOverview With {.Size = New Drawing.Size(200, 200)}
+        Dim without As New ICustomerOverview With {.Size = New Drawing.Size(200, 200)}
+        AddHandler failed.GetData, Sub(id, ByRef d) Throw New InvalidOperationException("no database")
+        Using f As New ControlsTestForm(failed, without)
+            f.Open()
+            without.Init(5, Nothing)
+            failed.InitAsync(5)
+            Pump(Function() Picture(failed).SequenceEqual(Picture(without)))
+            Assert.Equal(Picture(without), Picture(failed))
+        End Using
+    End Sub
+
+    ' Runs the window's messages until the condition holds, for at most 10 seconds.
+    Private Shared Sub Pump(done As Func(Of Boolean))
+        Dim clock = Diagnostics.Stopwatch.StartNew()
+        While Not done() AndAlso clock.ElapsedMilliseconds < 10000
+            Application.DoEvents() : Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    Private Shared Function Picture(c As Control) As Byte()
+        Using bmp As New Drawing.Bitmap(c.Width, c.Height), png As New IO.MemoryStream
+            c.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, c.Width, c.Height))
+            bmp.Save(png, Drawing.Imaging.ImageFormat.Png)
+            Return png.ToArray()
+        End Using
+    End Function
 #End Region
 
 #Region "Licence"
