@@ -324,6 +324,18 @@ Public Class TerminalClientListTests
         Assert.Equal({"Gama"}, Names(ListFile))
     End Sub
 
+    <Theory, InlineData(Screen.Welcome), InlineData(Screen.Connections)>
+    Public Sub P8_ImportOfAFileThatIsNoConnectionListKeepsListAndFile(s As Screen)
+        WriteList("Firma|Alfa|a.host|x", "Firma|Beta|b.host|x")
+        Dim ui = Open(s)
+        Dim other = IO.Path.Combine(Docs, "other.xml")
+        IO.File.WriteAllText(other, "<Settings/>")
+        Answer(Yes, Choose(other), Sub(f) Press(f, "OK"))
+        ClickTool(ui, "Import")
+        Assert.Equal({"Firma: Alfa a.host Odpojeno", "Firma: Beta b.host Odpojeno"}, Rows(ui))
+        Assert.Equal({"Alfa", "Beta"}, Names(ListFile))
+    End Sub
+
     <Fact>
     Public Sub P12_PasswordsAreStoredEncodedAndReadBackByBothScreens()
         Dim pwd = "Tajné heslo+1"

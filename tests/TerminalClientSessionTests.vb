@@ -252,4 +252,19 @@ Public Class TerminalClientSessionTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub P11_ADownloadThatCannotStartShowsItsMessageAndCloses()
+        Dim told = False
+        Answer("MessageBox", Sub(f)
+                                 told = True
+                                 f.Close()
+                             End Sub)
+        Using dlg As New frmDownloadFile("", IO.Path.Combine(IO.Path.GetTempPath(), "VzdalenaPomoc.exe")), guard As New Timer With {.Interval = 10000}
+            AddHandler guard.Tick, Sub() dlg.Close()
+            guard.Start()
+            Assert.Equal(DialogResult.Cancel, dlg.ShowDialog())
+        End Using
+        Assert.True(told)
+    End Sub
+
 End Class
