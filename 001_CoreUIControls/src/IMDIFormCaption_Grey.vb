@@ -1321,14 +1321,4 @@ Public Class IMDIFormCaption_Grey
 
 #End Region
 
-    ' The blink threads repaint through the thread that owns the button's handle.
-    Private Shared Sub InvalidateFromBlink(c As Control)
-        Try
-            If c.IsHandleCreated AndAlso Not c.IsDisposed Then
-                c.BeginInvoke(New MethodInvoker(AddressOf c.Invalidate))
-            End If
-        Catch ex As InvalidOperationException
-        End Try
-    End Sub
-
 End Class

@@ -31,4 +31,16 @@ Public Module Painting
             ResumeDrawing(Target, True)
         End If
     End Sub
+    ''' <summary>
+    ''' Repaints the control through the thread that owns its handle, as the caption buttons' blink
+    ''' threads need.
+    ''' </summary>
+    Sub InvalidateFromBlink(ByVal Target As Control)
+        Try
+            If Target.IsHandleCreated AndAlso Not Target.IsDisposed Then
+                Target.BeginInvoke(New MethodInvoker(AddressOf Target.Invalidate))
+            End If
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
 End Module
