@@ -58,12 +58,12 @@ Public MustInherit Class ControlsTestBase
     End Function
 End Class
 
-' Jobs L1-L11 of Core.UI.Controls, each through the library's classes as a program joins them.
+' What Core.UI.Controls offers, each part through the library's classes as a program joins them.
 Public Class ControlsTests
     Inherits ControlsTestBase
 
     <Fact>
-    Public Sub L1_CtrlSConfirmsTheFormAndReportsItsEditedFields()
+    Public Sub CtrlSConfirmsTheFormAndReportsItsEditedFields()
         Dim caption As New ILabel With {.Name = "lblName", .Text = "Jméno"}
         Dim name As New ITextEditor With {.Name = "txtName", .Text = "Jan", .ICSEnabled = True, .ICSCaptionControl = caption}
         Dim tracked As List(Of IForm.ICSTrackListItem) = Nothing, id As Integer
@@ -90,7 +90,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L3_TranslatorDialogStoresTextsThatFollowTheLanguage()
+    Public Sub TranslatorDialogStoresTextsThatFollowTheLanguage()
         Dim lbl As New ILabel With {.Name = "lblName", .Text = "Jméno"}
         Using f As New ControlsTestForm(lbl)
             f.Open()
@@ -111,7 +111,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L2_MainWindowOpensFormsInsideBelowItsCaption()
+    Public Sub MainWindowOpensFormsInsideBelowItsCaption()
         Using mdi As New IMDIForm With {.IsMdiContainer = True}
             Dim caption As New IMDIFormCaption_Blue With {.Dock = DockStyle.Top}
             Dim status As New IMDIFormStatusBar With {.Dock = DockStyle.Bottom}
@@ -127,7 +127,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L2_TabControllerKeepsAGroupWhoseFormRefusedToCloseAndClosesItNextTime()
+    Public Sub TabControllerKeepsAGroupWhoseFormRefusedToCloseAndClosesItNextTime()
         Using mdi As New IMDIForm With {.IsMdiContainer = True}
             Dim tabs As New Infragistics.Win.UltraWinTabbedMdi.UltraTabbedMdiManager With {.MdiParent = mdi}
             Dim controler As New IMDITabsControler With {.Dock = DockStyle.Left, .Width = 250, .MDIController = tabs}
@@ -155,7 +155,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L2_TabControllerListsPlainFormsBesideIFormsAndSwitchesBetweenThem()
+    Public Sub TabControllerListsPlainFormsBesideIFormsAndSwitchesBetweenThem()
         Using mdi As New IMDIForm With {.IsMdiContainer = True}
             Dim tabs As New Infragistics.Win.UltraWinTabbedMdi.UltraTabbedMdiManager With {.MdiParent = mdi}
             Dim controler As New IMDITabsControler With {.Dock = DockStyle.Left, .Width = 250, .MDIController = tabs}
@@ -169,7 +169,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L2_DoubleClickOnTheCaptionMaximisesTheWindow()
+    Public Sub DoubleClickOnTheCaptionMaximisesTheWindow()
         Using mdi As New IMDIForm
             Dim caption As New IMDIFormCaption_Blue With {.Dock = DockStyle.Top}
             mdi.Controls.Add(caption)
@@ -184,7 +184,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L2_ResourceGaugeSamplesAgainWhenStartedRightAfterStopped()
+    Public Sub ResourceGaugeSamplesAgainWhenStartedRightAfterStopped()
         Using gauge As New IMDIResourceProgress
             Dim sampled = Function(seconds As Double)
                               Dim until = Date.Now.AddSeconds(seconds)
@@ -207,7 +207,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L4_F1ShowsTheShortcutsOfTheFormAndEscClosesThem()
+    Public Sub F1ShowsTheShortcutsOfTheFormAndEscClosesThem()
         Using f As New ControlsTestForm(New IFormHeader)
             f.Open()
             f.Press(Keys.F1)
@@ -221,7 +221,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L5_SearchHeaderBuildsTheWhereOfTheSavedConfiguration()
+    Public Sub SearchHeaderBuildsTheWhereOfTheSavedConfiguration()
         Dim header As New IFormHeaderWithSearch With {.ViewToolBox = True}
         header.AddSearchCol("Název", "Name")
         header.AddSearchCol("Kód", "p.Code")
@@ -243,7 +243,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L6_EditorsTranslateTheirTextsWithTheLanguage()
+    Public Sub EditorsTranslateTheirTextsWithTheLanguage()
         Dim search As New ITextEditor With {.Name = "txtSearch", .NullText = "Hledat"}
         Dim active As New IStandardCheckBox With {.Name = "chkActive", .Text = "Aktivní"}
         Using f As New ControlsTestForm(search, active)
@@ -258,7 +258,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L7_GridTranslatesItsHeadersAndListsItsIDs()
+    Public Sub GridTranslatesItsHeadersAndListsItsIDs()
         Dim table As New DataTable
         table.Columns.Add("ID", GetType(Integer)) : table.Columns.Add("Name")
         table.Rows.Add(4, "A") : table.Rows.Add(9, "B") : table.Rows.Add(4, "C")
@@ -275,7 +275,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L8_OptionButtonsKeepOneChoice()
+    Public Sub OptionButtonsKeepOneChoice()
         Dim opt As New IButtonOption With {.CheckedIndex = 1}
         Dim chosen As Integer
         AddHandler opt.CheckChanged, Sub(i) chosen = i
@@ -288,7 +288,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L9_FormToolbarFollowsTheLanguage()
+    Public Sub FormToolbarFollowsTheLanguage()
         Using f As New ControlsTestForm
             f.Tools = New IToolbar
             f.Tools.Tools.Add(New Infragistics.Win.UltraWinToolbars.ButtonTool("save"))
@@ -304,7 +304,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L10_LinkDialogRemembersAcceptedAddresses()
+    Public Sub LinkDialogRemembersAcceptedAddresses()
         Dim data = IO.Path.Combine(IO.Path.GetTempPath(), "tests001-" & Guid.NewGuid().ToString("N"))
         Dim saved = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", data) ' where the settings store writes
@@ -326,7 +326,7 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
-    Public Sub L11_ControlsAboveTheLicenceLevelHideThemselves()
+    Public Sub ControlsAboveTheLicenceLevelHideThemselves()
         Licencing.LicenceLevel = LicenceLevels.Evoin
         Dim lite As New ITextEditor With {.LicenceLevel = LicenceLevels.Lite}
         Dim enterprise As New ILabel With {.LicenceLevel = LicenceLevels.Enterprise}

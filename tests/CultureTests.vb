@@ -2,7 +2,7 @@ Imports Core.UI.Culture
 Imports Infragistics.Win.UltraWinEditors
 Imports Infragistics.Win.UltraWinListView
 
-' Jobs C1-C3: languages, filling language pickers, date formats and SQL date literals.
+' Languages, filling language pickers, date formats and SQL date literals.
 Public Class CultureTests
 
     <Fact>

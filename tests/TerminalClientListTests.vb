@@ -3,7 +3,7 @@ Imports System.Xml.Linq
 Imports Infragistics.Win.UltraWinToolbars
 Imports Ixleza._7.TerminalClient
 
-' Jobs P1-P8 and P12 of the terminal client: its starts and its two connection list screens
+' The terminal client's starts, password encoding and its two connection list screens
 ' (frmWelcome in the main window, ctlConnections in the multi window), each opened as the program
 ' opens it. The test host's HOME is a folder of its own (Tests.vbproj), so the list file is
 ' $HOME/ntcconfig.xml. Modal windows the program opens are answered from a timer, as a user would.
@@ -166,9 +166,9 @@ Public Class TerminalClientListTests
     End Function
 #End Region
 
-#Region "Jobs"
+#Region "Starts and lists"
     <Fact>
-    Public Sub P1_StartWithoutArgumentShowsTheListInTheMainWindow()
+    Public Sub StartWithoutArgumentShowsTheListInTheMainWindow()
         WriteList("Firma|Beta|beta.host|x")
         Dim welcome = Open(Screen.Welcome)
         Dim main = welcome.FindForm().MdiParent
@@ -178,7 +178,7 @@ Public Class TerminalClientListTests
     End Sub
 
     <Fact>
-    Public Sub P2_MultiOpensTheHomeTabWithTheConnectionsInTheBlueCaptionWindow()
+    Public Sub MultiOpensTheHomeTabWithTheConnectionsInTheBlueCaptionWindow()
         WriteList("Firma|Beta|beta.host|x")
         Dim multi As New frmTerminalMulti(frmTerminalMulti.Vzhled.Vzhled1)
         windows.Add(multi)
@@ -193,7 +193,7 @@ Public Class TerminalClientListTests
     End Sub
 
     <Fact>
-    Public Sub P3_Multi2DocksTheConnectionsBesideASplitterAndRemembersTheWidth()
+    Public Sub Multi2DocksTheConnectionsBesideASplitterAndRemembersTheWidth()
         Try
             DeleteSetting("Ixleza.TerminalClient")
         Catch ex As ArgumentException
@@ -210,7 +210,7 @@ Public Class TerminalClientListTests
     End Sub
 
     <Fact>
-    Public Sub P4_StartupProbesRdpAndReadsAdminModeFromTheConfigFile()
+    Public Sub StartupProbesRdpAndReadsAdminModeFromTheConfigFile()
         ' The probe of the start: were it to fail, the start would show the RDP-10 message and end.
         Using probe As New frmTestRDP
         End Using
@@ -228,7 +228,7 @@ Public Class TerminalClientListTests
     End Sub
 
     <Theory, InlineData(Screen.Welcome, 0), InlineData(Screen.Connections, 1)>
-    Public Sub P5_ListIsGroupedSortedAndSearched(s As Screen, foundByServer As Integer)
+    Public Sub ListIsGroupedSortedAndSearched(s As Screen, foundByServer As Integer)
         WriteList("Firma|Zeta|z.host|x", "Doma|Gama|g.host|x", "Firma|Alfa|a.host|x")
         Dim ui = Open(s)
         Assert.Equal({"Firma: Alfa a.host Odpojeno", "Firma: Zeta z.host Odpojeno", "Doma: Gama g.host Odpojeno"}, Rows(ui))
@@ -243,7 +243,7 @@ Public Class TerminalClientListTests
     End Sub
 
     <Theory, InlineData(Screen.Welcome), InlineData(Screen.Connections)>
-    Public Sub P6_AddSavesEveryFieldOnOkAndNothingOnStorno(s As Screen)
+    Public Sub AddSavesEveryFieldOnOkAndNothingOnStorno(s As Screen)
         Dim ui = Open(s)
         Answer(Sub(f)
                    Find(Of TextBox)(f, "txtSkupina").Text = "Firma"
@@ -276,7 +276,7 @@ Public Class TerminalClientListTests
     End Sub
 
     <Theory, InlineData(Screen.Welcome), InlineData(Screen.Connections)>
-    Public Sub P7_EditAndDeleteAfterConfirmationChangeTheListAndTheFile(s As Screen)
+    Public Sub EditAndDeleteAfterConfirmationChangeTheListAndTheFile(s As Screen)
         WriteList("Firma|Alfa|a.host|x", "Firma|Beta|b.host|x")
         Dim ui = Open(s)
         SelectRow(ui, "Alfa")
@@ -299,7 +299,7 @@ Public Class TerminalClientListTests
     End Sub
 
     <Fact>
-    Public Sub P7_CopyAddsTheSelectedConnectionAsKopie()
+    Public Sub CopyAddsTheSelectedConnectionAsKopie()
         WriteList("Firma|Alfa|a.host|tajné")
         Dim ui = Open(Screen.Connections)
         Assert.Equal("Alfa - kopie/tajné", Shown(ui, "Alfa", "Copy", "txtNazev", "txtHeslo"))
@@ -309,7 +309,7 @@ Public Class TerminalClientListTests
     End Sub
 
     <Theory, InlineData(Screen.Welcome), InlineData(Screen.Connections)>
-    Public Sub P8_ExportToAChosenFileAndImportReplacingListAndFile(s As Screen)
+    Public Sub ExportToAChosenFileAndImportReplacingListAndFile(s As Screen)
         WriteList("Firma|Alfa|a.host|x", "Firma|Beta|b.host|x")
         Dim ui = Open(s)
         Dim exported = IO.Path.Combine(Docs, "export.xml")
@@ -325,7 +325,7 @@ Public Class TerminalClientListTests
     End Sub
 
     <Theory, InlineData(Screen.Welcome), InlineData(Screen.Connections)>
-    Public Sub P8_ImportOfAFileThatIsNoConnectionListKeepsListAndFile(s As Screen)
+    Public Sub ImportOfAFileThatIsNoConnectionListKeepsListAndFile(s As Screen)
         WriteList("Firma|Alfa|a.host|x", "Firma|Beta|b.host|x")
         Dim ui = Open(s)
         Dim other = IO.Path.Combine(Docs, "other.xml")
@@ -337,7 +337,7 @@ Public Class TerminalClientListTests
     End Sub
 
     <Fact>
-    Public Sub P12_PasswordsAreStoredEncodedAndReadBackByBothScreens()
+    Public Sub PasswordsAreStoredEncodedAndReadBackByBothScreens()
         Dim pwd = "Tajné heslo+1"
         WriteList("Firma|Alfa|a.host|" & pwd)
         For Each s In {Screen.Welcome, Screen.Connections, Screen.Welcome}

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Infragistics.Win.UltraWinListView
 Imports Ixleza._7.TerminalClient
 
-' Jobs P9-P11 and P13 of the terminal client, through its windows as its starts join them. The
+' The terminal client's sessions, remote help and exit, through its windows as its starts join them. The
 ' test host has a HOME of its own (Tests.vbproj), so the connection list and the settings store
 ' are the tests'. Sessions connect to a listener on 127.0.0.1; "off" points at a closed port.
 Public Class TerminalClientSessionTests
@@ -112,7 +112,7 @@ Public Class TerminalClientSessionTests
     End Sub
 
     <Theory, InlineData(""), InlineData("/multi2")>
-    Public Sub P9_ConnectShowsOnlineOrOfflineInTheList(arg As String)
+    Public Sub ConnectShowsOnlineOrOfflineInTheList(arg As String)
         Dim lst = Connect(arg, "on", "off")
         Assert.Equal("Připojeno", State(lst, "on"))
         Assert.Same(Main, Session("on").MdiParent)
@@ -121,7 +121,7 @@ Public Class TerminalClientSessionTests
     End Sub
 
     <Theory, InlineData(""), InlineData("/multi2")>
-    Public Sub P9_SelectingOrDoubleClickingAnOpenConnectionBringsItsWindowForward(arg As String)
+    Public Sub SelectingOrDoubleClickingAnOpenConnectionBringsItsWindowForward(arg As String)
         Dim lst = Connect(arg, "on", "on2")
         lst.SelectedItems.Add(lst.Items("on"))
         Assert.Same(Session("on"), Main.ActiveMdiChild)
@@ -132,7 +132,7 @@ Public Class TerminalClientSessionTests
 
     ' Full Screen on a session inside the window: the window answers at once, the session is full screen.
     <Fact>
-    Public Sub P9_FullScreenOnAnOpenSessionKeepsTheWindowWorking()
+    Public Sub FullScreenOnAnOpenSessionKeepsTheWindowWorking()
         Dim lst = Start("/multi2")
         DoubleClick(lst, "on")
         WaitFor(Function() State(lst, "on") = "Připojeno")
@@ -146,7 +146,7 @@ Public Class TerminalClientSessionTests
     End Sub
 
     <Fact>
-    Public Sub P9_FullScreenOnSeveralMonitorsOpensOutsideAndDisconnectsWithTheOthers()
+    Public Sub FullScreenOnSeveralMonitorsOpensOutsideAndDisconnectsWithTheOthers()
         Dim lst = Connect("/multi2", "on", "full")
         Assert.Null(Session("full").MdiParent)
         Assert.True(Session("full").FullScreen)
@@ -167,7 +167,7 @@ Public Class TerminalClientSessionTests
     End Sub
 
     <Fact>
-    Public Sub P10_CertificateButtonStoresThePickedCertificateAndShowsItsFile()
+    Public Sub CertificateButtonStoresThePickedCertificateAndShowsItsFile()
         Dim picked = IO.Path.Combine(IO.Path.GetDirectoryName(ListFile), "server.cer")
         IO.File.WriteAllBytes(picked, Convert.FromBase64String(
             "MIIBbTCCAROgAwIBAgIUT5KLGv9oEeeS1VyTTnkRt7jWqWUwCgYIKoZIzj0EAwIwDDEKMAgGA1UEAwwBdDAeFw0yNjEyMTUwMTE4MzhaFw0zNjEyMTIwMTE4MzhaMAwxCjAIBgNVBAMMAXQwWTATBgcqhkjOPQIBBggqhkjOPQMBBwNCAASih6Gy2D2hfXpGrIbuTd3FHf3Y0HPT6GMM0yyYQBThJw4N18ralLiTXMpvxOP07svbM9DT9ECg5sKMEGfjnlA0o1MwUTAdBgNVHQ4EFgQUADwZR3ihh8nseIwdpPcbVfOsqRcwHwYDVR0jBBgwFoAUADwZR3ihh8nseIwdpPcbVfOsqRcwDwYDVR0TAQH/BAUwAwEB/zAKBggqhkjOPQQDAgNIADBFAiEA8EB2cEjP/bOVXFjHr5DJVqMb+XNS4gUEH3QxyGQ3AZYCIFM/GSiypfnIxh8gDtR3xPpDyQESjpLvQ20wLm29q/6f"))
@@ -217,7 +217,7 @@ Public Class TerminalClientSessionTests
     End Sub
 
     <Fact>
-    Public Sub P11_RemoteHelpDownloadsTheHelperWhenMissingOrOfAnotherSize()
+    Public Sub RemoteHelpDownloadsTheHelperWhenMissingOrOfAnotherSize()
         Dim helper = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(AnyDesk).Assembly.Location), "VzdalenaPomoc.exe")
         Body(0) = 77
         Using web As New HttpListener
@@ -253,7 +253,7 @@ Public Class TerminalClientSessionTests
     End Sub
 
     <Fact>
-    Public Sub P11_ADownloadThatCannotStartShowsItsMessageAndCloses()
+    Public Sub ADownloadThatCannotStartShowsItsMessageAndCloses()
         Dim told = False
         Answer("MessageBox", Sub(f)
                                  told = True
