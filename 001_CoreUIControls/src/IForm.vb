@@ -1050,7 +1050,7 @@ Partial Public Class IForm
                 End If
             Else
                 If MDIForm IsNot Nothing Then
-                    Return DirectCast(MDIForm, IForm)
+                    Return MDIForm
                 Else
                     Return Nothing
                 End If

@@ -1358,7 +1358,7 @@ Public Class IFormHeader : Inherits Panel : Implements Infragistics.Win.UltraWin
         ' Sums the widths of visible right-docked children: the built-in caption buttons plus
         ' any controls docked right later.
         For Each c As Control In Me.Controls
-            If CType(c, Control).Dock = DockStyle.Right And CType(c, Control).Visible Then
+            If c.Dock = DockStyle.Right And c.Visible Then
                 w += c.Width
             End If
         Next

@@ -51,13 +51,13 @@ Public Class IFormMainBarSearchConfiguration
                 ' already present replaces the earlier attribute, so a column in both lists is
                 ' saved as inactive.
                 attr = XMLDoc.CreateAttribute(Value)
-                attr.Value = CInt(1)
+                attr.Value = "1"
                 XMLTextColumns.Attributes.Append(attr)
             Next
 
             For Each Value In Me.InActiveTextSearchColumns
                 attr = XMLDoc.CreateAttribute(Value)
-                attr.Value = CInt(0)
+                attr.Value = "0"
                 XMLTextColumns.Attributes.Append(attr)
             Next
 
@@ -68,13 +68,13 @@ Public Class IFormMainBarSearchConfiguration
             'Add Search Columns.
             For Each Value In Me.ActiveDateSearchColumns
                 attr = XMLDoc.CreateAttribute(Value)
-                attr.Value = CInt(1)
+                attr.Value = "1"
                 XMLDateColumns.Attributes.Append(attr)
             Next
 
             For Each Value In Me.InActiveDateSearchColumns
                 attr = XMLDoc.CreateAttribute(Value)
-                attr.Value = CInt(0)
+                attr.Value = "0"
                 XMLDateColumns.Attributes.Append(attr)
             Next
 

@@ -88,7 +88,7 @@ Public Class IStandardButton : Inherits UltraButton : Implements ITranslatable,I
         If TSaver.EnableTranslationMode = TSaver.TranslatorMode._TranslateOnDemand Then
             If Me.AutoTranslate And Not Me.DynamicValue Then
                 If e.Button = Windows.Forms.MouseButtons.Left And Control.ModifierKeys = Keys.Control Then
-                    Dim _transframe As New frmTranslator(CType(Me, ITranslatable), "text", Me.OriginValue)
+                    Dim _transframe As New frmTranslator(Me, "text", Me.OriginValue)
                     If _transframe.ShowDialog = DialogResult.OK Then
                         Me.Text = TSaver.LoadObjectOnDemand(Me, "text", Me.OriginValue, TSaver.ActiveLanguage, True)
                     End If

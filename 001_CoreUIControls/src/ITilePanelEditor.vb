@@ -77,7 +77,7 @@ Public Class ITilePanelEditor
     Private Sub IListView1_ItemSelectionChanged(sender As Object, e As Infragistics.Win.UltraWinListView.ItemSelectionChangedEventArgs) Handles lstTiles.ItemSelectionChanged
         'Pokud je vybrána pouze jedna položka, bude vybrána v mřížce
         If lstTiles.SelectedItems.Count = 1 Then
-            PropertyGrid1.SelectedObject = CType(lstTiles.SelectedItems(0).Tag, Object)
+            PropertyGrid1.SelectedObject = lstTiles.SelectedItems(0).Tag
         Else
             PropertyGrid1.SelectedObject = Nothing
         End If

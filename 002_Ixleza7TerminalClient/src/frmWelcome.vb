@@ -266,7 +266,7 @@ Public Class frmWelcome
                     setting.SmartSize = False
                 End Try
                 Try
-                    setting.Gateway = CStr(node.Attributes("Gateway").Value)
+                    setting.Gateway = node.Attributes("Gateway").Value
                 Catch
                     setting.Gateway = ""
                 End Try
@@ -276,7 +276,7 @@ Public Class frmWelcome
                     setting.ConnectionUseIxlezaSSL = False
                 End Try
                 Try
-                    setting.ConnectionCertFileName = CStr(node.Attributes("CertFile").Value)
+                    setting.ConnectionCertFileName = node.Attributes("CertFile").Value
                 Catch
                     setting.ConnectionCertFileName = ""
                 End Try
@@ -415,7 +415,7 @@ Public Class frmWelcome
                         xmlNewNode.Attributes.Append(xmlNewAttr)
 
                         xmlNewAttr = xmlDocument.CreateAttribute("Gateway")
-                        xmlNewAttr.Value = CStr(.Gateway)
+                        xmlNewAttr.Value = .Gateway
                         xmlNewNode.Attributes.Append(xmlNewAttr)
 
                         ' The attribute names UseIxlezaSSL and CertFile differ from the property
@@ -425,7 +425,7 @@ Public Class frmWelcome
                         xmlNewNode.Attributes.Append(xmlNewAttr)
 
                         xmlNewAttr = xmlDocument.CreateAttribute("CertFile")
-                        xmlNewAttr.Value = CStr(.ConnectionCertFileName)
+                        xmlNewAttr.Value = .ConnectionCertFileName
                         xmlNewNode.Attributes.Append(xmlNewAttr)
 
                         xmlNewAttr = xmlDocument.CreateAttribute("UserLogOut")

@@ -167,8 +167,7 @@ namespace Core.UI.Culture
             cBox.SelectedIndex = 0;
             if (cBox.Items.Count > 1)
             {
-                int loopTo = cBox.Items.Count - 1;
-                for (int i = 0; i <= loopTo; i++)
+                for (int i = 0; i < cBox.Items.Count; i++)
                 {
                     // Data values are enum members, so SelectedID is compared with their
                     // underlying numbers, for example 4 picks SK.
@@ -191,7 +190,7 @@ namespace Core.UI.Culture
             UltraListViewItem l1 = null;
             if (NullValue)
             {
-                l1 = new UltraListViewItem(((int)-1).ToString());
+                l1 = new UltraListViewItem("-1");
                 cBox.Items.Add(l1);
                 // The text is set after Add, the order kept for every item here.
                 l1.Value = NullValueText;
