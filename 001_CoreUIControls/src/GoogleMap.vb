@@ -869,11 +869,7 @@ Public Class GoogleMap
                 Next
             End If
 
-            Dim serialized = js.Serialize(groupList)
-
-            Dim finalResult As String = serialized
-
-            Return finalResult
+            Return js.Serialize(groupList)
         Catch ex As Exception
             ' On any failure the page still gets one empty group. A Nothing list does not come
             ' here: it serializes to "[]", with no group at all.

@@ -785,8 +785,7 @@ Public Class IToolbar
         Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
             Dim v As String = CType(value, String)
             Try
-                Dim TableTypes As String = ""
-                Return TableTypes
+                Return ""
             Catch
                 Throw New InvalidCastException(CType(value, String))
             End Try

@@ -131,12 +131,10 @@ namespace Core.UI.Culture
                 if ((dt.Year == 1) & (dt.Month == 1) & (dt.Day == 1)) return "Null";
                 return "'" + dt.ToString(Core.UI.Culture.DateTime.SQLPattern, System.Globalization.CultureInfo.InvariantCulture) + "'";
             }
-            catch (System.Exception ex)
+            catch (System.Exception)
             {
                 // Any conversion error is swallowed so the caller always gets Null instead of an
                 // exception.
-                ProjectData.SetProjectError(ex);
-                ProjectData.ClearProjectError();
                 return "Null";
             }
             
@@ -165,10 +163,8 @@ namespace Core.UI.Culture
                 }
                 return "'" + Strings.Format(dt, "dd.MM.yyyy 23':'59':'59") + "'";
             }
-            catch (System.Exception ex)
+            catch (System.Exception)
             {
-                ProjectData.SetProjectError(ex);
-                ProjectData.ClearProjectError();
                 return NullValue;
             }
 
