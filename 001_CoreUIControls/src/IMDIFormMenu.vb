@@ -352,17 +352,17 @@ Partial Public Class IMDIFormMenu : Inherits IExplorerBar
                             Dim ir As New Rectangle(New Point(7, drawParams.Element.RectInsideBorders.Location.Y + 7), New Size(16, 16))
                             microImg.Rect = ir
                         End If
-                        Dim beet As EditorWithTextUIElement = drawParams.Element.GetDescendant(GetType(EditorWithTextUIElement))
-                        If beet IsNot Nothing Then
+                        Dim textElement As EditorWithTextUIElement = drawParams.Element.GetDescendant(GetType(EditorWithTextUIElement))
+                        If textElement IsNot Nothing Then
                             If microImg Is Nothing Then
                                 Dim ar As New Rectangle(New Point(7, drawParams.Element.RectInsideBorders.Location.Y), New Size(drawParams.Element.RectInsideBorders.Width - 10, drawParams.Element.RectInsideBorders.Height))
-                                beet.Rect = ar
+                                textElement.Rect = ar
                             Else
                                 ' With an image, text starts at X 26, after the 16-pixel image at
                                 ' X 7 plus a 3-pixel gap. Its width is 30 less than the header's
                                 ' inside width; for example, 200 gives 170.
                                 Dim tr As New Rectangle(New Point(26, drawParams.Element.RectInsideBorders.Location.Y), New Size(drawParams.Element.RectInsideBorders.Width - 30, drawParams.Element.RectInsideBorders.Height))
-                                beet.Rect = tr
+                                textElement.Rect = tr
                             End If
                         End If
                         ' Hot tracking is checked before pressed, so a header that is both draws

@@ -152,7 +152,7 @@ Public Class IMDIFormStatusBar
         MyBase.BackColor = Graphic.ImageResources.IMDIBackColorStatus
         ' The paint code assumes this 32 px height: icons at y=8, separators from y=6 to y=24.
         MyBase.Height = 32
-        MyBase.Padding = New Padding(HTBOTTOM, 0, 35, 0)
+        MyBase.Padding = New Padding(15, 0, 35, 0)
 
         With PG
             ' Docked Left with its width set by SetSize, the progress area fills the space
@@ -246,9 +246,8 @@ Public Class IMDIFormStatusBar
 
             Dim L As Integer
             ' Example: Width 1000, measured text width 100 (so W=120), right padding 60 gives
-            ' L = 1000 - 120 - 60 + 10 = 830. HTLEFT contributes its value, 10, as a pixel
-            ' offset here.
-            L = Me.Width - W - GetRightPadding() + HTLEFT
+            ' L = 1000 - 120 - 60 + 10 = 830.
+            L = Me.Width - W - GetRightPadding() + 10
 
             Return New Rectangle(L, 0, W, Height)
         End Get
@@ -510,9 +509,8 @@ Public Class IMDIFormStatusBar
         If Parent IsNot Nothing Then
             If (CType(Parent, IForm)).WindowState = FormWindowState.Normal Then
                 Using b As Bitmap = My.Resources.size_grip
-                    ' HTBORDER contributes its value, 18, as the grip's top offset in pixels.
                     ' The grip is drawn only in the Normal state, where resizing is possible.
-                    e.Graphics.DrawImageUnscaled(b, Width - 14, HTBORDER, b.Width, b.Height)
+                    e.Graphics.DrawImageUnscaled(b, Width - 14, 18, b.Width, b.Height)
                 End Using
             End If
         End If

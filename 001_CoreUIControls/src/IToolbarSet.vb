@@ -175,7 +175,7 @@ Public Class IToolbarSet
     ''' Handles ValueChanged, so the assignments in Grd_MouseClick also run this and write the same
     ''' text back to the row.
     ''' </summary>
-    Private Sub UltraOptionSet1_Click(sender As Object, e As EventArgs) Handles UltraOptionSet1.ValueChanged
+    Private Sub UltraOptionSet1_ValueChanged(sender As Object, e As EventArgs) Handles UltraOptionSet1.ValueChanged
         If Grd.Rows.Count > 0 Then
             If Grd.Selected.Rows.Count > 0 Then
                 Select Case UltraOptionSet1.Value

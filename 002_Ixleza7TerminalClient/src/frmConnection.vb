@@ -102,7 +102,7 @@ Public Class frmConnection
         lblPalleteInfo.Text = tbPallete.Value * 8 & " bit"
     End Sub
 
-    Private Sub UltraTextEditor1_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles txtCertifikat.EditorButtonClick
+    Private Sub txtCertifikat_EditorButtonClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs) Handles txtCertifikat.EditorButtonClick
         Select Case e.Button.Key
             Case "Cert"
                 Dim Resp = IXLEZA.SSLTunnel.Win.Certificates.StoreCertificate("NTC", "")

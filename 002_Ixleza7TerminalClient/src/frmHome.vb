@@ -8,7 +8,7 @@ Public Class frmHome
         Me.ControlBox = False
     End Sub
 
-    Private Sub frmTerminalMulti2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmHome_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.CtlConnections1.InitControl(iMDI)
     End Sub
 
