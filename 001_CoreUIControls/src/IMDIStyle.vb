@@ -36,7 +36,7 @@ Public Class IMDIStyle
     ''' </summary>
     Public Class StyleControl
         ''' <summary>
-        ''' Will raise event  - when structure for set - per task 1371- not 3 objects would Have owerwritten property theyr own paintsettings
+        ''' Raised each time ColorStyle is set, so that the controls take the new scheme from one place instead of each keeping its own paint settings.
         ''' </summary>
         Public Event StyleChanged()
 
