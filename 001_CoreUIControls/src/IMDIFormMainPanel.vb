@@ -327,10 +327,7 @@ Public Class IMDIFormMainPanel
             ' Help is the rightmost zone; its right edge is always RGMenuOffset pixels in from the
             ' panel edge. Zone width is the measured caption plus RGMenuSpacing. With Width 1000,
             ' offset 50 and a 50px caption, the zone is 75 wide and starts at x = 875.
-            Dim iWidth As Integer
-            Using MF As Drawing.Font = Me.GetMenuFont()
-                iWidth = TextRenderer.MeasureText(Me.MenuHelp, MF, Me.Size, Me.GetMenuFlags).Width + Me.RGMenuSpacing
-            End Using
+            Dim iWidth As Integer = MenuZoneWidth(Me.MenuHelp)
             Dim iPos As Integer = Me.Width - Me.RGMenuOffset - iWidth
             ' Zones are bottom-aligned. With the fixed height of 83 and RGMenuHeight 35, the band
             ' runs from y = 48 to 83.
@@ -341,10 +338,7 @@ Public Class IMDIFormMainPanel
     ReadOnly Property RGMenuView As Rectangle
         Get
 
-            Dim iWidth As Integer
-            Using MF As Drawing.Font = Me.GetMenuFont()
-                iWidth = TextRenderer.MeasureText(Me.MenuView, MF, Me.Size, Me.GetMenuFlags).Width + Me.RGMenuSpacing
-            End Using
+            Dim iWidth As Integer = MenuZoneWidth(Me.MenuView)
             ' Each zone sits directly left of the zones to its right, so every property recomputes
             ' all of them. With a 60px caption the width is 85, so the zone starts at 1000 - 50 -
             ' 85 - 75 = 790. Adding, removing or reordering a zone means changing every property
@@ -357,10 +351,7 @@ Public Class IMDIFormMainPanel
     ReadOnly Property RGMenuTools As Rectangle
         Get
 
-            Dim iWidth As Integer
-            Using MF As Drawing.Font = Me.GetMenuFont()
-                iWidth = TextRenderer.MeasureText(Me.MenuTools, MF, Me.Size, Me.GetMenuFlags).Width + Me.RGMenuSpacing
-            End Using
+            Dim iWidth As Integer = MenuZoneWidth(Me.MenuTools)
             Dim iPos As Integer = Me.Width - Me.RGMenuOffset - iWidth - RGMenuHelp.Width - RGMenuView.Width
             Return New Rectangle(iPos, Me.Height - Me.RGMenuHeight, iWidth, Me.RGMenuHeight)
         End Get
@@ -369,10 +360,7 @@ Public Class IMDIFormMainPanel
     ReadOnly Property RGMenuPanels As Rectangle
         Get
 
-            Dim iWidth As Integer
-            Using MF As Drawing.Font = Me.GetMenuFont()
-                iWidth = TextRenderer.MeasureText(Me.MenuPanels, MF, Me.Size, Me.GetMenuFlags).Width + Me.RGMenuSpacing
-            End Using
+            Dim iWidth As Integer = MenuZoneWidth(Me.MenuPanels)
             Dim iPos As Integer = Me.Width - Me.RGMenuOffset - iWidth - RGMenuHelp.Width - RGMenuView.Width - RGMenuTools.Width
             Return New Rectangle(iPos, Me.Height - Me.RGMenuHeight, iWidth, Me.RGMenuHeight)
         End Get
@@ -381,10 +369,7 @@ Public Class IMDIFormMainPanel
     ReadOnly Property RGMenuProgram As Rectangle
         Get
 
-            Dim iWidth As Integer
-            Using MF As Drawing.Font = Me.GetMenuFont()
-                iWidth = TextRenderer.MeasureText(Me.MenuProgram, MF, Me.Size, Me.GetMenuFlags).Width + Me.RGMenuSpacing
-            End Using
+            Dim iWidth As Integer = MenuZoneWidth(Me.MenuProgram)
             ' Program is the leftmost zone and measures all five captions on every call.
             ' Hit-testing and painting call this repeatedly, so each call re-measures the text.
             Dim iPos As Integer = Me.Width - Me.RGMenuOffset - iWidth - RGMenuHelp.Width - RGMenuView.Width - RGMenuTools.Width - RGMenuPanels.Width
@@ -578,6 +563,15 @@ Public Class IMDIFormMainPanel
         Dim style As FontStyle = FontStyle.Regular
 
         Return New Font("Calibri", 10, style, GraphicsUnit.Point)
+    End Function
+
+    ''' <summary>
+    ''' Width of a menu zone: the measured caption plus RGMenuSpacing.
+    ''' </summary>
+    Private Function MenuZoneWidth(Caption As String) As Integer
+        Using MF As Drawing.Font = Me.GetMenuFont()
+            Return TextRenderer.MeasureText(Caption, MF, Me.Size, Me.GetMenuFlags).Width + Me.RGMenuSpacing
+        End Using
     End Function
 
     Private Function GetMenuFlags() As TextFormatFlags
