@@ -1019,6 +1019,15 @@ Public Class ITab
             ' Alter the add children event ...
             If TypeOf (parent) Is Infragistics.Win.UltraWinTabs.TabRowUIElement Then
                 Dim theITabControl As ITab = parent.GetContext(GetType(ITab))
+                ' Remove the button of an earlier rebuild ...
+                For Each theChild As Infragistics.Win.UIElement In parent.Parent.ChildElements
+                    ' If the element is a button ...
+                    If TypeOf (theChild) Is ITabCustomButton Then
+                        parent.Parent.ChildElements.Remove(theChild)
+                        theChild.Dispose()
+                        Exit For
+                    End If
+                Next
                 If theITabControl.ShowAddButton Then
                     Dim theWidth As Integer = 0
                     For Each theUIElement As Infragistics.Win.UIElement In parent.ChildElements
@@ -1038,28 +1047,8 @@ Public Class ITab
                     theCustomButton.Rect = theButtonRectangle
                     theCustomButton.HotTracking = True
 
-                    ' Remove the button from an earlier rebuild ...
-                    For Each theOldChild As Infragistics.Win.UIElement In parent.Parent.ChildElements
-                        If TypeOf (theOldChild) Is ITabCustomButton Then
-                            parent.Parent.ChildElements.Remove(theOldChild)
-                            theOldChild.Dispose()
-                            Exit For
-                        End If
-                    Next
-
                     ' Add the son ...
                     parent.Parent.ChildElements.Add(theCustomButton)
-                Else
-
-                    ' Remove any buttons ...
-                    For Each theChild As Infragistics.Win.UIElement In parent.Parent.ChildElements
-                        ' If the element is a button ...
-                        If TypeOf (theChild) Is ITabCustomButton Then
-                            parent.Parent.ChildElements.Remove(theChild)
-                            theChild.Dispose()
-                            Return
-                        End If
-                    Next
                 End If
             End If
         End Sub
