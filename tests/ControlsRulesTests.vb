@@ -266,6 +266,21 @@ Public Class ControlsRulesTests
 
 #Region "Panels"
     <Fact>
+    Public Sub PrintDialogClosesWithOkUnlessItsHandlerCancels()
+        Using f As New NPrintForm
+            f.Show() : Application.DoEvents()
+            Dim print = Find(Of NButton)(f, "btnOK")
+            Dim refuse As NPrintForm.OnPrintClickEventHandler = Sub(ByRef Cancel) Cancel = True
+            AddHandler f.OnPrintClick, refuse
+            Raise(print, "OnClick", EventArgs.Empty)
+            Assert.True(f.Visible)
+            RemoveHandler f.OnPrintClick, refuse
+            Raise(print, "OnClick", EventArgs.Empty)
+            Assert.Equal({False, DialogResult.OK}, {f.Visible, f.DialogResult})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DialogPanelKeepsOkInsideTheBarWithoutCancel()
         Dim bar As New IFormDialogPanel With {.CancelButtonVisible = False}
         Using f As New ControlsTestForm(bar)
@@ -307,6 +322,15 @@ Public Class ControlsRulesTests
         Assert.Equal(3, c.StartTileIndex)
         Assert.Equal(0, panel.AddContainer(3, 1, c))
         Assert.Equal(4, c.StartTileIndex)
+    End Sub
+
+    <Fact>
+    Public Sub TilePanelPlacesNoContainerOverAnother()
+        Dim panel As New ITilePanel, c As ITailPanelContainer = Nothing
+        panel.GridSize.Rows = 2 : panel.GridSize.Columns = 3
+        panel.AddContainer(1, 1, c)
+        c.StartTileIndex = 5 ' the bottom right tile of a 2x2 span from the first tile
+        Assert.Equal(9, panel.AddContainer(2, 2, c))
     End Sub
     <Fact>
     Public Sub CreditInfoLoadsTheCustomerAskedForLast()

@@ -130,9 +130,9 @@ Imports System.Windows.Forms.Design
                 ' and both Tile.NextInRow(Columns) and Tile.NextInColumn(Rows) must exist. And evaluates
                 ' every operand, so both lookups run even when earlier tests fail.
                 If Tile.IsAvailable(Me) And Tile.Index <> StartTileIndex And Tile.NextInRow(Columns) IsNot Nothing And Tile.NextInColumn(Rows) IsNot Nothing Then
-                    ' The availability checks sit in a separate If, so they run only once both
-                    ' tiles are known to be non-Nothing.
-                    If Tile.NextInRow(Columns).IsAvailable(Me) And Tile.NextInColumn(Rows).IsAvailable(Me) Then
+                    ' The availability check of every tile of the span sits in a separate If, so it
+                    ' runs only once both tiles are known to be non-Nothing.
+                    If Tile.IsSpanAvailable(Columns, Rows, Me) Then
                         ' The StartTileIndex setter already calls RefreshContianers when Owner is
                         ' set, so the call below makes a second refresh.
                         StartTileIndex = Tile.Index

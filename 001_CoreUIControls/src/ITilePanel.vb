@@ -277,6 +277,20 @@ Public Class ITilePanel : Inherits Control
             End Get
         End Property
 
+        ''' <summary>
+        ''' True when every tile of the Columns by Rows block that starts here exists and is free,
+        ''' with the tiles that Except covers counted as free.
+        ''' </summary>
+        Friend Function IsSpanAvailable(ByVal Columns As Integer, ByVal Rows As Integer, ByVal Except As ITailPanelContainer) As Boolean
+            For j As Integer = 0 To Columns - 1
+                For i As Integer = 0 To Rows - 1
+                    Dim T As Tile = Owner.TileFromCoordinates(Column + j, Row + i)
+                    If T Is Nothing OrElse Not T.IsAvailable(Except) Then Return False
+                Next
+            Next
+            Return True
+        End Function
+
     End Class
 
     Public ReadOnly Property Tiles As SortedList(Of Integer, Tile)
@@ -442,11 +456,10 @@ Public Class ITilePanel : Inherits Control
         Dim IndexTile As Integer = -1
 
         For Each T As Tile In Tiles.Values
-            ' Only the start tile, the last tile of the row span and the last tile of the column
-            ' span are tested. Tiles are scanned in index order, so the first fit in row-major
-            ' order wins.
+            ' Every tile of the span is tested. Tiles are scanned in index order, so the first fit
+            ' in row-major order wins.
             If T.IsAvailable = True And T.NextInRow(Columns) IsNot Nothing And T.NextInColumn(Rows) IsNot Nothing Then
-                If T.NextInRow(Columns).IsAvailable = True And T.NextInColumn(Rows).IsAvailable = True Then
+                If T.IsSpanAvailable(Columns, Rows, Nothing) Then
                     IndexTile = T.Index
                     Exit For
                 End If

@@ -114,12 +114,12 @@ Public Class NPrintForm
     Public Event OnCancelClick()
 
     ''' <summary>
-    ''' Print is vetoed by default. Cancel starts True, so a host handler must set it to False or
-    ''' the dialog stays open. If nothing handles OnPrintClick, an OK close is always refused.
+    ''' A host handler sets Cancel to True to keep the dialog open. If nothing handles OnPrintClick,
+    ''' an OK close goes through.
     ''' </summary>
     Private Sub NForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If DialogResult = Windows.Forms.DialogResult.OK Then
-            Dim Cancel As Boolean = True
+            Dim Cancel As Boolean = False
             RaiseEvent OnPrintClick(Cancel)
             If Cancel Then
                 e.Cancel = True
