@@ -126,13 +126,18 @@ Public Class ControlsTests
         End Using
     End Sub
 
+    ' Shows the main window with the tab controller on its left, as a program lays it out.
+    Private Shared Function ShownWithTabController(mdi As IMDIForm) As IMDITabsControler
+        Dim tabs As New Infragistics.Win.UltraWinTabbedMdi.UltraTabbedMdiManager With {.MdiParent = mdi}
+        ShownWithTabController = New IMDITabsControler With {.Dock = DockStyle.Left, .Width = 250, .MDIController = tabs}
+        mdi.Controls.Add(ShownWithTabController)
+        mdi.Show()
+    End Function
+
     <Fact>
     Public Sub TabControllerKeepsAGroupWhoseFormRefusedToCloseAndClosesItNextTime()
         Using mdi As New IMDIForm With {.IsMdiContainer = True}
-            Dim tabs As New Infragistics.Win.UltraWinTabbedMdi.UltraTabbedMdiManager With {.MdiParent = mdi}
-            Dim controler As New IMDITabsControler With {.Dock = DockStyle.Left, .Width = 250, .MDIController = tabs}
-            mdi.Controls.Add(controler)
-            mdi.Show()
+            Dim controler = ShownWithTabController(mdi)
             Dim first As New ControlsTestForm With {.MdiParent = mdi}, second As New ControlsTestForm With {.MdiParent = mdi}
             Dim asked = 0
             ' Refuses the first close only, so a tab that asks again does not wait for ever.
@@ -155,12 +160,23 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
+    Public Sub TabControllerKeepsTheEntryOfACloseItsSubscriberCancelled()
+        Using mdi As New IMDIForm With {.IsMdiContainer = True}
+            Dim controler = ShownWithTabController(mdi)
+            Dim child As New ControlsTestForm With {.MdiParent = mdi}
+            Dim refuse As IMDITabsControler.TabClosingEventHandler = Sub(s, e) e.Cancel = True
+            AddHandler controler.TabClosing, refuse
+            child.Show() : Application.DoEvents()
+            child.Close() : Application.DoEvents()
+            RemoveHandler controler.TabClosing, refuse
+            Assert.Equal({False, 1}, {child.IsDisposed, controler.TabsCount})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TabControllerListsPlainFormsBesideIFormsAndSwitchesBetweenThem()
         Using mdi As New IMDIForm With {.IsMdiContainer = True}
-            Dim tabs As New Infragistics.Win.UltraWinTabbedMdi.UltraTabbedMdiManager With {.MdiParent = mdi}
-            Dim controler As New IMDITabsControler With {.Dock = DockStyle.Left, .Width = 250, .MDIController = tabs}
-            mdi.Controls.Add(controler)
-            mdi.Show()
+            Dim controler = ShownWithTabController(mdi)
             Dim plain As New Form With {.MdiParent = mdi, .Text = "Poznámky"}, own As New ControlsTestForm With {.MdiParent = mdi}
             plain.Show() : own.Show() : plain.Activate() : Application.DoEvents()
             Assert.Equal(2, controler.TabsCount)
@@ -239,6 +255,30 @@ Public Class ControlsTests
             End Using
         Finally
             RemoveHandler EventManager.Instance.OnMainBarConfigurationLoad, h
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SearchHistoryIsListedOnTheWindowsThread()
+        Dim asked = 0
+        Dim h As EventManager.OnHistoryLoadEventHandler =
+            Sub(c, ByRef history) history.Add(New IFormMainBarSearchHistoryItem(1, "Novák " & Threading.Interlocked.Increment(asked), Now))
+        AddHandler EventManager.Instance.OnHistoryLoad, h
+        Try
+            Dim toolbox As New IFormMainBarToolbox
+            Using f As New ControlsTestForm(toolbox)
+                f.Open()
+                Dim list = Find(Of IListView)(DirectCast(GetType(IFormMainBarToolbox).GetProperty("Lst", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(toolbox), Control), "IListView1")
+                Dim shown = Function() list.Items.Cast(Of Infragistics.Win.UltraWinListView.UltraListViewItem)().Select(Function(i) CStr(i.Value)).FirstOrDefault()
+                toolbox.Translate()
+                Threading.SpinWait.SpinUntil(Function() asked = 2, 5000) : Threading.Thread.Sleep(300)
+                Assert.NotEqual("Novák 2", shown()) ' the worker waits for the window's thread
+                Dim until = Now.AddSeconds(5)
+                Do While shown() <> "Novák 2" AndAlso Now < until : Application.DoEvents() : Loop
+                Assert.Equal("Novák 2", shown())
+            End Using
+        Finally
+            RemoveHandler EventManager.Instance.OnHistoryLoad, h
         End Try
     End Sub
 

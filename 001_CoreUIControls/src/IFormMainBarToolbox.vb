@@ -1206,9 +1206,11 @@ Public Class IFormMainBarToolbox
     End Sub
     Delegate Sub SetHistory_CallBack(ByVal History As List(Of IFormMainBarSearchHistoryItem))
     Private Sub SetHistory(ByVal History As List(Of IFormMainBarSearchHistoryItem))
-        If Lst.IListView1.InvokeRequired Then
+        ' The popup list has no window until it is first shown, so the call is handed over
+        ' through this control, which sits on the form.
+        If Me.InvokeRequired Then
             Dim d As New SetHistory_CallBack(AddressOf SetHistory)
-            Lst.IListView1.Invoke(d, New Object() {History})
+            Me.Invoke(d, New Object() {History})
         Else
             Try
 

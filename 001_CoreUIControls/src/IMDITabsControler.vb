@@ -238,6 +238,11 @@ Public Class IMDITabsControler
 
         Dim c2 As Integer = 0
 
+        ' Subscribers see the list before the closing form leaves it, and a cancelled close keeps
+        ' its entry.
+        RaiseEvent TabClosing(sender, e)
+        If e.Cancel Then Exit Sub
+
         Painting.SuspendDrawing(Me)
         For Each c As Object In Me.TabContainer.Controls
             If TypeOf c Is IMDITabsControlerItem Then
@@ -266,8 +271,6 @@ Public Class IMDITabsControler
             End If
         Next
 
-        ' Subscribers see the list already updated for the closing form.
-        RaiseEvent TabClosing(sender, e)
         AutoSizeRefresh()
         AutoScrollRefresh(False)
 
